@@ -1,0 +1,445 @@
+Imports System.ComponentModel
+Imports FarsiLibrary.Win
+Imports System.Windows.Forms
+Imports NorvivexSecurityManager
+Imports NorvivexCoDataBaseManagement
+
+Partial Public Class frmSearch
+    Inherits System.Windows.Forms.Form
+
+    Private m_CompanyIds As String = ""
+    Private bShowInActiveCard As Boolean = False
+
+    Public Sub New()
+        InitializeComponent()
+        ' Resets the search fields before Load starts the background loads.
+        FNewSearch()
+    End Sub
+
+    Private Sub frmSearch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' Cards load only when the tree is empty.
+        If Me.tvFCard.Nodes.Count = 0 Then
+            Try
+                ' RunWorkerAsync throws while the worker is busy, hence the IsBusy check.
+                If bwRefreshCards.IsBusy = False Then
+                    Me.bwRefreshCards.RunWorkerAsync()
+                End If
+            Catch ex As Exception
+
+            End Try
+        End If
+
+        Try
+            If bwListView.IsBusy = False Then
+                bwListView.RunWorkerAsync()
+            End If
+        Catch ex As Exception
+
+        End Try
+
+        Try
+            FCheckTab()
+
+            Try
+                Me.rbFTelContains.Checked = True
+            Catch ex As Exception
+
+            End Try
+        Catch ex As Exception
+
+        End Try
+    End Sub
+    Private Sub tvFCard_AfterLabelEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs)
+        Try
+            ' Only channel nodes, which are the third tree level under server and card, can be
+            ' renamed. A server or card label edit is always cancelled.
+            If Me.tvFCard.SelectedNode IsNot Nothing AndAlso Me.tvFCard.SelectedNode.Parent IsNot Nothing AndAlso Me.tvFCard.SelectedNode.Parent.Parent IsNot Nothing Then
+                ' Label is Nothing when the edit ends with no change, so there is nothing to save.
+                If e.Label Is Nothing Then Exit Sub
+                Dim ID As Integer = 0
+                ' The channel node's Tag holds chid. If the Tag is not an integer or the rename
+                ' fails, cancelling puts the old label back.
+                If Integer.TryParse(e.Node.Tag, ID) = False OrElse clsChannel.Rename(ID, e.Label) = False Then
+                    e.CancelEdit = True
+                End If
+            Else
+                e.CancelEdit = True
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub cmsF_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        ' Channel nodes get only Rename, card nodes only the activity items, and server nodes or
+        ' no selection get none of them.
+        If Me.tvFCard.SelectedNode IsNot Nothing AndAlso Me.tvFCard.SelectedNode.Parent IsNot Nothing AndAlso Me.tvFCard.SelectedNode.Parent.Parent IsNot Nothing Then
+            SetInActiveToolStripMenuItem.Visible = False
+            SetActiveCardToolStripMenuItem.Visible = False
+
+            tmiRename.Visible = True
+            e.Cancel = False
+        ElseIf Me.tvFCard.SelectedNode IsNot Nothing AndAlso Me.tvFCard.SelectedNode.Parent IsNot Nothing Then
+            tmiRename.Visible = False
+            SetInActiveToolStripMenuItem.Visible = True
+            SetActiveCardToolStripMenuItem.Visible = True
+
+            e.Cancel = False
+        Else
+            SetInActiveToolStripMenuItem.Visible = False
+            SetActiveCardToolStripMenuItem.Visible = False
+            tmiRename.Visible = False
+        End If
+
+        ' Only the check mark follows bShowInActiveCard; both branches set the same text.
+        If bShowInActiveCard = True Then
+            Me.ShowInActiveCardsToolStripMenuItem.Text = "نمایش کارتهای غیر فعال"
+            Me.ShowInActiveCardsToolStripMenuItem.Checked = True
+        Else
+            Me.ShowInActiveCardsToolStripMenuItem.Text = "نمایش کارتهای غیر فعال"
+            ShowInActiveCardsToolStripMenuItem.Checked = False
+        End If
+    End Sub
+
+    Private Sub tmiRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Try
+            If Me.tvFCard.SelectedNode IsNot Nothing Then
+                Me.tvFCard.SelectedNode.BeginEdit()
+            End If
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    Private Sub chkFAllUsers_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            If chkFAllUsers.Checked = False Then Exit Sub
+
+            ' Unchecking the all-users box leaves the user items as they are. Only checking it
+            ' selects every item.
+            Dim ni As Integer = Me.lvFUsers.Items.Count - 1
+            For i As Integer = 0 To ni
+                Me.lvFUsers.Items(i).Checked = True
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+    Private Sub chkAllCartables_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+            ' Runs whatever the box state is, checking every cartable.
+            Dim ni As Integer = Me.lvFCartables.Items.Count - 1
+            For i As Integer = 0 To ni
+                Me.lvFCartables.Items(i).Checked = True
+            Next
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub chkNoCartables_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Me.chkFNoCartable.Checked Then
+            Me.lvFCartables.Enabled = False
+            Me.chkFAllCartables.Enabled = False
+            Me.chkFOnlyCartable.Enabled = False
+            ' Re-applies the only-cartable rule, which may re-enable the list, so the next line
+            ' disables it again.
+            chkOnlyCartable_CheckedChanged(Me, Nothing)
+            Me.lvFCartables.Enabled = False
+        Else
+            Me.lvFCartables.Enabled = True
+            Me.chkFAllCartables.Enabled = True
+            Me.chkFOnlyCartable.Enabled = True
+            ' The only-cartable box still decides whether the list is usable once the no-cartable
+            ' box is cleared.
+            chkOnlyCartable_CheckedChanged(Me, Nothing)
+        End If
+
+    End Sub
+
+    Private Sub chkOnlyCartable_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If Me.chkFOnlyCartable.Checked = True Then
+            Me.lvFCartables.Enabled = True
+            Me.chkFAllCartables.Enabled = True
+        Else
+            Me.lvFCartables.Enabled = False
+            Me.chkFAllCartables.Enabled = False
+        End If
+    End Sub
+    Private Sub lvFCartables_ItemChecked(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckedEventArgs)
+        Try
+            Dim bAny As Boolean = False
+            ' With an empty list bAll stays True, so the all-cartables box ends up checked.
+            Dim bAll As Boolean = True
+            Dim ni As Integer = Me.lvFCartables.Items.Count - 1
+
+            For i As Integer = 0 To ni
+                If Me.lvFCartables.Items(i) IsNot Nothing Then
+                    bAny = bAny Or Me.lvFCartables.Items(i).Checked
+                    bAll = bAll And Me.lvFCartables.Items(i).Checked
+                End If
+            Next
+            If bAll = False Then
+                Me.chkFAllCartables.Checked = False
+            Else
+                Me.chkFAllCartables.Checked = True
+
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shared by every instance of the form. The background worker writes it, and RefreshCards_1
+    ''' reads it on the UI thread.
+    ''' </summary>
+    Public Shared tb As DataSet
+    Public Sub RefreshCards_1()
+        Try
+            ' The rows of Tables(1) make the server level (rsid, servername) and the rows of
+            ' Tables(2) make the card level. The variable names do not match the level each table
+            ' fills.
+            Dim tChannels As DataTable = tb.Tables(0)
+            Dim tCards As DataTable = tb.Tables(1)
+            Dim tRecordServers As DataTable = tb.Tables(2)
+
+            Dim rsRS() As DataRow = tCards.Select("", "serverName")
+            Dim rsC() As DataRow = Nothing
+            Dim rsCH() As DataRow = Nothing
+
+            ' Clearing first makes a refresh replace the tree instead of appending to it. The
+            ' Nodes(i) indexing below also relies on it.
+            tvFCard.Nodes.Clear()
+
+
+            For i As Integer = 0 To rsRS.Length - 1
+
+                rsC = tRecordServers.Select("RecordServerId = " & rsRS(i)("rsid").ToString, "CardNum")
+                ' The index in the key keeps keys distinct when two servers share a name. Image
+                ' indexes 0, 1 and 2 mark server, card and channel.
+                tvFCard.Nodes.Add(rsRS(i)("servername").ToString & i.ToString, rsRS(i)("servername").ToString, 0)
+                tvFCard.Nodes(i).Checked = True
+                tvFCard.Nodes(i).Tag = rsRS(i)("rsid")
+
+                For c As Integer = 0 To rsC.Length - 1
+
+                    ' The card label is "Card " plus the number. The activity handlers and
+                    ' IsAccessibleChannel strip "CARD" and spaces to get the number back, e.g.
+                    ' "Card 3" gives "3".
+                    tvFCard.Nodes(i).Nodes.Add(i.ToString & "," & c.ToString, "Card " & rsC(c)(0).ToString, 1)
+                    tvFCard.Nodes(i).Nodes(c).Checked = True
+
+                    ' Channels are matched on both server and card number and ordered by channel
+                    ' number.
+                    rsCH = tChannels.Select("rsid = " & rsRS(i)("rsid").ToString & " and chcardnum = " & rsC(c)(0).ToString, "chchannelnum")
+                    For ch As Integer = 0 To rsCH.Length - 1
+                        tvFCard.Nodes(i).Nodes(c).Nodes.Add(i.ToString & "," & c.ToString & "," & ch.ToString, rsCH(ch)("chname").ToString, 2)
+                        tvFCard.Nodes(i).Nodes(c).Nodes(ch).Tag = rsCH(ch)("chid")
+                        tvFCard.Nodes(i).Nodes(c).Nodes(ch).Checked = True
+                    Next
+
+                Next
+
+            Next
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+    ''' <summary>
+    ''' Returns False only when an inactive entry in the user's channel list matches server, card
+    ''' and channel. Spaces are ignored and server and card are compared case-insensitively. A
+    ''' missing list allows everything, and an error denies.
+    ''' </summary>
+    Public Function IsAccessibleChannel(ByVal sServerName As String, ByVal sCardNum As String, ByVal sChannelNum As String) As Boolean
+        Try
+            If ucRecordUsagesList.m_uc.m_UserInfo.arChannels Is Nothing Then
+                Return True
+            End If
+
+            Dim strFilter As String = ""
+
+            sCardNum = sCardNum.Replace(" ", "").ToUpper.Replace("CARD", "")
+            sChannelNum = sChannelNum.Replace(" ", "")
+            sServerName = sServerName.Replace(" ", "").ToUpper
+            Dim ch As NorvivexSecurityManager.TChannel
+
+            For i As Integer = 0 To ucRecordUsagesList.m_uc.m_UserInfo.arChannels.Count - 1
+                ch = ucRecordUsagesList.m_uc.m_UserInfo.arChannels(i)
+                If ch.m_bActive = False Then
+                    ch.m_channelnum = ch.m_channelnum.Replace(" ", "")
+                    ch.m_nCardNum = ch.m_nCardNum.Replace(" ", "")
+                    ch.m_sServer = ch.m_sServer.Replace(" ", "").ToUpper
+
+                    If ch.m_channelnum = sChannelNum AndAlso _
+                       sServerName = ch.m_sServer AndAlso _
+                       ch.m_nCardNum = sCardNum Then
+                        Return False
+                    End If
+                End If
+            Next
+
+            Return True
+
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Runs off the UI thread, so it only fills tb. The tree is built in RunWorkerCompleted. If
+    ''' AllChannels throws, tb keeps its previous value.
+    ''' </summary>
+    Private Sub bwRefreshCards_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Try
+            Dim obj As New clsUsers
+            tb = obj.AllChannels(False)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub bwRefreshCards_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        Try
+            RefreshCards_1()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Both branches only reload the cards. The menu check state does not change what is loaded.
+    ''' </summary>
+    Private Sub ShowInActiveCardsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If ShowInActiveCardsToolStripMenuItem.Checked = False Then
+            If bwRefreshCards.IsBusy = False Then
+                bwRefreshCards.RunWorkerAsync()
+            End If
+        Else
+
+            If bwRefreshCards.IsBusy = False Then
+                bwRefreshCards.RunWorkerAsync()
+            End If
+        End If
+    End Sub
+
+    Private Sub SetInActiveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim ah As New clsArchiveServerHelper
+        Try
+            ' The menu shows this item only on card nodes, so the parent is the server node. With
+            ' no selection the exception is swallowed.
+            Dim ServerName As String = Me.tvFCard.SelectedNode.Parent.Text
+            Dim cardNum As String = Me.tvFCard.SelectedNode.Text.ToUpper.Replace("CARD", "").Replace(" ", "")
+            ah.SetCardActivity(ServerName, cardNum, False)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub SetActiveCardToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim ah As New clsArchiveServerHelper
+        Try
+            Dim ServerName As String = Me.tvFCard.SelectedNode.Parent.Text
+            Dim cardNum As String = Me.tvFCard.SelectedNode.Text.ToUpper.Replace("CARD", "").Replace(" ", "")
+            ah.SetCardActivity(ServerName, cardNum, True)
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The result order is users, system names, cartables, which RunWorkerCompleted reads by index.
+    ''' On failure Result stays Nothing and the lists are left untouched.
+    ''' </summary>
+    Private Sub bwListView_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+        Try
+            Dim obj As New clsUsers
+            obj.AllAccessibleUsers(ucRecordUsagesList.m_uc.m_UserInfo.iId)
+            Dim pl As New clsPlayedLog
+            Dim sysNames As String = pl.GetSystemNames
+            Dim cartables As String = New clsCartablsVirtualCache().GetCardtabls(ucRecordUsagesList.m_uc)
+            e.Result = New Object() {obj.m_Users, sysNames, cartables}
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub bwListView_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        Try
+            If e.Result IsNot Nothing Then
+
+                Dim objs() As Object = e.Result
+                Dim allUsers As clsUsers.clsAllUsers = objs(0)
+                Dim sysNames As String = objs(1)
+                Dim cartables As String = objs(2)
+                Dim sysparts() As String = sysNames.Split("~")
+                Dim cartabls() As String = cartables.Split("~")
+
+                ' Users and systems are filled only with records-list access, cartables only with
+                ' cartable access.
+                If ucRecordUsagesList.m_uc.m_UserInfo.bAccessToPRecordsList = True Then
+                    Me.cmbFSys.Items.Clear()
+                    Me.lvFUsers.Items.Clear()
+
+                    Dim l As Integer
+                    For l = 0 To allUsers.Count - 1
+                        Me.lvFUsers.Items.Add(allUsers.Item(l).chName, 3)
+                        Me.lvFUsers.Items.Item(Me.lvFUsers.Items.Count - 1).Checked = True
+                    Next
+
+                    For s As Integer = 0 To sysparts.Length - 1
+                        ' Skips pieces shorter than two characters, such as the empty piece after
+                        ' a trailing "~".
+                        If sysparts(s).Length < 2 Then Continue For
+                        Me.cmbFSys.Items.Add(sysparts(s))
+                    Next
+                End If
+                If ucRecordUsagesList.m_uc.m_UserInfo.bAccessToCartables = True Then
+                    ' Checked first because every cartable added below is checked.
+                    Me.chkFAllCartables.Checked = True
+                    Me.lvFCartables.Items.Clear()
+
+                    Dim parts() As String
+                    For p As Integer = 0 To cartabls.Length - 1
+                        ' Each entry is "id|name|color". A missing or unknown color leaves the
+                        ' default color, and the item is still added.
+                        If cartabls(p).Length > 1 Then
+                            parts = cartabls(p).Split("|")
+                            Dim lt As New ListViewItem(parts(1))
+                            lt.Checked = True
+                            lt.Tag = parts(0)
+                            Try
+                                lt.ForeColor = clsSecurityCartabls.GetColor(CStr(parts(2)))
+                            Catch ex As Exception
+
+                            End Try
+                            Me.lvFCartables.Items.Add(lt)
+                        End If
+                    Next
+                End If
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub chkAllActionType_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+
+            ' Copies the all-actions state onto all ten action boxes.
+            Me.chkAArchive.Checked = chkAllActionType.Checked
+            Me.chkACartable.Checked = chkAllActionType.Checked
+            Me.chkADelete.Checked = chkAllActionType.Checked
+            Me.chkAFax.Checked = chkAllActionType.Checked
+            Me.chkAFindTarget.Checked = chkAllActionType.Checked
+            Me.chkAGPlay.Checked = chkAllActionType.Checked
+            Me.chkASendTo.Checked = chkAllActionType.Checked
+            Me.chkAUnLock.Checked = chkAllActionType.Checked
+            Me.chkAWPlay.Checked = chkAllActionType.Checked
+            Me.chkALock.Checked = chkAllActionType.Checked
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub chkAWPlay_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        Try
+
+            Me.chkAllActionType.Checked = chkAArchive.Checked And chkACartable.Checked = chkAllActionType.Checked And chkADelete.Checked And chkAFax.Checked And chkAFindTarget.Checked
+        Catch ex As Exception
+
+        End Try
+    End Sub
+End Class

@@ -1,0 +1,1399 @@
+Partial Class ucRecordUsagesList
+    Inherits System.Windows.Forms.UserControl
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(ucRecordUsagesList))
+        Me.spldgv = New System.Windows.Forms.SplitContainer()
+        Me.lvCartabls = New System.Windows.Forms.ListView()
+        Me.ColumnHeader1 = CType(New System.Windows.Forms.ColumnHeader(), System.Windows.Forms.ColumnHeader)
+        Me.dgv = New System.Windows.Forms.DataGridView()
+        Me.CallIdDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.IIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ICPIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CHSYSTEMUSERNAMEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CHUSERNAMEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.IUSERIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CHIPDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CHDATEPDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CHDATEGDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CHTIMEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.BPROFPLAYDataGridViewCheckBoxColumn = New System.Windows.Forms.DataGridViewCheckBoxColumn()
+        Me.IPROJECTCDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ITYPEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CHCOMMETDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CHCOMMENTDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.LOCKDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PLAYEDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PHONEBOOKNAMEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SERVERNAMEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CARDIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CHANNELIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CHANNELNAMEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CIDTYPEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CALLTYPEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.HWCALLDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DURATIONDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SUBSCRIBERSDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.RINGCOUNTDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.STARTSAVEMODEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ENDSAVEMODEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SWCALLDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SWCIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.GREGORIANSAVEDATEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PERSIANSAVEDATEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SAVETIMEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DAYOFWEEKDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.COMMENTDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.MDCDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PRICALLERIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PRISUBSCRIBERDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CARTABLIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.FAXIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PALSNUMBERDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PHONEBOOKIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SECURITYCARTABLIDDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Row = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.colActionType = New System.Windows.Forms.DataGridViewImageColumn()
+        Me.colAction = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.CartableName = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.cmsMain = New System.Windows.Forms.ContextMenuStrip(Me.components)
+        Me.btnWPlay = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnGPlay = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnViewFax = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnPropertise = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnAddToPhonbook = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnSendTo = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnFindTarget = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnDelete = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnDeleteAll = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnAddToCartable = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnLock = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnUnLock = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnPrintPriview = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnRefresh = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnFont = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ZoomInToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ZoomOutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnView = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiUsed = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiRow = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiPhoneBookName = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiSystemUserName = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiUserName = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiIP = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiDateP = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiDateG = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiTime = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiUsageComment = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiServerName = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiCardID = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiChannelID = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiChannelName = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiHWCid = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiCidType = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiCallType = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiHWCall = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiDuration = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiSubscriber = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiRingCount = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiStartSaveMode = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiEndSaveMode = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiSWCall = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiSWCid = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiGregorianSaveDate = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiPersianSaveDate = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiSaveTime = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiPath = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiWeekDay = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiComment = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiMDC = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiPalseNumber = New System.Windows.Forms.ToolStripMenuItem()
+        Me.tsmiCartableName = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnArchive = New System.Windows.Forms.ToolStripMenuItem()
+        Me.btnFilter = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BindingSource1 = New System.Windows.Forms.BindingSource(Me.components)
+        Me.NorvivexCoDataSet = New MitaVo.NorvivexCoDataSet()
+        Me.txtComment = New System.Windows.Forms.RichTextBox()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.NorvivexMediaPlayerUC1 = New Norvivex4MediaPlayer.NorvivexMediaPlayerUC()
+        Me.tsbNavigator = New System.Windows.Forms.ToolStrip()
+        Me.btnConstantRefresh = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator10 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnFirst = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator8 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnUp = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator5 = New System.Windows.Forms.ToolStripSeparator()
+        Me.txtCount = New System.Windows.Forms.ToolStripTextBox()
+        Me.ToolStripSeparator11 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnDown = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator9 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnLast = New System.Windows.Forms.ToolStripButton()
+        Me.ToolStripSeparator12 = New System.Windows.Forms.ToolStripSeparator()
+        Me.btnCommentSave = New System.Windows.Forms.ToolStripButton()
+        Me.btnReport = New System.Windows.Forms.ToolStripButton()
+        Me.btnSearch = New System.Windows.Forms.ToolStripButton()
+        Me.StStrip = New System.Windows.Forms.StatusStrip()
+        Me.picStatus = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.lblStatus = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.picWait = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.lblSumTime = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.picUpdate = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.lblCount = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
+        Me.PrintPreviewDialog1 = New System.Windows.Forms.PrintPreviewDialog()
+        Me.ImageList1 = New System.Windows.Forms.ImageList(Me.components)
+        Me.timerLoading = New System.Windows.Forms.Timer(Me.components)
+        Me.bw = New System.ComponentModel.BackgroundWorker()
+        Me.timerOnline = New System.Windows.Forms.Timer(Me.components)
+        Me.ImageList3 = New System.Windows.Forms.ImageList(Me.components)
+        Me.UsageLogTableAdapter = New MitaVo.NorvivexCoDataSetTableAdapters.UsageLogTableAdapter()
+        CType(Me.spldgv, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.spldgv.Panel1.SuspendLayout()
+        Me.spldgv.Panel2.SuspendLayout()
+        Me.spldgv.SuspendLayout()
+        CType(Me.dgv, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.cmsMain.SuspendLayout()
+        CType(Me.BindingSource1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.NorvivexCoDataSet, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tsbNavigator.SuspendLayout()
+        Me.StStrip.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'spldgv
+        '
+        Me.spldgv.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.spldgv.Location = New System.Drawing.Point(53, 0)
+        Me.spldgv.Name = "spldgv"
+        Me.spldgv.Orientation = System.Windows.Forms.Orientation.Horizontal
+        '
+        'spldgv.Panel1
+        '
+        Me.spldgv.Panel1.Controls.Add(Me.lvCartabls)
+        '
+        'spldgv.Panel2
+        '
+        Me.spldgv.Panel2.Controls.Add(Me.dgv)
+        Me.spldgv.Panel2.Controls.Add(Me.txtComment)
+        Me.spldgv.Panel2.Controls.Add(Me.PictureBox1)
+        Me.spldgv.Panel2.Controls.Add(Me.NorvivexMediaPlayerUC1)
+        Me.spldgv.Size = New System.Drawing.Size(547, 409)
+        Me.spldgv.SplitterDistance = 68
+        Me.spldgv.TabIndex = 32
+        '
+        'lvCartabls
+        '
+        Me.lvCartabls.Activation = System.Windows.Forms.ItemActivation.OneClick
+        Me.lvCartabls.CheckBoxes = True
+        Me.lvCartabls.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1})
+        Me.lvCartabls.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.lvCartabls.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lvCartabls.GridLines = True
+        Me.lvCartabls.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.None
+        Me.lvCartabls.HoverSelection = True
+        Me.lvCartabls.LabelEdit = True
+        Me.lvCartabls.Location = New System.Drawing.Point(0, 0)
+        Me.lvCartabls.Name = "lvCartabls"
+        Me.lvCartabls.Size = New System.Drawing.Size(547, 68)
+        Me.lvCartabls.TabIndex = 5
+        Me.lvCartabls.UseCompatibleStateImageBehavior = False
+        Me.lvCartabls.View = System.Windows.Forms.View.List
+        '
+        'ColumnHeader1
+        '
+        Me.ColumnHeader1.Width = 200
+        '
+        'dgv
+        '
+        Me.dgv.AllowUserToAddRows = False
+        Me.dgv.AllowUserToDeleteRows = False
+        Me.dgv.AllowUserToOrderColumns = True
+        Me.dgv.AllowUserToResizeRows = False
+        Me.dgv.AutoGenerateColumns = False
+        Me.dgv.CellBorderStyle = System.Windows.Forms.DataGridViewCellBorderStyle.SingleHorizontal
+        Me.dgv.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.None
+        Me.dgv.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.dgv.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CallIdDataGridViewTextBoxColumn, Me.IIDDataGridViewTextBoxColumn, Me.ICPIDDataGridViewTextBoxColumn, Me.CHSYSTEMUSERNAMEDataGridViewTextBoxColumn, Me.CHUSERNAMEDataGridViewTextBoxColumn, Me.IUSERIDDataGridViewTextBoxColumn, Me.CHIPDataGridViewTextBoxColumn, Me.CHDATEPDataGridViewTextBoxColumn, Me.CHDATEGDataGridViewTextBoxColumn, Me.CHTIMEDataGridViewTextBoxColumn, Me.BPROFPLAYDataGridViewCheckBoxColumn, Me.IPROJECTCDDataGridViewTextBoxColumn, Me.ITYPEDataGridViewTextBoxColumn, Me.CHCOMMETDataGridViewTextBoxColumn, Me.CHCOMMENTDataGridViewTextBoxColumn, Me.LOCKDataGridViewTextBoxColumn, Me.PLAYEDDataGridViewTextBoxColumn, Me.PHONEBOOKNAMEDataGridViewTextBoxColumn, Me.SERVERNAMEDataGridViewTextBoxColumn, Me.CARDIDDataGridViewTextBoxColumn, Me.CHANNELIDDataGridViewTextBoxColumn, Me.CHANNELNAMEDataGridViewTextBoxColumn, Me.CIDDataGridViewTextBoxColumn, Me.CIDTYPEDataGridViewTextBoxColumn, Me.CALLTYPEDataGridViewTextBoxColumn, Me.HWCALLDataGridViewTextBoxColumn, Me.DURATIONDataGridViewTextBoxColumn, Me.SUBSCRIBERSDataGridViewTextBoxColumn, Me.RINGCOUNTDataGridViewTextBoxColumn, Me.STARTSAVEMODEDataGridViewTextBoxColumn, Me.ENDSAVEMODEDataGridViewTextBoxColumn, Me.SWCALLDataGridViewTextBoxColumn, Me.SWCIDDataGridViewTextBoxColumn, Me.GREGORIANSAVEDATEDataGridViewTextBoxColumn, Me.PERSIANSAVEDATEDataGridViewTextBoxColumn, Me.SAVETIMEDataGridViewTextBoxColumn, Me.DAYOFWEEKDataGridViewTextBoxColumn, Me.COMMENTDataGridViewTextBoxColumn, Me.MDCDataGridViewTextBoxColumn, Me.PRICALLERIDDataGridViewTextBoxColumn, Me.PRISUBSCRIBERDataGridViewTextBoxColumn, Me.CARTABLIDDataGridViewTextBoxColumn, Me.FAXIDDataGridViewTextBoxColumn, Me.PALSNUMBERDataGridViewTextBoxColumn, Me.PHONEBOOKIDDataGridViewTextBoxColumn, Me.SECURITYCARTABLIDDataGridViewTextBoxColumn, Me.Row, Me.colActionType, Me.colAction, Me.CartableName})
+        Me.dgv.ContextMenuStrip = Me.cmsMain
+        Me.dgv.DataSource = Me.BindingSource1
+        Me.dgv.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.dgv.Location = New System.Drawing.Point(0, 0)
+        Me.dgv.Name = "dgv"
+        Me.dgv.ReadOnly = True
+        Me.dgv.RowHeadersVisible = False
+        Me.dgv.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.dgv.Size = New System.Drawing.Size(547, 185)
+        Me.dgv.TabIndex = 2
+        '
+        'CallIdDataGridViewTextBoxColumn
+        '
+        Me.CallIdDataGridViewTextBoxColumn.DataPropertyName = "CallId"
+        Me.CallIdDataGridViewTextBoxColumn.HeaderText = "CallId"
+        Me.CallIdDataGridViewTextBoxColumn.Name = "CallIdDataGridViewTextBoxColumn"
+        Me.CallIdDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'IIDDataGridViewTextBoxColumn
+        '
+        Me.IIDDataGridViewTextBoxColumn.DataPropertyName = "IID"
+        Me.IIDDataGridViewTextBoxColumn.HeaderText = "IID"
+        Me.IIDDataGridViewTextBoxColumn.Name = "IIDDataGridViewTextBoxColumn"
+        Me.IIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'ICPIDDataGridViewTextBoxColumn
+        '
+        Me.ICPIDDataGridViewTextBoxColumn.DataPropertyName = "ICPID"
+        Me.ICPIDDataGridViewTextBoxColumn.HeaderText = "ICPID"
+        Me.ICPIDDataGridViewTextBoxColumn.Name = "ICPIDDataGridViewTextBoxColumn"
+        Me.ICPIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CHSYSTEMUSERNAMEDataGridViewTextBoxColumn
+        '
+        Me.CHSYSTEMUSERNAMEDataGridViewTextBoxColumn.DataPropertyName = "CHSYSTEMUSERNAME"
+        Me.CHSYSTEMUSERNAMEDataGridViewTextBoxColumn.HeaderText = "CHSYSTEMUSERNAME"
+        Me.CHSYSTEMUSERNAMEDataGridViewTextBoxColumn.Name = "CHSYSTEMUSERNAMEDataGridViewTextBoxColumn"
+        Me.CHSYSTEMUSERNAMEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CHUSERNAMEDataGridViewTextBoxColumn
+        '
+        Me.CHUSERNAMEDataGridViewTextBoxColumn.DataPropertyName = "CHUSERNAME"
+        Me.CHUSERNAMEDataGridViewTextBoxColumn.HeaderText = "CHUSERNAME"
+        Me.CHUSERNAMEDataGridViewTextBoxColumn.Name = "CHUSERNAMEDataGridViewTextBoxColumn"
+        Me.CHUSERNAMEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'IUSERIDDataGridViewTextBoxColumn
+        '
+        Me.IUSERIDDataGridViewTextBoxColumn.DataPropertyName = "IUSERID"
+        Me.IUSERIDDataGridViewTextBoxColumn.HeaderText = "IUSERID"
+        Me.IUSERIDDataGridViewTextBoxColumn.Name = "IUSERIDDataGridViewTextBoxColumn"
+        Me.IUSERIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CHIPDataGridViewTextBoxColumn
+        '
+        Me.CHIPDataGridViewTextBoxColumn.DataPropertyName = "CHIP"
+        Me.CHIPDataGridViewTextBoxColumn.HeaderText = "CHIP"
+        Me.CHIPDataGridViewTextBoxColumn.Name = "CHIPDataGridViewTextBoxColumn"
+        Me.CHIPDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CHDATEPDataGridViewTextBoxColumn
+        '
+        Me.CHDATEPDataGridViewTextBoxColumn.DataPropertyName = "CHDATEP"
+        Me.CHDATEPDataGridViewTextBoxColumn.HeaderText = "CHDATEP"
+        Me.CHDATEPDataGridViewTextBoxColumn.Name = "CHDATEPDataGridViewTextBoxColumn"
+        Me.CHDATEPDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CHDATEGDataGridViewTextBoxColumn
+        '
+        Me.CHDATEGDataGridViewTextBoxColumn.DataPropertyName = "CHDATEG"
+        Me.CHDATEGDataGridViewTextBoxColumn.HeaderText = "CHDATEG"
+        Me.CHDATEGDataGridViewTextBoxColumn.Name = "CHDATEGDataGridViewTextBoxColumn"
+        Me.CHDATEGDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CHTIMEDataGridViewTextBoxColumn
+        '
+        Me.CHTIMEDataGridViewTextBoxColumn.DataPropertyName = "CHTIME"
+        Me.CHTIMEDataGridViewTextBoxColumn.HeaderText = "CHTIME"
+        Me.CHTIMEDataGridViewTextBoxColumn.Name = "CHTIMEDataGridViewTextBoxColumn"
+        Me.CHTIMEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'BPROFPLAYDataGridViewCheckBoxColumn
+        '
+        Me.BPROFPLAYDataGridViewCheckBoxColumn.DataPropertyName = "BPROFPLAY"
+        Me.BPROFPLAYDataGridViewCheckBoxColumn.HeaderText = "BPROFPLAY"
+        Me.BPROFPLAYDataGridViewCheckBoxColumn.Name = "BPROFPLAYDataGridViewCheckBoxColumn"
+        Me.BPROFPLAYDataGridViewCheckBoxColumn.ReadOnly = True
+        '
+        'IPROJECTCDDataGridViewTextBoxColumn
+        '
+        Me.IPROJECTCDDataGridViewTextBoxColumn.DataPropertyName = "IPROJECTCD"
+        Me.IPROJECTCDDataGridViewTextBoxColumn.HeaderText = "IPROJECTCD"
+        Me.IPROJECTCDDataGridViewTextBoxColumn.Name = "IPROJECTCDDataGridViewTextBoxColumn"
+        Me.IPROJECTCDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'ITYPEDataGridViewTextBoxColumn
+        '
+        Me.ITYPEDataGridViewTextBoxColumn.DataPropertyName = "ITYPE"
+        Me.ITYPEDataGridViewTextBoxColumn.HeaderText = "ITYPE"
+        Me.ITYPEDataGridViewTextBoxColumn.Name = "ITYPEDataGridViewTextBoxColumn"
+        Me.ITYPEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CHCOMMETDataGridViewTextBoxColumn
+        '
+        Me.CHCOMMETDataGridViewTextBoxColumn.DataPropertyName = "CHCOMMET"
+        Me.CHCOMMETDataGridViewTextBoxColumn.HeaderText = "CHCOMMET"
+        Me.CHCOMMETDataGridViewTextBoxColumn.Name = "CHCOMMETDataGridViewTextBoxColumn"
+        Me.CHCOMMETDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CHCOMMENTDataGridViewTextBoxColumn
+        '
+        Me.CHCOMMENTDataGridViewTextBoxColumn.DataPropertyName = "CHCOMMENT"
+        Me.CHCOMMENTDataGridViewTextBoxColumn.HeaderText = "CHCOMMENT"
+        Me.CHCOMMENTDataGridViewTextBoxColumn.Name = "CHCOMMENTDataGridViewTextBoxColumn"
+        Me.CHCOMMENTDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'LOCKDataGridViewTextBoxColumn
+        '
+        Me.LOCKDataGridViewTextBoxColumn.DataPropertyName = "LOCK"
+        Me.LOCKDataGridViewTextBoxColumn.HeaderText = "LOCK"
+        Me.LOCKDataGridViewTextBoxColumn.Name = "LOCKDataGridViewTextBoxColumn"
+        Me.LOCKDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'PLAYEDDataGridViewTextBoxColumn
+        '
+        Me.PLAYEDDataGridViewTextBoxColumn.DataPropertyName = "PLAYED"
+        Me.PLAYEDDataGridViewTextBoxColumn.HeaderText = "PLAYED"
+        Me.PLAYEDDataGridViewTextBoxColumn.Name = "PLAYEDDataGridViewTextBoxColumn"
+        Me.PLAYEDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'PHONEBOOKNAMEDataGridViewTextBoxColumn
+        '
+        Me.PHONEBOOKNAMEDataGridViewTextBoxColumn.DataPropertyName = "PHONEBOOKNAME"
+        Me.PHONEBOOKNAMEDataGridViewTextBoxColumn.HeaderText = "PHONEBOOKNAME"
+        Me.PHONEBOOKNAMEDataGridViewTextBoxColumn.Name = "PHONEBOOKNAMEDataGridViewTextBoxColumn"
+        Me.PHONEBOOKNAMEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'SERVERNAMEDataGridViewTextBoxColumn
+        '
+        Me.SERVERNAMEDataGridViewTextBoxColumn.DataPropertyName = "SERVERNAME"
+        Me.SERVERNAMEDataGridViewTextBoxColumn.HeaderText = "SERVERNAME"
+        Me.SERVERNAMEDataGridViewTextBoxColumn.Name = "SERVERNAMEDataGridViewTextBoxColumn"
+        Me.SERVERNAMEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CARDIDDataGridViewTextBoxColumn
+        '
+        Me.CARDIDDataGridViewTextBoxColumn.DataPropertyName = "CARDID"
+        Me.CARDIDDataGridViewTextBoxColumn.HeaderText = "CARDID"
+        Me.CARDIDDataGridViewTextBoxColumn.Name = "CARDIDDataGridViewTextBoxColumn"
+        Me.CARDIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CHANNELIDDataGridViewTextBoxColumn
+        '
+        Me.CHANNELIDDataGridViewTextBoxColumn.DataPropertyName = "CHANNELID"
+        Me.CHANNELIDDataGridViewTextBoxColumn.HeaderText = "CHANNELID"
+        Me.CHANNELIDDataGridViewTextBoxColumn.Name = "CHANNELIDDataGridViewTextBoxColumn"
+        Me.CHANNELIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CHANNELNAMEDataGridViewTextBoxColumn
+        '
+        Me.CHANNELNAMEDataGridViewTextBoxColumn.DataPropertyName = "CHANNELNAME"
+        Me.CHANNELNAMEDataGridViewTextBoxColumn.HeaderText = "CHANNELNAME"
+        Me.CHANNELNAMEDataGridViewTextBoxColumn.Name = "CHANNELNAMEDataGridViewTextBoxColumn"
+        Me.CHANNELNAMEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CIDDataGridViewTextBoxColumn
+        '
+        Me.CIDDataGridViewTextBoxColumn.DataPropertyName = "CID"
+        Me.CIDDataGridViewTextBoxColumn.HeaderText = "CID"
+        Me.CIDDataGridViewTextBoxColumn.Name = "CIDDataGridViewTextBoxColumn"
+        Me.CIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CIDTYPEDataGridViewTextBoxColumn
+        '
+        Me.CIDTYPEDataGridViewTextBoxColumn.DataPropertyName = "CIDTYPE"
+        Me.CIDTYPEDataGridViewTextBoxColumn.HeaderText = "CIDTYPE"
+        Me.CIDTYPEDataGridViewTextBoxColumn.Name = "CIDTYPEDataGridViewTextBoxColumn"
+        Me.CIDTYPEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CALLTYPEDataGridViewTextBoxColumn
+        '
+        Me.CALLTYPEDataGridViewTextBoxColumn.DataPropertyName = "CALLTYPE"
+        Me.CALLTYPEDataGridViewTextBoxColumn.HeaderText = "CALLTYPE"
+        Me.CALLTYPEDataGridViewTextBoxColumn.Name = "CALLTYPEDataGridViewTextBoxColumn"
+        Me.CALLTYPEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'HWCALLDataGridViewTextBoxColumn
+        '
+        Me.HWCALLDataGridViewTextBoxColumn.DataPropertyName = "HWCALL"
+        Me.HWCALLDataGridViewTextBoxColumn.HeaderText = "HWCALL"
+        Me.HWCALLDataGridViewTextBoxColumn.Name = "HWCALLDataGridViewTextBoxColumn"
+        Me.HWCALLDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'DURATIONDataGridViewTextBoxColumn
+        '
+        Me.DURATIONDataGridViewTextBoxColumn.DataPropertyName = "DURATION"
+        Me.DURATIONDataGridViewTextBoxColumn.HeaderText = "DURATION"
+        Me.DURATIONDataGridViewTextBoxColumn.Name = "DURATIONDataGridViewTextBoxColumn"
+        Me.DURATIONDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'SUBSCRIBERSDataGridViewTextBoxColumn
+        '
+        Me.SUBSCRIBERSDataGridViewTextBoxColumn.DataPropertyName = "SUBSCRIBERS"
+        Me.SUBSCRIBERSDataGridViewTextBoxColumn.HeaderText = "SUBSCRIBERS"
+        Me.SUBSCRIBERSDataGridViewTextBoxColumn.Name = "SUBSCRIBERSDataGridViewTextBoxColumn"
+        Me.SUBSCRIBERSDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'RINGCOUNTDataGridViewTextBoxColumn
+        '
+        Me.RINGCOUNTDataGridViewTextBoxColumn.DataPropertyName = "RINGCOUNT"
+        Me.RINGCOUNTDataGridViewTextBoxColumn.HeaderText = "RINGCOUNT"
+        Me.RINGCOUNTDataGridViewTextBoxColumn.Name = "RINGCOUNTDataGridViewTextBoxColumn"
+        Me.RINGCOUNTDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'STARTSAVEMODEDataGridViewTextBoxColumn
+        '
+        Me.STARTSAVEMODEDataGridViewTextBoxColumn.DataPropertyName = "STARTSAVEMODE"
+        Me.STARTSAVEMODEDataGridViewTextBoxColumn.HeaderText = "STARTSAVEMODE"
+        Me.STARTSAVEMODEDataGridViewTextBoxColumn.Name = "STARTSAVEMODEDataGridViewTextBoxColumn"
+        Me.STARTSAVEMODEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'ENDSAVEMODEDataGridViewTextBoxColumn
+        '
+        Me.ENDSAVEMODEDataGridViewTextBoxColumn.DataPropertyName = "ENDSAVEMODE"
+        Me.ENDSAVEMODEDataGridViewTextBoxColumn.HeaderText = "ENDSAVEMODE"
+        Me.ENDSAVEMODEDataGridViewTextBoxColumn.Name = "ENDSAVEMODEDataGridViewTextBoxColumn"
+        Me.ENDSAVEMODEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'SWCALLDataGridViewTextBoxColumn
+        '
+        Me.SWCALLDataGridViewTextBoxColumn.DataPropertyName = "SWCALL"
+        Me.SWCALLDataGridViewTextBoxColumn.HeaderText = "SWCALL"
+        Me.SWCALLDataGridViewTextBoxColumn.Name = "SWCALLDataGridViewTextBoxColumn"
+        Me.SWCALLDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'SWCIDDataGridViewTextBoxColumn
+        '
+        Me.SWCIDDataGridViewTextBoxColumn.DataPropertyName = "SWCID"
+        Me.SWCIDDataGridViewTextBoxColumn.HeaderText = "SWCID"
+        Me.SWCIDDataGridViewTextBoxColumn.Name = "SWCIDDataGridViewTextBoxColumn"
+        Me.SWCIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'GREGORIANSAVEDATEDataGridViewTextBoxColumn
+        '
+        Me.GREGORIANSAVEDATEDataGridViewTextBoxColumn.DataPropertyName = "GREGORIANSAVEDATE"
+        Me.GREGORIANSAVEDATEDataGridViewTextBoxColumn.HeaderText = "GREGORIANSAVEDATE"
+        Me.GREGORIANSAVEDATEDataGridViewTextBoxColumn.Name = "GREGORIANSAVEDATEDataGridViewTextBoxColumn"
+        Me.GREGORIANSAVEDATEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'PERSIANSAVEDATEDataGridViewTextBoxColumn
+        '
+        Me.PERSIANSAVEDATEDataGridViewTextBoxColumn.DataPropertyName = "PERSIANSAVEDATE"
+        Me.PERSIANSAVEDATEDataGridViewTextBoxColumn.HeaderText = "PERSIANSAVEDATE"
+        Me.PERSIANSAVEDATEDataGridViewTextBoxColumn.Name = "PERSIANSAVEDATEDataGridViewTextBoxColumn"
+        Me.PERSIANSAVEDATEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'SAVETIMEDataGridViewTextBoxColumn
+        '
+        Me.SAVETIMEDataGridViewTextBoxColumn.DataPropertyName = "SAVETIME"
+        Me.SAVETIMEDataGridViewTextBoxColumn.HeaderText = "SAVETIME"
+        Me.SAVETIMEDataGridViewTextBoxColumn.Name = "SAVETIMEDataGridViewTextBoxColumn"
+        Me.SAVETIMEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'DAYOFWEEKDataGridViewTextBoxColumn
+        '
+        Me.DAYOFWEEKDataGridViewTextBoxColumn.DataPropertyName = "DAYOFWEEK"
+        Me.DAYOFWEEKDataGridViewTextBoxColumn.HeaderText = "DAYOFWEEK"
+        Me.DAYOFWEEKDataGridViewTextBoxColumn.Name = "DAYOFWEEKDataGridViewTextBoxColumn"
+        Me.DAYOFWEEKDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'COMMENTDataGridViewTextBoxColumn
+        '
+        Me.COMMENTDataGridViewTextBoxColumn.DataPropertyName = "COMMENT"
+        Me.COMMENTDataGridViewTextBoxColumn.HeaderText = "COMMENT"
+        Me.COMMENTDataGridViewTextBoxColumn.Name = "COMMENTDataGridViewTextBoxColumn"
+        Me.COMMENTDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'MDCDataGridViewTextBoxColumn
+        '
+        Me.MDCDataGridViewTextBoxColumn.DataPropertyName = "MDC"
+        Me.MDCDataGridViewTextBoxColumn.HeaderText = "MDC"
+        Me.MDCDataGridViewTextBoxColumn.Name = "MDCDataGridViewTextBoxColumn"
+        Me.MDCDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'PRICALLERIDDataGridViewTextBoxColumn
+        '
+        Me.PRICALLERIDDataGridViewTextBoxColumn.DataPropertyName = "PRICALLERID"
+        Me.PRICALLERIDDataGridViewTextBoxColumn.HeaderText = "PRICALLERID"
+        Me.PRICALLERIDDataGridViewTextBoxColumn.Name = "PRICALLERIDDataGridViewTextBoxColumn"
+        Me.PRICALLERIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'PRISUBSCRIBERDataGridViewTextBoxColumn
+        '
+        Me.PRISUBSCRIBERDataGridViewTextBoxColumn.DataPropertyName = "PRISUBSCRIBER"
+        Me.PRISUBSCRIBERDataGridViewTextBoxColumn.HeaderText = "PRISUBSCRIBER"
+        Me.PRISUBSCRIBERDataGridViewTextBoxColumn.Name = "PRISUBSCRIBERDataGridViewTextBoxColumn"
+        Me.PRISUBSCRIBERDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'CARTABLIDDataGridViewTextBoxColumn
+        '
+        Me.CARTABLIDDataGridViewTextBoxColumn.DataPropertyName = "CARTABLID"
+        Me.CARTABLIDDataGridViewTextBoxColumn.HeaderText = "CARTABLID"
+        Me.CARTABLIDDataGridViewTextBoxColumn.Name = "CARTABLIDDataGridViewTextBoxColumn"
+        Me.CARTABLIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'FAXIDDataGridViewTextBoxColumn
+        '
+        Me.FAXIDDataGridViewTextBoxColumn.DataPropertyName = "FAXID"
+        Me.FAXIDDataGridViewTextBoxColumn.HeaderText = "FAXID"
+        Me.FAXIDDataGridViewTextBoxColumn.Name = "FAXIDDataGridViewTextBoxColumn"
+        Me.FAXIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'PALSNUMBERDataGridViewTextBoxColumn
+        '
+        Me.PALSNUMBERDataGridViewTextBoxColumn.DataPropertyName = "PALSNUMBER"
+        Me.PALSNUMBERDataGridViewTextBoxColumn.HeaderText = "PALSNUMBER"
+        Me.PALSNUMBERDataGridViewTextBoxColumn.Name = "PALSNUMBERDataGridViewTextBoxColumn"
+        Me.PALSNUMBERDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'PHONEBOOKIDDataGridViewTextBoxColumn
+        '
+        Me.PHONEBOOKIDDataGridViewTextBoxColumn.DataPropertyName = "PHONEBOOKID"
+        Me.PHONEBOOKIDDataGridViewTextBoxColumn.HeaderText = "PHONEBOOKID"
+        Me.PHONEBOOKIDDataGridViewTextBoxColumn.Name = "PHONEBOOKIDDataGridViewTextBoxColumn"
+        Me.PHONEBOOKIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'SECURITYCARTABLIDDataGridViewTextBoxColumn
+        '
+        Me.SECURITYCARTABLIDDataGridViewTextBoxColumn.DataPropertyName = "SECURITYCARTABLID"
+        Me.SECURITYCARTABLIDDataGridViewTextBoxColumn.HeaderText = "SECURITYCARTABLID"
+        Me.SECURITYCARTABLIDDataGridViewTextBoxColumn.Name = "SECURITYCARTABLIDDataGridViewTextBoxColumn"
+        Me.SECURITYCARTABLIDDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'Row
+        '
+        Me.Row.DividerWidth = 1
+        Me.Row.HeaderText = "Row"
+        Me.Row.Name = "Row"
+        Me.Row.ReadOnly = True
+        '
+        'colActionType
+        '
+        Me.colActionType.HeaderText = "ActionType"
+        Me.colActionType.Name = "colActionType"
+        Me.colActionType.ReadOnly = True
+        Me.colActionType.Width = 32
+        '
+        'colAction
+        '
+        Me.colAction.DividerWidth = 1
+        Me.colAction.HeaderText = "Action"
+        Me.colAction.Name = "colAction"
+        Me.colAction.ReadOnly = True
+        '
+        'CartableName
+        '
+        Me.CartableName.DividerWidth = 1
+        Me.CartableName.HeaderText = "CartableName"
+        Me.CartableName.Name = "CartableName"
+        Me.CartableName.ReadOnly = True
+        Me.CartableName.Visible = False
+        '
+        'cmsMain
+        '
+        Me.cmsMain.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnWPlay, Me.btnGPlay, Me.ToolStripSeparator1, Me.btnViewFax, Me.btnPropertise, Me.btnAddToPhonbook, Me.btnSendTo, Me.btnFindTarget, Me.btnDelete, Me.btnDeleteAll, Me.btnAddToCartable, Me.btnLock, Me.btnUnLock, Me.ToolStripSeparator2, Me.btnPrintPriview, Me.btnRefresh, Me.btnFont, Me.btnView, Me.ToolStripSeparator3, Me.btnArchive, Me.btnFilter})
+        Me.cmsMain.Name = "cmsMain"
+        Me.cmsMain.Size = New System.Drawing.Size(228, 418)
+        '
+        'btnWPlay
+        '
+        Me.btnWPlay.Image = CType(resources.GetObject("btnWPlay.Image"), System.Drawing.Image)
+        Me.btnWPlay.Name = "btnWPlay"
+        Me.btnWPlay.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
+        Me.btnWPlay.Size = New System.Drawing.Size(227, 22)
+        Me.btnWPlay.Text = "&Play"
+        '
+        'btnGPlay
+        '
+        Me.btnGPlay.Image = CType(resources.GetObject("btnGPlay.Image"), System.Drawing.Image)
+        Me.btnGPlay.Name = "btnGPlay"
+        Me.btnGPlay.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.G), System.Windows.Forms.Keys)
+        Me.btnGPlay.Size = New System.Drawing.Size(227, 22)
+        Me.btnGPlay.Text = "Play with GoldWave"
+        '
+        'ToolStripSeparator1
+        '
+        Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
+        Me.ToolStripSeparator1.Size = New System.Drawing.Size(224, 6)
+        '
+        'btnViewFax
+        '
+        Me.btnViewFax.Image = CType(resources.GetObject("btnViewFax.Image"), System.Drawing.Image)
+        Me.btnViewFax.Name = "btnViewFax"
+        Me.btnViewFax.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
+        Me.btnViewFax.Size = New System.Drawing.Size(227, 22)
+        Me.btnViewFax.Text = "View Fa&x"
+        Me.btnViewFax.Visible = False
+        '
+        'btnPropertise
+        '
+        Me.btnPropertise.Image = CType(resources.GetObject("btnPropertise.Image"), System.Drawing.Image)
+        Me.btnPropertise.Name = "btnPropertise"
+        Me.btnPropertise.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.I), System.Windows.Forms.Keys)
+        Me.btnPropertise.Size = New System.Drawing.Size(227, 22)
+        Me.btnPropertise.Text = "Propert&ise"
+        '
+        'btnAddToPhonbook
+        '
+        Me.btnAddToPhonbook.Image = CType(resources.GetObject("btnAddToPhonbook.Image"), System.Drawing.Image)
+        Me.btnAddToPhonbook.Name = "btnAddToPhonbook"
+        Me.btnAddToPhonbook.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.A), System.Windows.Forms.Keys)
+        Me.btnAddToPhonbook.Size = New System.Drawing.Size(227, 22)
+        Me.btnAddToPhonbook.Text = "Add to Phonbook"
+        '
+        'btnSendTo
+        '
+        Me.btnSendTo.Image = CType(resources.GetObject("btnSendTo.Image"), System.Drawing.Image)
+        Me.btnSendTo.Name = "btnSendTo"
+        Me.btnSendTo.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
+        Me.btnSendTo.Size = New System.Drawing.Size(227, 22)
+        Me.btnSendTo.Text = "&Send To..."
+        '
+        'btnFindTarget
+        '
+        Me.btnFindTarget.Image = CType(resources.GetObject("btnFindTarget.Image"), System.Drawing.Image)
+        Me.btnFindTarget.Name = "btnFindTarget"
+        Me.btnFindTarget.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.G), System.Windows.Forms.Keys)
+        Me.btnFindTarget.Size = New System.Drawing.Size(227, 22)
+        Me.btnFindTarget.Text = "Find Tar&get"
+        '
+        'btnDelete
+        '
+        Me.btnDelete.Image = CType(resources.GetObject("btnDelete.Image"), System.Drawing.Image)
+        Me.btnDelete.Name = "btnDelete"
+        Me.btnDelete.ShortcutKeys = System.Windows.Forms.Keys.Delete
+        Me.btnDelete.Size = New System.Drawing.Size(227, 22)
+        Me.btnDelete.Text = "&Delete selected record(s)"
+        '
+        'btnDeleteAll
+        '
+        Me.btnDeleteAll.Image = CType(resources.GetObject("btnDeleteAll.Image"), System.Drawing.Image)
+        Me.btnDeleteAll.Name = "btnDeleteAll"
+        Me.btnDeleteAll.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.Delete), System.Windows.Forms.Keys)
+        Me.btnDeleteAll.Size = New System.Drawing.Size(227, 22)
+        Me.btnDeleteAll.Text = "Delete All"
+        '
+        'btnAddToCartable
+        '
+        Me.btnAddToCartable.Image = CType(resources.GetObject("btnAddToCartable.Image"), System.Drawing.Image)
+        Me.btnAddToCartable.Name = "btnAddToCartable"
+        Me.btnAddToCartable.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.C), System.Windows.Forms.Keys)
+        Me.btnAddToCartable.Size = New System.Drawing.Size(227, 22)
+        Me.btnAddToCartable.Text = "Add To Cartable"
+        '
+        'btnLock
+        '
+        Me.btnLock.Image = CType(resources.GetObject("btnLock.Image"), System.Drawing.Image)
+        Me.btnLock.Name = "btnLock"
+        Me.btnLock.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.K), System.Windows.Forms.Keys)
+        Me.btnLock.Size = New System.Drawing.Size(227, 22)
+        Me.btnLock.Text = "Lock"
+        '
+        'btnUnLock
+        '
+        Me.btnUnLock.Image = CType(resources.GetObject("btnUnLock.Image"), System.Drawing.Image)
+        Me.btnUnLock.Name = "btnUnLock"
+        Me.btnUnLock.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.U), System.Windows.Forms.Keys)
+        Me.btnUnLock.Size = New System.Drawing.Size(227, 22)
+        Me.btnUnLock.Text = "UnLock"
+        '
+        'ToolStripSeparator2
+        '
+        Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
+        Me.ToolStripSeparator2.Size = New System.Drawing.Size(224, 6)
+        '
+        'btnPrintPriview
+        '
+        Me.btnPrintPriview.Image = CType(resources.GetObject("btnPrintPriview.Image"), System.Drawing.Image)
+        Me.btnPrintPriview.Name = "btnPrintPriview"
+        Me.btnPrintPriview.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.W), System.Windows.Forms.Keys)
+        Me.btnPrintPriview.Size = New System.Drawing.Size(227, 22)
+        Me.btnPrintPriview.Text = "Print Priview"
+        '
+        'btnRefresh
+        '
+        Me.btnRefresh.Image = CType(resources.GetObject("btnRefresh.Image"), System.Drawing.Image)
+        Me.btnRefresh.Name = "btnRefresh"
+        Me.btnRefresh.ShortcutKeys = System.Windows.Forms.Keys.F5
+        Me.btnRefresh.Size = New System.Drawing.Size(227, 22)
+        Me.btnRefresh.Text = "Refresh"
+        '
+        'btnFont
+        '
+        Me.btnFont.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ZoomInToolStripMenuItem, Me.ZoomOutToolStripMenuItem})
+        Me.btnFont.Image = CType(resources.GetObject("btnFont.Image"), System.Drawing.Image)
+        Me.btnFont.Name = "btnFont"
+        Me.btnFont.Size = New System.Drawing.Size(227, 22)
+        Me.btnFont.Text = "Zoom"
+        '
+        'ZoomInToolStripMenuItem
+        '
+        Me.ZoomInToolStripMenuItem.Image = CType(resources.GetObject("ZoomInToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.ZoomInToolStripMenuItem.Name = "ZoomInToolStripMenuItem"
+        Me.ZoomInToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Oemplus), System.Windows.Forms.Keys)
+        Me.ZoomInToolStripMenuItem.Size = New System.Drawing.Size(222, 22)
+        Me.ZoomInToolStripMenuItem.Text = "Zoom In "
+        '
+        'ZoomOutToolStripMenuItem
+        '
+        Me.ZoomOutToolStripMenuItem.Image = CType(resources.GetObject("ZoomOutToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.ZoomOutToolStripMenuItem.Name = "ZoomOutToolStripMenuItem"
+        Me.ZoomOutToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.OemMinus), System.Windows.Forms.Keys)
+        Me.ZoomOutToolStripMenuItem.Size = New System.Drawing.Size(222, 22)
+        Me.ZoomOutToolStripMenuItem.Text = "Zoom Out"
+        '
+        'btnView
+        '
+        Me.btnView.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsmiUsed, Me.tsmiRow, Me.tsmiPhoneBookName, Me.tsmiSystemUserName, Me.tsmiUserName, Me.tsmiIP, Me.tsmiDateP, Me.tsmiDateG, Me.tsmiTime, Me.tsmiUsageComment, Me.tsmiServerName, Me.tsmiCardID, Me.tsmiChannelID, Me.tsmiChannelName, Me.tsmiHWCid, Me.tsmiCidType, Me.tsmiCallType, Me.tsmiHWCall, Me.tsmiDuration, Me.tsmiSubscriber, Me.tsmiRingCount, Me.tsmiStartSaveMode, Me.tsmiEndSaveMode, Me.tsmiSWCall, Me.tsmiSWCid, Me.tsmiGregorianSaveDate, Me.tsmiPersianSaveDate, Me.tsmiSaveTime, Me.tsmiPath, Me.tsmiWeekDay, Me.tsmiComment, Me.tsmiMDC, Me.tsmiPalseNumber, Me.tsmiCartableName})
+        Me.btnView.Name = "btnView"
+        Me.btnView.Size = New System.Drawing.Size(227, 22)
+        Me.btnView.Text = "&View"
+        '
+        'tsmiUsed
+        '
+        Me.tsmiUsed.CheckOnClick = True
+        Me.tsmiUsed.Image = CType(resources.GetObject("tsmiUsed.Image"), System.Drawing.Image)
+        Me.tsmiUsed.Name = "tsmiUsed"
+        Me.tsmiUsed.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiUsed.Text = "Used"
+        '
+        'tsmiRow
+        '
+        Me.tsmiRow.CheckOnClick = True
+        Me.tsmiRow.Name = "tsmiRow"
+        Me.tsmiRow.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiRow.Text = "Row"
+        '
+        'tsmiPhoneBookName
+        '
+        Me.tsmiPhoneBookName.Checked = True
+        Me.tsmiPhoneBookName.CheckOnClick = True
+        Me.tsmiPhoneBookName.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiPhoneBookName.Name = "tsmiPhoneBookName"
+        Me.tsmiPhoneBookName.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiPhoneBookName.Text = "PhoneBook Name"
+        '
+        'tsmiSystemUserName
+        '
+        Me.tsmiSystemUserName.Checked = True
+        Me.tsmiSystemUserName.CheckOnClick = True
+        Me.tsmiSystemUserName.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiSystemUserName.Name = "tsmiSystemUserName"
+        Me.tsmiSystemUserName.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiSystemUserName.Text = "System User Name"
+        '
+        'tsmiUserName
+        '
+        Me.tsmiUserName.Checked = True
+        Me.tsmiUserName.CheckOnClick = True
+        Me.tsmiUserName.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiUserName.Name = "tsmiUserName"
+        Me.tsmiUserName.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiUserName.Text = "tsmiUserName"
+        '
+        'tsmiIP
+        '
+        Me.tsmiIP.Checked = True
+        Me.tsmiIP.CheckOnClick = True
+        Me.tsmiIP.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiIP.Name = "tsmiIP"
+        Me.tsmiIP.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiIP.Text = "IP"
+        '
+        'tsmiDateP
+        '
+        Me.tsmiDateP.Checked = True
+        Me.tsmiDateP.CheckOnClick = True
+        Me.tsmiDateP.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiDateP.Name = "tsmiDateP"
+        Me.tsmiDateP.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiDateP.Text = "DateP"
+        '
+        'tsmiDateG
+        '
+        Me.tsmiDateG.Checked = True
+        Me.tsmiDateG.CheckOnClick = True
+        Me.tsmiDateG.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiDateG.Name = "tsmiDateG"
+        Me.tsmiDateG.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiDateG.Text = "DateG"
+        '
+        'tsmiTime
+        '
+        Me.tsmiTime.Checked = True
+        Me.tsmiTime.CheckOnClick = True
+        Me.tsmiTime.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiTime.Name = "tsmiTime"
+        Me.tsmiTime.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiTime.Text = "Time"
+        '
+        'tsmiUsageComment
+        '
+        Me.tsmiUsageComment.Name = "tsmiUsageComment"
+        Me.tsmiUsageComment.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiUsageComment.Text = "Used Comment"
+        '
+        'tsmiServerName
+        '
+        Me.tsmiServerName.Checked = True
+        Me.tsmiServerName.CheckOnClick = True
+        Me.tsmiServerName.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiServerName.Name = "tsmiServerName"
+        Me.tsmiServerName.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiServerName.Text = "ServerName"
+        '
+        'tsmiCardID
+        '
+        Me.tsmiCardID.Checked = True
+        Me.tsmiCardID.CheckOnClick = True
+        Me.tsmiCardID.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiCardID.Name = "tsmiCardID"
+        Me.tsmiCardID.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiCardID.Text = "CardID"
+        '
+        'tsmiChannelID
+        '
+        Me.tsmiChannelID.Checked = True
+        Me.tsmiChannelID.CheckOnClick = True
+        Me.tsmiChannelID.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiChannelID.Name = "tsmiChannelID"
+        Me.tsmiChannelID.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiChannelID.Text = "ChannelID"
+        '
+        'tsmiChannelName
+        '
+        Me.tsmiChannelName.Checked = True
+        Me.tsmiChannelName.CheckOnClick = True
+        Me.tsmiChannelName.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiChannelName.Name = "tsmiChannelName"
+        Me.tsmiChannelName.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiChannelName.Text = "Channel Name"
+        '
+        'tsmiHWCid
+        '
+        Me.tsmiHWCid.Checked = True
+        Me.tsmiHWCid.CheckOnClick = True
+        Me.tsmiHWCid.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiHWCid.Name = "tsmiHWCid"
+        Me.tsmiHWCid.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiHWCid.Text = "HW Cid"
+        '
+        'tsmiCidType
+        '
+        Me.tsmiCidType.Checked = True
+        Me.tsmiCidType.CheckOnClick = True
+        Me.tsmiCidType.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiCidType.Name = "tsmiCidType"
+        Me.tsmiCidType.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiCidType.Text = "CidType"
+        '
+        'tsmiCallType
+        '
+        Me.tsmiCallType.Checked = True
+        Me.tsmiCallType.CheckOnClick = True
+        Me.tsmiCallType.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiCallType.Name = "tsmiCallType"
+        Me.tsmiCallType.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiCallType.Text = "Call Type"
+        '
+        'tsmiHWCall
+        '
+        Me.tsmiHWCall.Checked = True
+        Me.tsmiHWCall.CheckOnClick = True
+        Me.tsmiHWCall.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiHWCall.Name = "tsmiHWCall"
+        Me.tsmiHWCall.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiHWCall.Text = "HW Call"
+        '
+        'tsmiDuration
+        '
+        Me.tsmiDuration.Checked = True
+        Me.tsmiDuration.CheckOnClick = True
+        Me.tsmiDuration.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiDuration.Name = "tsmiDuration"
+        Me.tsmiDuration.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiDuration.Text = "Duration"
+        '
+        'tsmiSubscriber
+        '
+        Me.tsmiSubscriber.Checked = True
+        Me.tsmiSubscriber.CheckOnClick = True
+        Me.tsmiSubscriber.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiSubscriber.Name = "tsmiSubscriber"
+        Me.tsmiSubscriber.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiSubscriber.Text = "Subscribers"
+        '
+        'tsmiRingCount
+        '
+        Me.tsmiRingCount.Checked = True
+        Me.tsmiRingCount.CheckOnClick = True
+        Me.tsmiRingCount.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiRingCount.Name = "tsmiRingCount"
+        Me.tsmiRingCount.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiRingCount.Text = "Ring Count"
+        '
+        'tsmiStartSaveMode
+        '
+        Me.tsmiStartSaveMode.Checked = True
+        Me.tsmiStartSaveMode.CheckOnClick = True
+        Me.tsmiStartSaveMode.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiStartSaveMode.Name = "tsmiStartSaveMode"
+        Me.tsmiStartSaveMode.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiStartSaveMode.Text = "StartSaveMode"
+        '
+        'tsmiEndSaveMode
+        '
+        Me.tsmiEndSaveMode.Checked = True
+        Me.tsmiEndSaveMode.CheckOnClick = True
+        Me.tsmiEndSaveMode.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiEndSaveMode.Name = "tsmiEndSaveMode"
+        Me.tsmiEndSaveMode.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiEndSaveMode.Text = "EndSaveMode"
+        '
+        'tsmiSWCall
+        '
+        Me.tsmiSWCall.Checked = True
+        Me.tsmiSWCall.CheckOnClick = True
+        Me.tsmiSWCall.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiSWCall.Name = "tsmiSWCall"
+        Me.tsmiSWCall.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiSWCall.Text = "SW Call"
+        '
+        'tsmiSWCid
+        '
+        Me.tsmiSWCid.Checked = True
+        Me.tsmiSWCid.CheckOnClick = True
+        Me.tsmiSWCid.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiSWCid.Name = "tsmiSWCid"
+        Me.tsmiSWCid.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiSWCid.Text = "SW Cid"
+        '
+        'tsmiGregorianSaveDate
+        '
+        Me.tsmiGregorianSaveDate.Checked = True
+        Me.tsmiGregorianSaveDate.CheckOnClick = True
+        Me.tsmiGregorianSaveDate.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiGregorianSaveDate.Name = "tsmiGregorianSaveDate"
+        Me.tsmiGregorianSaveDate.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiGregorianSaveDate.Text = "GregorianSaveDate"
+        '
+        'tsmiPersianSaveDate
+        '
+        Me.tsmiPersianSaveDate.Checked = True
+        Me.tsmiPersianSaveDate.CheckOnClick = True
+        Me.tsmiPersianSaveDate.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiPersianSaveDate.Name = "tsmiPersianSaveDate"
+        Me.tsmiPersianSaveDate.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiPersianSaveDate.Text = "Persian Save Date"
+        '
+        'tsmiSaveTime
+        '
+        Me.tsmiSaveTime.Checked = True
+        Me.tsmiSaveTime.CheckOnClick = True
+        Me.tsmiSaveTime.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiSaveTime.Name = "tsmiSaveTime"
+        Me.tsmiSaveTime.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiSaveTime.Text = "Save Time"
+        '
+        'tsmiPath
+        '
+        Me.tsmiPath.Checked = True
+        Me.tsmiPath.CheckOnClick = True
+        Me.tsmiPath.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiPath.Name = "tsmiPath"
+        Me.tsmiPath.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiPath.Text = "Saved Path"
+        '
+        'tsmiWeekDay
+        '
+        Me.tsmiWeekDay.Checked = True
+        Me.tsmiWeekDay.CheckOnClick = True
+        Me.tsmiWeekDay.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiWeekDay.Name = "tsmiWeekDay"
+        Me.tsmiWeekDay.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiWeekDay.Text = "WeekDay"
+        '
+        'tsmiComment
+        '
+        Me.tsmiComment.Checked = True
+        Me.tsmiComment.CheckOnClick = True
+        Me.tsmiComment.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiComment.Name = "tsmiComment"
+        Me.tsmiComment.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiComment.Text = "Comment"
+        '
+        'tsmiMDC
+        '
+        Me.tsmiMDC.Checked = True
+        Me.tsmiMDC.CheckOnClick = True
+        Me.tsmiMDC.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiMDC.Name = "tsmiMDC"
+        Me.tsmiMDC.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiMDC.Text = "MDC"
+        Me.tsmiMDC.TextDirection = System.Windows.Forms.ToolStripTextDirection.Horizontal
+        '
+        'tsmiPalseNumber
+        '
+        Me.tsmiPalseNumber.Checked = True
+        Me.tsmiPalseNumber.CheckOnClick = True
+        Me.tsmiPalseNumber.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.tsmiPalseNumber.Name = "tsmiPalseNumber"
+        Me.tsmiPalseNumber.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiPalseNumber.Text = "Palse number"
+        '
+        'tsmiCartableName
+        '
+        Me.tsmiCartableName.CheckOnClick = True
+        Me.tsmiCartableName.Name = "tsmiCartableName"
+        Me.tsmiCartableName.Size = New System.Drawing.Size(174, 22)
+        Me.tsmiCartableName.Text = "Cartable Name"
+        Me.tsmiCartableName.Visible = False
+        '
+        'ToolStripSeparator3
+        '
+        Me.ToolStripSeparator3.Name = "ToolStripSeparator3"
+        Me.ToolStripSeparator3.Size = New System.Drawing.Size(224, 6)
+        '
+        'btnArchive
+        '
+        Me.btnArchive.Image = CType(resources.GetObject("btnArchive.Image"), System.Drawing.Image)
+        Me.btnArchive.Name = "btnArchive"
+        Me.btnArchive.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.V), System.Windows.Forms.Keys)
+        Me.btnArchive.Size = New System.Drawing.Size(227, 22)
+        Me.btnArchive.Text = "Archive"
+        '
+        'btnFilter
+        '
+        Me.btnFilter.Image = CType(resources.GetObject("btnFilter.Image"), System.Drawing.Image)
+        Me.btnFilter.Name = "btnFilter"
+        Me.btnFilter.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.F), System.Windows.Forms.Keys)
+        Me.btnFilter.Size = New System.Drawing.Size(227, 22)
+        Me.btnFilter.Text = "Filter by..."
+        '
+        'BindingSource1
+        '
+        Me.BindingSource1.DataMember = "UsageLog"
+        Me.BindingSource1.DataSource = Me.NorvivexCoDataSet
+        '
+        'NorvivexCoDataSet
+        '
+        Me.NorvivexCoDataSet.DataSetName = "NorvivexCoDataSet"
+        Me.NorvivexCoDataSet.SchemaSerializationMode = System.Data.SchemaSerializationMode.IncludeSchema
+        '
+        'txtComment
+        '
+        Me.txtComment.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.txtComment.Location = New System.Drawing.Point(0, 185)
+        Me.txtComment.Name = "txtComment"
+        Me.txtComment.Size = New System.Drawing.Size(547, 53)
+        Me.txtComment.TabIndex = 1
+        Me.txtComment.Text = ""
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.Image = CType(resources.GetObject("PictureBox1.Image"), System.Drawing.Image)
+        Me.PictureBox1.Location = New System.Drawing.Point(253, 61)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(96, 90)
+        Me.PictureBox1.TabIndex = 31
+        Me.PictureBox1.TabStop = False
+        '
+        'NorvivexMediaPlayerUC1
+        '
+        Me.NorvivexMediaPlayerUC1.BackColor = System.Drawing.SystemColors.Control
+        Me.NorvivexMediaPlayerUC1.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.NorvivexMediaPlayerUC1.Font = New System.Drawing.Font("Tahoma", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(177, Byte))
+        Me.NorvivexMediaPlayerUC1.ForeColor = System.Drawing.Color.RoyalBlue
+        Me.NorvivexMediaPlayerUC1.Location = New System.Drawing.Point(0, 238)
+        Me.NorvivexMediaPlayerUC1.Margin = New System.Windows.Forms.Padding(3, 4, 3, 4)
+        Me.NorvivexMediaPlayerUC1.MaximumSize = New System.Drawing.Size(7000, 120)
+        Me.NorvivexMediaPlayerUC1.MinimumSize = New System.Drawing.Size(607, 98)
+        Me.NorvivexMediaPlayerUC1.Name = "NorvivexMediaPlayerUC1"
+        Me.NorvivexMediaPlayerUC1.Size = New System.Drawing.Size(607, 99)
+        Me.NorvivexMediaPlayerUC1.TabIndex = 4
+        Me.NorvivexMediaPlayerUC1.Volume = 0
+        '
+        'tsbNavigator
+        '
+        Me.tsbNavigator.AutoSize = False
+        Me.tsbNavigator.BackColor = System.Drawing.SystemColors.Control
+        Me.tsbNavigator.Dock = System.Windows.Forms.DockStyle.Left
+        Me.tsbNavigator.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
+        Me.tsbNavigator.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.btnConstantRefresh, Me.ToolStripSeparator10, Me.btnFirst, Me.ToolStripSeparator8, Me.btnUp, Me.ToolStripSeparator5, Me.txtCount, Me.ToolStripSeparator11, Me.btnDown, Me.ToolStripSeparator9, Me.btnLast, Me.ToolStripSeparator12, Me.btnCommentSave, Me.btnReport, Me.btnSearch})
+        Me.tsbNavigator.Location = New System.Drawing.Point(0, 0)
+        Me.tsbNavigator.Name = "tsbNavigator"
+        Me.tsbNavigator.RenderMode = System.Windows.Forms.ToolStripRenderMode.System
+        Me.tsbNavigator.Size = New System.Drawing.Size(53, 409)
+        Me.tsbNavigator.TabIndex = 30
+        Me.tsbNavigator.Text = "ToolStrip2"
+        '
+        'btnConstantRefresh
+        '
+        Me.btnConstantRefresh.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.btnConstantRefresh.Image = CType(resources.GetObject("btnConstantRefresh.Image"), System.Drawing.Image)
+        Me.btnConstantRefresh.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnConstantRefresh.Name = "btnConstantRefresh"
+        Me.btnConstantRefresh.Size = New System.Drawing.Size(51, 20)
+        Me.btnConstantRefresh.Text = "Refresh Data"
+        '
+        'ToolStripSeparator10
+        '
+        Me.ToolStripSeparator10.Name = "ToolStripSeparator10"
+        Me.ToolStripSeparator10.Size = New System.Drawing.Size(51, 6)
+        '
+        'btnFirst
+        '
+        Me.btnFirst.Font = New System.Drawing.Font("Tahoma", 6.5!)
+        Me.btnFirst.ForeColor = System.Drawing.Color.DarkBlue
+        Me.btnFirst.Image = CType(resources.GetObject("btnFirst.Image"), System.Drawing.Image)
+        Me.btnFirst.ImageAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnFirst.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnFirst.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnFirst.Name = "btnFirst"
+        Me.btnFirst.Padding = New System.Windows.Forms.Padding(1)
+        Me.btnFirst.Size = New System.Drawing.Size(51, 33)
+        Me.btnFirst.Text = "جدیدترین"
+        Me.btnFirst.TextAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnFirst.TextImageRelation = System.Windows.Forms.TextImageRelation.TextAboveImage
+        '
+        'ToolStripSeparator8
+        '
+        Me.ToolStripSeparator8.Name = "ToolStripSeparator8"
+        Me.ToolStripSeparator8.Size = New System.Drawing.Size(51, 6)
+        '
+        'btnUp
+        '
+        Me.btnUp.Font = New System.Drawing.Font("Tahoma", 6.5!)
+        Me.btnUp.ForeColor = System.Drawing.Color.DarkBlue
+        Me.btnUp.Image = CType(resources.GetObject("btnUp.Image"), System.Drawing.Image)
+        Me.btnUp.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnUp.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnUp.Name = "btnUp"
+        Me.btnUp.Padding = New System.Windows.Forms.Padding(1)
+        Me.btnUp.Size = New System.Drawing.Size(51, 37)
+        Me.btnUp.Text = "Up"
+        Me.btnUp.TextImageRelation = System.Windows.Forms.TextImageRelation.TextAboveImage
+        '
+        'ToolStripSeparator5
+        '
+        Me.ToolStripSeparator5.Name = "ToolStripSeparator5"
+        Me.ToolStripSeparator5.Size = New System.Drawing.Size(51, 6)
+        '
+        'txtCount
+        '
+        Me.txtCount.BackColor = System.Drawing.SystemColors.Window
+        Me.txtCount.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.txtCount.Margin = New System.Windows.Forms.Padding(3, 1, 1, 1)
+        Me.txtCount.Name = "txtCount"
+        Me.txtCount.Size = New System.Drawing.Size(47, 23)
+        Me.txtCount.TextBoxTextAlign = System.Windows.Forms.HorizontalAlignment.Center
+        '
+        'ToolStripSeparator11
+        '
+        Me.ToolStripSeparator11.Name = "ToolStripSeparator11"
+        Me.ToolStripSeparator11.Size = New System.Drawing.Size(51, 6)
+        '
+        'btnDown
+        '
+        Me.btnDown.Font = New System.Drawing.Font("Tahoma", 6.5!)
+        Me.btnDown.ForeColor = System.Drawing.Color.DarkBlue
+        Me.btnDown.Image = CType(resources.GetObject("btnDown.Image"), System.Drawing.Image)
+        Me.btnDown.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnDown.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnDown.Name = "btnDown"
+        Me.btnDown.Padding = New System.Windows.Forms.Padding(1)
+        Me.btnDown.Size = New System.Drawing.Size(51, 37)
+        Me.btnDown.Text = "Down"
+        Me.btnDown.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'ToolStripSeparator9
+        '
+        Me.ToolStripSeparator9.Name = "ToolStripSeparator9"
+        Me.ToolStripSeparator9.Size = New System.Drawing.Size(51, 6)
+        '
+        'btnLast
+        '
+        Me.btnLast.Font = New System.Drawing.Font("Tahoma", 6.5!)
+        Me.btnLast.ForeColor = System.Drawing.Color.DarkBlue
+        Me.btnLast.Image = CType(resources.GetObject("btnLast.Image"), System.Drawing.Image)
+        Me.btnLast.ImageAlign = System.Drawing.ContentAlignment.TopCenter
+        Me.btnLast.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnLast.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnLast.Margin = New System.Windows.Forms.Padding(0, -1, -1, -1)
+        Me.btnLast.Name = "btnLast"
+        Me.btnLast.Padding = New System.Windows.Forms.Padding(1)
+        Me.btnLast.Size = New System.Drawing.Size(52, 33)
+        Me.btnLast.Text = "قدیمی ترین"
+        Me.btnLast.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnLast.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'ToolStripSeparator12
+        '
+        Me.ToolStripSeparator12.Name = "ToolStripSeparator12"
+        Me.ToolStripSeparator12.Size = New System.Drawing.Size(51, 6)
+        '
+        'btnCommentSave
+        '
+        Me.btnCommentSave.AutoSize = False
+        Me.btnCommentSave.Image = CType(resources.GetObject("btnCommentSave.Image"), System.Drawing.Image)
+        Me.btnCommentSave.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnCommentSave.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnCommentSave.Name = "btnCommentSave"
+        Me.btnCommentSave.Size = New System.Drawing.Size(51, 40)
+        Me.btnCommentSave.Text = "ذخیره "
+        Me.btnCommentSave.TextAlign = System.Drawing.ContentAlignment.BottomCenter
+        Me.btnCommentSave.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        Me.btnCommentSave.ToolTipText = "ذخیره توضیحات"
+        '
+        'btnReport
+        '
+        Me.btnReport.Image = CType(resources.GetObject("btnReport.Image"), System.Drawing.Image)
+        Me.btnReport.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnReport.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnReport.Name = "btnReport"
+        Me.btnReport.Size = New System.Drawing.Size(51, 43)
+        Me.btnReport.Text = "گزارش"
+        Me.btnReport.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'btnSearch
+        '
+        Me.btnSearch.Image = CType(resources.GetObject("btnSearch.Image"), System.Drawing.Image)
+        Me.btnSearch.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.btnSearch.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btnSearch.Name = "btnSearch"
+        Me.btnSearch.Size = New System.Drawing.Size(51, 43)
+        Me.btnSearch.Text = "جستجو"
+        Me.btnSearch.TextImageRelation = System.Windows.Forms.TextImageRelation.ImageAboveText
+        '
+        'StStrip
+        '
+        Me.StStrip.AutoSize = False
+        Me.StStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.picStatus, Me.lblStatus, Me.picWait, Me.lblSumTime, Me.picUpdate, Me.lblCount})
+        Me.StStrip.Location = New System.Drawing.Point(0, 409)
+        Me.StStrip.Name = "StStrip"
+        Me.StStrip.Size = New System.Drawing.Size(600, 24)
+        Me.StStrip.TabIndex = 3
+        Me.StStrip.Text = "StatusStrip1"
+        '
+        'picStatus
+        '
+        Me.picStatus.Image = My.Resources.Resources.Ok
+        Me.picStatus.Name = "picStatus"
+        Me.picStatus.Size = New System.Drawing.Size(16, 19)
+        Me.picStatus.Visible = False
+        '
+        'lblStatus
+        '
+        Me.lblStatus.ForeColor = System.Drawing.Color.Green
+        Me.lblStatus.Name = "lblStatus"
+        Me.lblStatus.Size = New System.Drawing.Size(88, 19)
+        Me.lblStatus.Text = "DataBase is OK."
+        Me.lblStatus.Visible = False
+        '
+        'picWait
+        '
+        Me.picWait.Image = CType(resources.GetObject("picWait.Image"), System.Drawing.Image)
+        Me.picWait.Name = "picWait"
+        Me.picWait.Size = New System.Drawing.Size(75, 19)
+        Me.picWait.Text = "Loading..."
+        '
+        'lblSumTime
+        '
+        Me.lblSumTime.Image = CType(resources.GetObject("lblSumTime.Image"), System.Drawing.Image)
+        Me.lblSumTime.Name = "lblSumTime"
+        Me.lblSumTime.Size = New System.Drawing.Size(71, 19)
+        Me.lblSumTime.Text = "00:00:00 '"
+        Me.lblSumTime.Visible = False
+        '
+        'picUpdate
+        '
+        Me.picUpdate.ForeColor = System.Drawing.Color.MediumBlue
+        Me.picUpdate.Image = CType(resources.GetObject("picUpdate.Image"), System.Drawing.Image)
+        Me.picUpdate.Name = "picUpdate"
+        Me.picUpdate.Size = New System.Drawing.Size(81, 19)
+        Me.picUpdate.Text = "Updating..."
+        Me.picUpdate.Visible = False
+        '
+        'lblCount
+        '
+        Me.lblCount.Image = CType(resources.GetObject("lblCount.Image"), System.Drawing.Image)
+        Me.lblCount.Name = "lblCount"
+        Me.lblCount.Size = New System.Drawing.Size(69, 19)
+        Me.lblCount.Text = "0 Record"
+        Me.lblCount.Visible = False
+        '
+        'PrintPreviewDialog1
+        '
+        Me.PrintPreviewDialog1.AutoScrollMargin = New System.Drawing.Size(0, 0)
+        Me.PrintPreviewDialog1.AutoScrollMinSize = New System.Drawing.Size(0, 0)
+        Me.PrintPreviewDialog1.ClientSize = New System.Drawing.Size(400, 300)
+        Me.PrintPreviewDialog1.Enabled = True
+        Me.PrintPreviewDialog1.Icon = CType(resources.GetObject("PrintPreviewDialog1.Icon"), System.Drawing.Icon)
+        Me.PrintPreviewDialog1.Name = "PrintPreviewDialog1"
+        Me.PrintPreviewDialog1.ShowIcon = False
+        Me.PrintPreviewDialog1.Visible = False
+        '
+        'ImageList1
+        '
+        Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.SetKeyName(0, "Recovered_Png_110.PNG")
+        Me.ImageList1.Images.SetKeyName(1, "Recovered_Png_88.PNG")
+        Me.ImageList1.Images.SetKeyName(2, "Recovered_Png_67.PNG")
+        '
+        'timerLoading
+        '
+        Me.timerLoading.Interval = 1000
+        '
+        'bw
+        '
+        Me.bw.WorkerReportsProgress = True
+        '
+        'timerOnline
+        '
+        Me.timerOnline.Enabled = True
+        Me.timerOnline.Interval = 15000
+        '
+        'ImageList3
+        '
+        Me.ImageList3.ImageStream = CType(resources.GetObject("ImageList3.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.ImageList3.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList3.Images.SetKeyName(0, "Play.ico")
+        Me.ImageList3.Images.SetKeyName(1, "Download.ico")
+        Me.ImageList3.Images.SetKeyName(2, "Open.ico")
+        Me.ImageList3.Images.SetKeyName(3, "Archive.ico")
+        Me.ImageList3.Images.SetKeyName(4, "Picture.ico")
+        Me.ImageList3.Images.SetKeyName(5, "Search.ico")
+        Me.ImageList3.Images.SetKeyName(6, "Properties.ico")
+        Me.ImageList3.Images.SetKeyName(7, "Lock.ico")
+        Me.ImageList3.Images.SetKeyName(8, "Key.ico")
+        Me.ImageList3.Images.SetKeyName(9, "Delete.ico")
+        '
+        'UsageLogTableAdapter
+        '
+        Me.UsageLogTableAdapter.ClearBeforeFill = True
+        '
+        'ucRecordUsagesList
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Controls.Add(Me.spldgv)
+        Me.Controls.Add(Me.tsbNavigator)
+        Me.Controls.Add(Me.StStrip)
+        Me.Font = New System.Drawing.Font("Tahoma", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(177, Byte))
+        Me.Name = "ucRecordUsagesList"
+        Me.Size = New System.Drawing.Size(600, 433)
+        Me.spldgv.Panel1.ResumeLayout(False)
+        Me.spldgv.Panel2.ResumeLayout(False)
+        CType(Me.spldgv, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.spldgv.ResumeLayout(False)
+        CType(Me.dgv, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.cmsMain.ResumeLayout(False)
+        CType(Me.BindingSource1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.NorvivexCoDataSet, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tsbNavigator.ResumeLayout(False)
+        Me.tsbNavigator.PerformLayout()
+        Me.StStrip.ResumeLayout(False)
+        Me.StStrip.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

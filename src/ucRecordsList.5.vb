@@ -1,0 +1,623 @@
+Imports NorvivexSecurityManager.clsSQLConnection
+Imports FarsiLibrary.Win
+
+Partial Public Class ucRecordsList
+    Inherits System.Windows.Forms.UserControl
+
+    Private Sub dgv_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgv.CellFormatting
+        Try
+            ' This skips grid rows that have no matching table row, for example while a reload is
+            ' replacing tb.
+            If (Not tb Is Nothing AndAlso tb.Rows.Count > e.RowIndex) Then
+                e.CellStyle.BackColor = GetRowColor(e.RowIndex)
+                If (GetIsLock(e.RowIndex)) Then
+                    e.CellStyle.Font = New System.Drawing.Font(e.CellStyle.Font, System.Drawing.FontStyle.Bold)
+                Else
+                    e.CellStyle.Font = New System.Drawing.Font(e.CellStyle.Font, System.Drawing.FontStyle.Regular)
+                End If
+                Select Case e.ColumnIndex
+                    Case DgvColumn.Row
+                        ' Numbering continues across pages. With m_iStart 100, the first row shows
+                        ' 101.
+                        e.Value = m_iStart + e.RowIndex + 1
+                    Case DgvColumn.PlayImage
+                        e.Value = GetImage(e.RowIndex)
+                    Case DgvColumn.CartableName
+                        Dim clr As Color = Color.Black
+                        e.Value = GetCartableName(e.RowIndex, clr)
+                        If (e.Value.ToString.Length > 0) Then
+                            Try
+                                ' The folder colour is applied to the whole row, not only to this
+                                ' cell.
+                                dgv.Rows(e.RowIndex).DefaultCellStyle.ForeColor = clr
+                            Catch ex As Exception
+                            End Try
+                        End If
+
+                    Case DgvColumn.Duration
+                        e.Value = Getduration(e.Value)
+                    Case DgvColumn.DayOfweek
+                        If (bIsFarsi) Then
+                            ' The stored value is used as an index into the weekday names. An
+                            ' out-of-range value throws, the Catch swallows it, and the raw value
+                            ' is shown.
+                            e.Value = sFWeekDay(e.Value)
+                        Else
+                            e.Value = sGWeekDay(e.Value)
+                        End If
+                    Case DgvColumn.CallType
+                        e.Value = GetCallType(e.Value)
+                    Case DgvColumn.CIDType
+                        e.Value = GetCallerIDType(e.Value)
+                    Case DgvColumn.StartSaveMode
+                        e.Value = GetSaveMode(e.Value)
+                    Case DgvColumn.EndSaveMode
+                        e.Value = GetSaveMode(e.Value)
+                    Case DgvColumn.PersianSaveDate
+                        e.Value = GetFarsiDate(e.Value)
+                    Case DgvColumn.GregorianSaveDate
+                        e.Value = GetGregurianDate(e.Value)
+                    Case DgvColumn.SaveTime
+                        e.Value = GetTime(e.Value)
+                    Case DgvColumn.HWCall
+                    Case DgvColumn.Subscribers
+                    Case DgvColumn.RingCount
+                    Case DgvColumn.SWCall
+                    Case DgvColumn.SWCid
+                    Case DgvColumn.Path
+                End Select
+
+            End If
+        Catch ex As Exception
+        End Try
+
+    End Sub
+    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click, btnConstantRefresh.Click
+        InitQuery()
+        RefreshData()
+
+    End Sub
+    Private Sub ApplyColumnSetting()
+        Try
+            ' Only the text before the first "|" is used, and the setting must contain a "|".
+            ' Character i sets column i: "0" hides it, "1" shows it, and any other character
+            ' leaves it unchanged. For example, "1101|..." hides only column 2.
+            Dim sValue As String = strShowingElement
+            If (sValue.Contains("|")) Then
+                Dim sSplit() As String = sValue.Split("|")
+                If (sSplit.Length > 1) Then
+                    sValue = sSplit(0).Replace(" ", "")
+                    For i As Integer = 0 To sValue.Length - 1
+                        If (sValue(i) = "0") Then
+                            dgv.Columns(i).Visible = False
+                        ElseIf (sValue(i) = "1") Then
+                            dgv.Columns(i).Visible = True
+                        End If
+                    Next
+                End If
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "ApplyColumnSetting")
+        End Try
+        Try
+            ' Widths are "~"-separated, before the first "|". Non-numeric or non-positive entries
+            ' are skipped, so "80~0~120|..." sets column 0 to 80, column 2 to 120 and leaves
+            ' column 1 unchanged. Each part has its own Try, so a failure in one does not stop the
+            ' other.
+            Dim sValue As String = strColumnsWidth
+            If (sValue.Contains("|")) Then
+                Dim sSplit() As String = sValue.Split("|")
+                If (sSplit.Length > 1) Then
+                    sValue = sSplit(0).Replace(" ", "")
+                    Dim arr() As String = sValue.Split("~")
+                    Dim w As Integer = 0
+                    For i As Integer = 0 To arr.Length - 1
+                        If (Integer.TryParse(arr(i), w)) Then
+                            If (w > 0) Then
+                                dgv.Columns(i).Width = w
+                            End If
+                        End If
+                    Next
+                End If
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "ApplyColumnSetting")
+        End Try
+    End Sub
+    Private Sub btnCommentSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCommentSave.Click
+        Try
+            Dim iRow As Integer = dgv.SelectedRows(0).Index
+            Dim sCallId As String = dgv.SelectedRows(0).Cells(3).Value.ToString
+            If (m_db Is Nothing) Then
+                m_db = New NorvivexCoDataBaseManagement.clsOfflineCallInfo
+            End If
+            If (m_db.SetFiled(sCallId, NorvivexCoDataBaseManagement.clsOfflineCallInfo.ColumnName.Comment, txtComment.Text, True, "")) Then
+                ' The four copies are updated only after the database write succeeds. Table column
+                ' 24 holds the comment, grid cell 27 shows it, and cell 3 holds the CallId.
+                tb.Rows.Find(sCallId).Item(24) = txtComment.Text
+                dgv.SelectedRows(0).DataBoundItem(24) = txtComment.Text
+                dgv.SelectedRows(0).Cells(27).Value = txtComment.Text
+                NorvivexCoDataSet.OfflineCallInfo.Rows.Find(sCallId).Item(24) = txtComment.Text
+                BindingSource1.EndEdit()
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnCommentSave_Click")
+        End Try
+    End Sub
+
+    Private Sub dgv_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.SelectionChanged
+        Try
+            ' SyncLock on a tb that is Nothing throws, and the outer Catch logs it.
+            SyncLock tb
+                Try
+                    If (dgv.SelectedRows.Count = 0) Then
+                        Exit Sub
+                    End If
+                    If (tb.Rows.Count < dgv.SelectedRows(0).Index) Then
+                        Exit Sub
+                    End If
+                    Dim sValue As Object = dgv.SelectedRows(0).Cells(27).Value
+                    If (IsDBNull(sValue) OrElse sValue Is Nothing) Then
+                        txtComment.Text = ""
+                    Else
+                        txtComment.Text = sValue.ToString()
+                    End If
+                Catch ex As Exception
+                    AddTextLog(ex.Message, "dgv_SelectionChanged 2 ")
+                End Try
+            End SyncLock
+        Catch ex As Exception
+            AddTextLog(ex.Message, "dgv_SelectionChanged")
+        End Try
+    End Sub
+
+    Private Sub dgv_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles dgv.DataError
+    End Sub
+
+    Private Sub LockToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLock.Click
+    End Sub
+
+
+#Region "Cartables"
+
+    Private Function IsCartableAccessibale(ByVal oCartable As String, ByVal action As enmAction) As Boolean
+        Try
+            oCartable = oCartable.ToString.Replace(" ", "")
+            ' A single id without pipes, such as "5", becomes "|5|" so the match below can find
+            ' it.
+            If Not oCartable.Contains("|") Then
+                oCartable = "|" & oCartable & "|"
+            End If
+            Dim str As String = ""
+            Dim arrCartable() As String = oCartable.Split(sDelimiter, System.StringSplitOptions.RemoveEmptyEntries)
+            ' A user with no folder list is denied every action.
+            If (m_uc.m_UserInfo.arCartabls Is Nothing) Then
+                Return False
+            End If
+            For iCartable As Integer = 0 To m_uc.m_UserInfo.arCartabls.Count - 1
+                ' Ids are matched with a pipe on both sides so that id 1 does not match 12. The
+                ' first folder that grants the action allows it.
+                If oCartable.ToString.Contains("|" & m_uc.m_UserInfo.arCartabls.Item(iCartable).m_sId.ToString & "|") Then
+                    Select Case action
+                        Case enmAction.Delete
+                            If m_uc.m_UserInfo.arCartabls.Item(iCartable).m_bDelete Then
+                                Return True
+                            End If
+                        Case enmAction.Play
+                            If m_uc.m_UserInfo.arCartabls.Item(iCartable).m_bPlay Then
+                                Return True
+                            End If
+                        Case enmAction.Write
+                            If m_uc.m_UserInfo.arCartabls.Item(iCartable).m_bEdit Then
+                                Return True
+                            End If
+                    End Select
+                End If
+            Next
+            ' Actions other than Delete, Play and Write, exceptions, and lists with no matching
+            ' folder all deny.
+            Return False
+        Catch ex As Exception
+            AddTextLog(ex.Message, "IsAccessedToPlayInCartables")
+        End Try
+        Return False
+    End Function
+    Private Function IsAccessibaleInCartables(ByVal iRowIndex As String, ByVal action As enmAction) As Boolean
+        Try
+            Dim oCartable As Object = dgv.Rows(iRowIndex).Cells(35).Value
+            ' A row with no folder list is denied.
+            If (IsDBNull(oCartable)) Then
+                Return False
+            Else
+                Return IsCartableAccessibale(oCartable, action)
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "IsAccessedToPlayInCartables")
+        End Try
+        Return False
+    End Function
+#End Region
+
+#Region "user events"
+
+    Private Sub btnWPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWPlay.Click
+    End Sub
+    Private Sub btnFirst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFirst.Click
+        m_iStart = 0
+        RefreshData()
+    End Sub
+
+    Private Sub btnUp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUp.Click
+        Try
+            ' Moving before the first row clamps to 0. With m_iStart 30 and a page of 50, the
+            ' start becomes 0. A non-numeric page size throws before m_iStart changes.
+            m_iStart -= CDbl(txtCount.Text)
+            If (m_iStart < 0) Then
+                m_iStart = 0
+            End If
+            RefreshData()
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnUp_Click")
+        End Try
+    End Sub
+
+    Private Sub btnDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown.Click
+        Try
+            m_iStart += CDbl(txtCount.Text)
+            ' Moving past the end shows the last full page instead. With nCount 120, a page of 50
+            ' and a start of 100, 150 is past the end, so the start becomes 70.
+            If (m_iStart > nCount) Then
+                m_iStart = nCount - CDbl(txtCount.Text)
+            End If
+            If (m_iStart < 0) Then
+                m_iStart = 0
+            End If
+            RefreshData()
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnDown_Click")
+        End Try
+    End Sub
+
+    Private Sub btnLast_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLast.Click
+        Try
+            ' The start is the largest multiple of the page size. With nCount 120 and a page of
+            ' 50, it is 100, showing rows 101 to 120. When nCount is an exact multiple, such as
+            ' 100, the start steps back one page to 50. A page size of 0 throws and is logged.
+            m_iStart = (nCount \ CLng(txtCount.Text)) * CLng(txtCount.Text)
+            If (m_iStart >= nCount) Then
+                m_iStart = nCount - CDbl(txtCount.Text)
+            End If
+            If (m_iStart < 0) Then
+                m_iStart = 0
+            End If
+            RefreshData()
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnLast_Click")
+        End Try
+    End Sub
+
+    Private Sub cmsMain_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsMain.Opening
+    End Sub
+    Private Sub btnPropertise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPropertise.Click
+        Try
+            If (m_properties Is Nothing) Then
+                m_properties = New Norvivex4SFileProperties.clsNorvivex4SFileProperties
+            End If
+            Dim sCallId As String = dgv.SelectedRows(0).Cells(3).Value.ToString
+            m_properties.Main(sConnectionString, m_uc.m_UserInfo.iId, "", sCallId)
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnPropertise_Click")
+        End Try
+    End Sub
+    Private Sub btnAddToPhonbook_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddToPhonbook.Click
+        Try
+            If (m_properties Is Nothing) Then
+                m_properties = New Norvivex4SFileProperties.clsNorvivex4SFileProperties
+            End If
+            Dim sCallId As String = dgv.SelectedRows(0).Cells(3).Value.ToString
+            ' This differs from the properties call only in the last argument, which joins the
+            ' call id, the call-info table name and ADD with "|".
+            m_properties.Main(sConnectionString, m_uc.m_UserInfo.iId, "", sCallId & "|" & strCallInfoTable & "|ADD")
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnAddToPhonbook_Click")
+        End Try
+    End Sub
+    Private Function AddDBLog(ByVal sCallId As String, ByVal mode As NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType, ByVal bgplay As Boolean) As Boolean
+        Try
+            Dim sMsg As String = ""
+            ' When logging fails, the message is shown and True is still returned, so the caller
+            ' goes on with the copy. When logging succeeds, the result depends on the SendCount
+            ' update. Exceptions show a message and return False.
+            If (m_DBlogger.AddLog(m_uc.m_UserInfo.iId, sCallId, bgplay, mode, sMsg)) Then
+                If (m_db.SetFiled(sCallId, NorvivexCoDataBaseManagement.clsOfflineCallInfo.ColumnName.SendCount, "1", False, "")) Then
+                    Return True
+                Else
+                    Return False
+                End If
+            Else
+                If (sMsg.Length > 0) Then
+                    MsgBox(sMsg, MsgBoxStyle.Exclamation)
+                End If
+                Return True
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+            Return False
+        End Try
+    End Function
+
+    Private Sub btnSendTo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSendTo.Click
+        Try
+            If (Not Me.btnSendTo.Enabled) Then
+                Exit Sub
+            End If
+            If (FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
+                For i As Integer = 0 To dgv.SelectedRows.Count - 1
+                    Dim sSource As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(i).Cells(25).Value)
+                    Dim sCallId As String = dgv.SelectedRows(i).Cells(3).Value.ToString
+                    ' The first selected row whose path fails the check ends the loop. Rows copied
+                    ' before it stay copied, and later rows are not copied.
+                    If (NorvivexSecurityManager.clsFileInfo.GetCheckedPath(sSource, m_sServer)) Then
+                        Dim sFileName As String = System.IO.Path.GetFileName(sSource)
+                        Dim sDestin As String = FolderBrowserDialog1.SelectedPath
+                        ' The separator is added only when missing, so a drive root such as "D:\"
+                        ' does not get a doubled backslash.
+                        If Not sDestin.EndsWith("\") Then
+                            sDestin &= "\"
+                        End If
+                        sDestin &= sFileName
+                        Dim sMsg As String = ""
+                        If (AddDBLog(sCallId, NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.CopyWithOutPlay, False)) Then
+                            ' The grid marks the row as copied before the file copy. If CopyFile
+                            ' throws, the outer Catch stops the loop with the mark already set.
+                            dgv.SelectedRows(i).DataBoundItem(2) = CInt(NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.CopyWithOutPlay)
+                            dgv.SelectedRows(i).Cells(5).Value = CInt(NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.CopyWithOutPlay)
+                            ' An existing file with the same name in the target folder is
+                            ' overwritten.
+                            My.Computer.FileSystem.CopyFile(sSource, sDestin, True)
+                        Else
+                            If (sMsg.Length > 0) Then
+                                MsgBox(sMsg, MsgBoxStyle.Critical)
+                            End If
+                        End If
+                    Else
+                        Exit For
+                    End If
+                Next
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
+    End Sub
+
+    Private Sub btnFindTarget_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindTarget.Click
+    End Sub
+
+    Private Sub btnAddToCartable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddToCartable.Click
+    End Sub
+
+    Private Sub btnUnLock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUnLock.Click
+    End Sub
+
+    Private Function GetTiffPath(ByVal s As String) As String
+        ' The last three characters are replaced, so "a.wav" becomes "a.tif". Input shorter than
+        ' three characters throws.
+        s = s.Remove(s.Length - 3, 3)
+        s &= "tif"
+        Return s
+    End Function
+    Private Sub btnViewFax_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewFax.Click
+    End Sub
+
+    Private Sub btnGPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGPlay.Click
+    End Sub
+    Private Function GetCheckedCartable() As String
+        Try
+            Dim s As String = ""
+            ' Checked folder Tags are joined with "|" and no outer pipes, such as "3|7". The
+            ' result is empty when nothing is checked.
+            For i As Integer = 0 To lvCartabls.Items.Count - 1
+                If (lvCartabls.Items(i).Checked) Then
+                    If (s.Length > 0) Then
+                        s &= "|"
+                    End If
+                    s &= lvCartabls.Items(i).Tag.ToString
+                End If
+            Next
+            Return s
+        Catch ex As Exception
+            AddTextLog(ex.Message, "GetCheckedCartable")
+            Return ""
+        End Try
+    End Function
+    Private Function GetNewSecurityCartbale(ByVal sOld As String, ByRef schecked() As String) As String
+        Try
+            If (schecked Is Nothing) Then
+                Return sOld
+
+            End If
+            sOld = sOld.Replace(" ", "")
+            ' Each checked folder the user may delete from is removed. For example, "|3|7|"
+            ' without 3 becomes "|7|". Removing every folder leaves "|", which is returned as "".
+            For i As Integer = 0 To schecked.Length - 1
+                If IsCartableAccessibale(schecked(i).ToString(), enmAction.Delete) Then
+                    sOld = sOld.Replace("|" & schecked(i).ToString & "|", "|")
+                End If
+            Next
+            If sOld = "|" Then
+                Return ""
+            End If
+            Return sOld
+        Catch ex As Exception
+            Return sOld
+        End Try
+    End Function
+
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+    End Sub
+    Private Sub btnPrintPriview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintPriview.Click
+    End Sub
+    Public Property SelOrAll() As frmSelectedOrAll
+        Get
+            ' A closed form is disposed, so a new one is made to let callers show it again.
+            If m_SelOrAll Is Nothing OrElse m_SelOrAll.IsDisposed Then
+                m_SelOrAll = New frmSelectedOrAll
+            End If
+            Return m_SelOrAll
+        End Get
+        Set(ByVal Value As frmSelectedOrAll)
+            m_SelOrAll = Value
+        End Set
+    End Property
+
+
+    Private Sub btnArchive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArchive.Click
+    End Sub
+    Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
+        Try
+            ' In cell selection SelectedRows is empty, so handlers that read SelectedRows(0) throw
+            ' and log until row selection is restored.
+            dgv.SelectionMode = DataGridViewSelectionMode.CellSelect
+            dgv.Cursor = Cursors.Cross
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnFilter_Click")
+        End Try
+    End Sub
+#End Region
+
+#Region "Backgroundworker"
+
+    Private Sub bw_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bw.DoWork
+        Try
+            connection = m_sql.SimpleConnectToDB(connection)
+            ' The timeout is 200 seconds for the sum, count and page queries.
+            cmd.CommandTimeout = 200
+            cmd.Connection = connection
+            ' A non-null argument only reloads the folder table. The sum, count and page queries
+            ' are all skipped.
+            If (Not e.Argument Is Nothing) Then
+                e.Result = New Object
+                m_temDB.Clear()
+                GoTo L
+            End If
+            cmd.CommandText = m_sSumQuery
+            Dim oCount As Object = cmd.ExecuteScalar
+            If (Not IsDBNull(oCount) AndAlso Not oCount Is Nothing) Then
+                If (oCount = 0) Then
+                    oTime = "00:00:00 '"
+                Else
+                    oTime = GetFormattedTime(oCount)
+                End If
+            Else
+                oTime = "00:00:00 '"
+            End If
+
+            cmd.CommandText = m_sCountQuery
+            oCount = cmd.ExecuteScalar
+            ' In online mode on the first page, nCount is left alone here. It is updated in the
+            ' ProgressChanged handler after the merge, so the comparison below always uses the
+            ' count of the rows already shown.
+            If (timerOnline.Enabled AndAlso m_iStart = 0) Then
+                Dim iCount As Long = CLng(oCount)
+                Try
+                    If (iCount > nCount AndAlso iCount > 0) Then
+                        connection = m_sql.SimpleConnectToDB(connection)
+                        cmd.CommandTimeout = 200
+                        cmd.CommandText = m_sFillQuery & "" & m_sOrder
+                        ' Only the new rows are fetched, by rewriting the TOP clause of the page
+                        ' query. For example, with nCount 120 and a current count of 125, "SELECT
+                        ' TOP <m_iCount>" becomes "Select Top 5". The replacement applies only
+                        ' when the upper-cased query holds "SELECT TOP " followed by exactly
+                        ' m_iCount. The order clause is not appended here.
+                        cmd.CommandText = m_sFillQuery.ToUpper.Replace("SELECT TOP " & m_iCount.ToString, "Select Top " & (iCount - nCount).ToString)
+                        cmd.Connection = connection
+                        da.SelectCommand = cmd
+                        m_temDB.Clear()
+                        da.Fill(m_temDB)
+
+                        ' The row count travels as the progress value. The ProgressChanged handler
+                        ' treats any non-zero value as "new rows are in m_temDB" and stores it as
+                        ' nCount.
+                        bw.ReportProgress(iCount)
+                    Else
+                        ' With no new rows, the page and folder reloads below are skipped
+                        ' entirely. The Tag marks this outcome and is cleared again when rows are
+                        ' merged.
+                        timerOnline.Tag = "2"
+                        Exit Sub
+                    End If
+                Catch ex As Exception
+                    AddTextLog(ex.Message, "bw_DoWork inner")
+                End Try
+            Else
+                nCount = CULng(oCount)
+            End If
+            ' This is reached on the online path as well, so there the handler first gets the row
+            ' count and then 0.
+            bw.ReportProgress(0)
+        Catch ex As Exception
+            AddTextLog(ex.Message, "bw_DoWork in outer")
+        End Try
+
+
+        Try
+            connection = m_sql.SimpleConnectToDB(connection)
+            cmd.CommandTimeout = 200
+            cmd.CommandText = m_sFillQuery & "" & m_sOrder
+            cmd.Connection = connection
+            da.SelectCommand = cmd
+            tb = New DataTable
+            tb.Clear()
+            da.Fill(tb)
+            ' The CallId key is what lets tb.Rows.Find locate the row when a comment is saved.
+            tb.PrimaryKey = New DataColumn() {tb.Columns("CallId")}
+        Catch ex As Exception
+            ' A failed load leaves tb as Nothing. CellFormatting checks for that before touching
+            ' rows.
+            tb = Nothing
+            MsgBox(ex.Message)
+        End Try
+
+L:
+        Try
+            connection = m_sql.SimpleConnectToDB(connection)
+            cmd.CommandTimeout = 200
+            cmd.CommandText = m_sCartableQuery
+            cmd.Connection = connection
+            da.SelectCommand = cmd
+            tbCartable.Clear()
+            da.Fill(tbCartable)
+        Catch ex As Exception
+            tb = Nothing
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub bw_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bw.ProgressChanged
+        Try
+            If (e.ProgressPercentage = 0) Then
+                Dim curDateTime As DateTime = Now()
+                Dim ts As TimeSpan = curDateTime - startTime
+                If bIsFarsi Then
+                    picWait.Text = GetFormattedTime(ts.TotalSeconds) & "آماده سازی اولیه در "
+                Else
+                    picWait.Text = "First Data in " & GetFormattedTime(ts.TotalSeconds)
+                End If
+                timerLoading.Enabled = True
+            Else
+                SyncLock tb
+                    timerOnline.Tag = Nothing
+                    ' This runs on the UI thread, so the dataset bound to the grid is changed only
+                    ' here and never from DoWork.
+                    NorvivexCoDataSet.OfflineCallInfo.Merge(m_temDB)
+                    nCount = CULng(e.ProgressPercentage)
+                End SyncLock
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "bw_ProgressChanged")
+        End Try
+    End Sub
+
+#End Region
+
+End Class
