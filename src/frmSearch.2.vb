@@ -16,6 +16,12 @@ Partial Public Class frmSearch
         FNewSearch()
     End Sub
 
+    Private Sub FNewSearch()
+    End Sub
+
+    Private Sub FCheckTab()
+    End Sub
+
     Private Sub frmSearch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Cards load only when the tree is empty.
         If Me.tvFCard.Nodes.Count = 0 Then

@@ -25,11 +25,36 @@ Partial Public Class ucRecordUsagesList
                                           " [CallCenterSubscriber]", "[RingCount]", " [StartSaveMode]", _
                                          "[EndSaveMode]", "[OfflineTone]", "[OfflineCid]", _
                                           " [StartSaveDataGregorian]", "[StartSaveDatePersian]", "[StartSaveTime]", _
-                                          " OfflinePath.Path + i.FileName + CASE i.SaveType WHEN 0 THEN  '.BIN' WHEN 4 THEN '.tif' WHEN 5 THEN '.tls' WHEN 6 THEN '.MP3' ELSE '.WAV' END WeekDay", "Comment", "[Mdc]", "[PRISubscriber]", " i.[CartablID]", _
+                                          " OfflinePath.Path + i.FileName + CASE i.SaveType WHEN 0 THEN  '.BIN' WHEN 4 THEN '.tif' WHEN 5 THEN '.tls' WHEN 6 THEN '.MP3' ELSE '.WAV' END", "WeekDay", "Comment", "[Mdc]", "[PRISubscriber]", " i.[CartablID]", _
                                          "i.[FaxID]", "i.[PalsNumber]", _
                                          "[PhoneBookID]", "i.[SecurityCartablId]", _
                                          " [PRICallerId]", "[PRICallerId]", "p.[iType]", "p.[iType]", _
                                           "p.[iType]"}
+    ''' <summary>
+    ''' Grid column indexes that CellFormatting formats; they follow the grid's 51-column order.
+    ''' </summary>
+    Public Enum DgvColumn
+        chDateP = 7
+        CIDType = 23
+        CallType = 24
+        HWCall = 25
+        Duration = 26
+        Subscribers = 27
+        RingCount = 28
+        StartSaveMode = 29
+        EndSaveMode = 30
+        SWCall = 31
+        SWCid = 32
+        GregorianSaveDate = 33
+        PersianSaveDate = 34
+        SaveTime = 35
+        Path = 36
+        DayOfweek = 37
+        Row = 47
+        ActionType = 48
+        Action = 49
+        CartableName = 50
+    End Enum
     Shared chUser As String = ""
     Shared chAction As String = ""
 

@@ -407,9 +407,6 @@ Partial Public Class ucRecordUsagesList
                 Me.lblStatus.Visible = False
                 Me.picWait.Visible = True
 
-                CheckQuery()
-
-
                 Try
                     Dim iCount As Integer = m_iCount
                     ' Non-numeric, zero or negative page sizes are ignored and the previous
@@ -422,6 +419,11 @@ Partial Public Class ucRecordUsagesList
                 Catch ex As Exception
                     AddTextLog(ex.Message, "RefreshData")
                 End Try
+                ' The queries are rebuilt for the current page and page size.
+                InitQuery()
+                CheckQuery()
+
+
                 dgv.Visible = False
                 startTime = Now
                 timerOnline.Enabled = False

@@ -133,7 +133,7 @@ Partial Public Class ucRecordUsagesList
                 ' on tb.
                 SyncLock tb
                     timerOnline.Tag = Nothing
-                    Me.NorvivexCoDataSet.OfflineCallInfo.Merge(m_temDB)
+                    Me.NorvivexCoDataSet.UsageLog.Merge(m_temDB)
                     nCount = e.ProgressPercentage
                 End SyncLock
             End If
@@ -170,6 +170,122 @@ Partial Public Class ucRecordUsagesList
             RaiseEvent OnChangeFont(dgv.Font.ToString)
         Catch ex As Exception
             AddTextLog(ex.Message, "ZoomInToolStripMenuItem_Click")
+        End Try
+    End Sub
+
+    Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
+        Try
+            ' The cells picked next are the filter; releasing the mouse applies it.
+            dgv.SelectionMode = DataGridViewSelectionMode.CellSelect
+            dgv.Cursor = Cursors.Cross
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnFilter_Click")
+        End Try
+    End Sub
+
+    Private Sub dgv_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgv.MouseUp
+        If dgv.SelectionMode = DataGridViewSelectionMode.CellSelect AndAlso dgv.SelectedCells.Count > 0 Then
+            RefreshFilter()
+            dgv.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            dgv.Cursor = Cursors.Default
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows or hides the column whose header GridChangeUI copies into the clicked View item; the
+    ''' item ticks itself.
+    ''' </summary>
+    Private Sub tsmiView_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiUsed.Click, tsmiRow.Click, tsmiPhoneBookName.Click, tsmiSystemUserName.Click, tsmiUserName.Click, tsmiIP.Click, tsmiDateP.Click, tsmiDateG.Click, tsmiTime.Click, tsmiUsageComment.Click, tsmiServerName.Click, tsmiCardID.Click, tsmiChannelID.Click, tsmiChannelName.Click, tsmiHWCid.Click, tsmiCidType.Click, tsmiCallType.Click, tsmiHWCall.Click, tsmiDuration.Click, tsmiSubscriber.Click, tsmiRingCount.Click, tsmiStartSaveMode.Click, tsmiEndSaveMode.Click, tsmiSWCall.Click, tsmiSWCid.Click, tsmiGregorianSaveDate.Click, tsmiPersianSaveDate.Click, tsmiSaveTime.Click, tsmiPath.Click, tsmiWeekDay.Click, tsmiComment.Click, tsmiMDC.Click, tsmiPalseNumber.Click, tsmiCartableName.Click
+        Try
+            Dim items() As ToolStripMenuItem = {tsmiUsed, tsmiRow, tsmiPhoneBookName, tsmiSystemUserName, tsmiUserName, tsmiIP, tsmiDateP, tsmiDateG, tsmiTime, tsmiUsageComment, tsmiServerName, tsmiCardID, tsmiChannelID, tsmiChannelName, tsmiHWCid, tsmiCidType, tsmiCallType, tsmiHWCall, tsmiDuration, tsmiSubscriber, tsmiRingCount, tsmiStartSaveMode, tsmiEndSaveMode, tsmiSWCall, tsmiSWCid, tsmiGregorianSaveDate, tsmiPersianSaveDate, tsmiSaveTime, tsmiPath, tsmiWeekDay, tsmiComment, tsmiMDC, tsmiPalseNumber, tsmiCartableName}
+            Dim columns() As Integer = {48, 47, 17, 3, 4, 6, 7, 8, 9, 38, 18, 19, 20, 21, 22, 23, 24, 25, 26, 27, 28, 29, 30, 31, 32, 33, 34, 35, 36, 37, 38, 39, 43, 50}
+            Dim item As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
+            dgv.Columns(columns(Array.IndexOf(items, item))).Visible = item.Checked
+        Catch ex As Exception
+            AddTextLog(ex.Message, "tsmiView_Click")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' On the first page, polls for new usage rows through the worker's online path.
+    ''' </summary>
+    Private Sub timerOnline_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timerOnline.Tick
+        If m_iStart = 0 AndAlso bw.IsBusy = False Then
+            picUpdate.Visible = True
+            bw.RunWorkerAsync()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the time spent loading until the worker ends.
+    ''' </summary>
+    Private Sub timerLoading_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timerLoading.Tick
+        If bw.IsBusy Then
+            picWait.Text = IIf(bIsFarsi, "...بازیابی ", "Loading... ") & GetFormattedTime((Now - startTime).TotalSeconds)
+        Else
+            timerLoading.Enabled = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Previews the list through clsPrint: the selected rows or all of them, as the user picks when
+    ''' the two differ.
+    ''' </summary>
+    Private Sub btnPrintPriview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintPriview.Click
+        Try
+            Dim printGrid As DataGridView = dgv
+            m_print.m_nCount = nCount
+            If dgv.SelectedRows.Count > 0 AndAlso dgv.SelectedRows.Count < dgv.Rows.Count Then
+                Select Case SelOrAll.ShowDialog(Me)
+                    Case DialogResult.Yes
+                        ' A copy of the grid that holds only the selected rows, in grid order.
+                        printGrid = New DataGridView With {.Font = dgv.Font, .AllowUserToAddRows = False}
+                        For Each col As DataGridViewColumn In dgv.Columns
+                            printGrid.Columns.Add(CType(col.Clone(), DataGridViewColumn))
+                        Next
+                        For Each row As DataGridViewRow In dgv.SelectedRows.Cast(Of DataGridViewRow).OrderBy(Function(r) r.Index)
+                            printGrid.Rows.Add(row.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value).ToArray)
+                        Next
+                        m_print.m_nCount = printGrid.Rows.Count
+                    Case DialogResult.No
+                    Case Else
+                        Exit Sub
+                End Select
+            End If
+            m_print.DataGridView = printGrid
+            m_print.Server = m_sServer
+            PrintPreviewDialog1.Document = m_print.PrintDocument
+            PrintPreviewDialog1.ShowDialog(Me)
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnPrintPriview_Click")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Counts the listed usage rows per action on the module's connection and shows them in frmReport.
+    ''' </summary>
+    Private Sub btnReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReport.Click
+        Try
+            Dim tbReport As New DataTable
+            Using daReport As New SqlDataAdapter(m_sReportQuery, g_strConnectionString)
+                daReport.Fill(tbReport)
+            End Using
+            Dim counts(fAction.Length - 1) As Long
+            For Each r As DataRow In tbReport.Rows
+                Dim iAction As Integer = CInt(r(0))
+                ' As in the grid, a play with the editor flag counts as play with the editor.
+                If iAction = 0 AndAlso Not IsDBNull(r(1)) AndAlso CBool(r(1)) Then iAction = 10
+                counts(iAction) += CLng(r(2))
+            Next
+            m_UserReport = New frmReport
+            For i As Integer = 0 To counts.Length - 1
+                If counts(i) > 0 Then
+                    m_UserReport.lvReport.Items.Add(New ListViewItem(New String() {IIf(bIsFarsi, fAction(i), gAction(i)), counts(i).ToString}))
+                End If
+            Next
+            m_UserReport.ShowDialog(Me)
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnReport_Click")
         End Try
     End Sub
 
@@ -361,14 +477,14 @@ Partial Public Class ucRecordUsagesList
         Try
             If dgv.Rows(iIndex).DataBoundItem Is Nothing Then Return ""
             Dim id As Object
-            id = dgv.Rows(iIndex).DataBoundItem(42)
+            id = dgv.Rows(iIndex).DataBoundItem(45)
             If IsDBNull(id) OrElse id Is Nothing Then
                 col = Nothing
                 Return ""
             End If
             Dim strName As String = ""
             Try
-                ' Column 42 holds pipe-separated ids, and empty segments are skipped. For example,
+                ' Column 45 holds pipe-separated ids, and empty segments are skipped. For example,
                 ' "|3|5|" builds " Id = 3 Or  Id = 5".
                 Dim sIDs() As String = id.ToString.Split("|")
                 Dim sCondition As String = ""
@@ -379,6 +495,12 @@ Partial Public Class ucRecordUsagesList
                     End If
                 Next
                 If sCondition.Length > 0 Then
+                    Dim rows() As DataRow = tbCartable.Select(sCondition)
+                    For j As Integer = 0 To rows.Length - 1
+                        If strName.Length > 0 Then strName &= ","
+                        strName &= m_sc.GetUTF8(rows(j)(1).ToString)
+                    Next
+                    If rows.Length = 1 Then col = clsSecurityCartabls.GetColor(rows(0)(2).ToString)
                 End If
             Catch ex As Exception
                 col = Color.Black
@@ -498,7 +620,7 @@ Partial Public Class ucRecordUsagesList
         End Try
     End Sub
 
-    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
+    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click, btnConstantRefresh.Click
         InitQuery()
         RefreshData()
     End Sub
@@ -555,7 +677,8 @@ Partial Public Class ucRecordUsagesList
     Private Sub btnCommentSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCommentSave.Click
         Try
             Dim iRow As Integer = dgv.SelectedRows(0).Index
-            Dim id As String = dgv.SelectedRows(0).Cells(3).Value.ToString
+            Dim id As String = dgv.SelectedRows(0).Cells(0).Value.ToString
+            Dim iId As Object = dgv.SelectedRows(0).Cells(1).Value
             Dim bRet As Boolean
             If m_db Is Nothing Then m_db = New clsOfflineCallInfo
             ' The database is written first. The in-memory copies are changed only if that
@@ -564,10 +687,10 @@ Partial Public Class ucRecordUsagesList
             If Not bRet Then Exit Sub
             ' The table, the bound item, the visible cell and the dataset are each updated, then
             ' EndEdit commits the binding so the new comment shows without a reload.
-            tb.Rows.Find(id)(24) = txtComment.Text
-            dgv.SelectedRows(0).DataBoundItem(24) = txtComment.Text
-            dgv.SelectedRows(0).Cells(27).Value = txtComment.Text
-            Me.NorvivexCoDataSet.OfflineCallInfo.Rows.Find(id)(24) = txtComment.Text
+            tb.Rows.Find(iId)(37) = txtComment.Text
+            dgv.SelectedRows(0).DataBoundItem(37) = txtComment.Text
+            dgv.SelectedRows(0).Cells(38).Value = txtComment.Text
+            Me.NorvivexCoDataSet.UsageLog.Rows.Find(iId)(37) = txtComment.Text
             BindingSource1.EndEdit()
 
         Catch ex As Exception
@@ -628,8 +751,8 @@ Partial Public Class ucRecordUsagesList
                     If m_db.SetFiled(sID, clsOfflineCallInfo.ColumnName.IsLock, "1", False, "") Then
                         ' These columns are set in memory so GetIsLock and GetImage show the lock
                         ' without a reload.
-                        dgv.SelectedRows(index).DataBoundItem(13) = 1
-                        dgv.SelectedRows(index).DataBoundItem(12) = 1
+                        dgv.SelectedRows(index).DataBoundItem(16) = 1
+                        dgv.SelectedRows(index).DataBoundItem(15) = 1
                         dgv.SelectedRows(index).Cells(16).Value = 1
                         dgv.SelectedRows(index).Cells(15).Value = 1
                         dgv.Refresh()

@@ -404,11 +404,11 @@ Partial Public Class ucRecordUsagesList
 
 
                 Dim strErrore As String = ""
-                ' The action is logged and the row is marked as played (column 13 of the bound
+                ' The action is logged and the row is marked as played (column 16 of the bound
                 ' row, cell 16) before the copy. The copy overwrites any file of the same name in
                 ' the target folder.
                 If AddDBLog(sRecID, clsPlayedLog.CallInfoActionType.SendeTo, False) = True Then
-                    dgv.SelectedRows(i).DataBoundItem(13) = 1
+                    dgv.SelectedRows(i).DataBoundItem(16) = 1
                     dgv.SelectedRows(i).Cells(16).Value = 1
                     My.Computer.FileSystem.CopyFile(sFilePath, sNewPath, True)
                 Else
@@ -447,7 +447,7 @@ Partial Public Class ucRecordUsagesList
                 Exit Sub
             End If
 
-            dgv.SelectedRows(0).DataBoundItem(13) = 1
+            dgv.SelectedRows(0).DataBoundItem(16) = 1
             dgv.SelectedRows(0).Cells(16).Value = 1
             Diagnostics.Process.Start(Path.GetDirectoryName(sFilePath))
 
@@ -518,6 +518,99 @@ Partial Public Class ucRecordUsagesList
 
     End Sub
 
+    Private Sub btnDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        If Me.btnDelete.Enabled = False Then
+            Exit Sub
+        End If
+        DeleteCalls(dgv.SelectedRows.Cast(Of DataGridViewRow).ToList)
+    End Sub
+
+    Private Sub btnDeleteAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteAll.Click
+        If Me.btnDeleteAll.Visible = False Then
+            Exit Sub
+        End If
+        Select Case SelOrAll.ShowDialog(Me)
+            Case DialogResult.Yes
+                DeleteCalls(dgv.SelectedRows.Cast(Of DataGridViewRow).ToList)
+            Case DialogResult.No
+                DeleteCalls(dgv.Rows.Cast(Of DataGridViewRow).ToList)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Marks deleted the calls of the rows that the user may delete, after logging each, and takes
+    ''' their rows off the grid. In cartable-only mode the calls leave the checked cartables instead.
+    ''' </summary>
+    Private Sub DeleteCalls(ByVal rows As List(Of DataGridViewRow))
+        Dim sChecked() As String = GetCheckedCartable().Split("|")
+        For Each row As DataGridViewRow In rows
+            Try
+                Dim sRecID As String = row.Cells(0).Value.ToString()
+                If Me.IsOnlyCartable() = True AndAlso IsAccessibaleInCartables(CStr(row.Index), enmAction.Delete) = False Then
+                    Continue For
+                End If
+                If AddDBLog(sRecID, clsPlayedLog.CallInfoActionType.Delete, False) = False Then
+                    Continue For
+                End If
+                If Me.IsOnlyCartable() Then
+                    Dim sNew As String = GetNewSecurityCartbale(row.Cells(45).Value.ToString, sChecked)
+                    If m_db.SetFiled(sRecID, clsOfflineCallInfo.ColumnName.SecurityCartablId, sNew, True, "") = False Then Continue For
+                ElseIf m_db.SetFiled(sRecID, clsOfflineCallInfo.ColumnName.IsDeleted, "1", False, "") = False Then
+                    Continue For
+                End If
+                CType(row.DataBoundItem, DataRowView).Delete()
+            Catch ex As Exception
+                AddTextLog(ex.Message, "DeleteCalls")
+            End Try
+        Next
+    End Sub
+
+    Public Property SelOrAll() As frmSelectedOrAll
+        Get
+            ' A closed form is disposed, so a new one is made to let callers show it again.
+            If m_SelOrAll Is Nothing OrElse m_SelOrAll.IsDisposed Then
+                m_SelOrAll = New frmSelectedOrAll
+            End If
+            Return m_SelOrAll
+        End Get
+        Set(ByVal Value As frmSelectedOrAll)
+            m_SelOrAll = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Logs each selected call as archived and hands them to the archive module, the way Add to
+    ''' cartable hands them to the cartable module.
+    ''' </summary>
+    Private Sub btnArchive_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnArchive.Click
+        Try
+            If Me.btnArchive.Enabled = False Then
+                Exit Sub
+            End If
+
+            Dim strSQL As String = ""
+            For i As Integer = 0 To dgv.SelectedRows.Count - 1
+                Dim sRecID As String = dgv.SelectedRows(i).DataBoundItem("CallId").ToString
+                If AddDBLog(sRecID, clsPlayedLog.CallInfoActionType.Archive, False) = False Then
+                    Continue For
+                End If
+                If strSQL.Length <> 0 Then
+                    strSQL += " Or "
+                End If
+                strSQL += " CallId = '" + sRecID.Replace("'", "''") + "' "
+            Next
+
+            If strSQL.Length > 0 Then
+                Dim sResult As String = New Norvivex4SClientArchive.clsSClientArchive().Main(clsSQLConnection.sConnectionString, m_uc.m_UserInfo.iId, "", strSQL)
+                If sResult.Length > 0 Then
+                    RefreshData()
+                End If
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnArchive_Click")
+        End Try
+    End Sub
+
     ''' <summary>
     ''' Replaces the last three characters with "tif", so "x.wav" becomes "x.tif". A string shorter
     ''' than three characters throws.
@@ -550,7 +643,7 @@ Partial Public Class ucRecordUsagesList
 
             sFilePath = GetTiffPath(sFilePath)
 
-            dgv.SelectedRows(0).DataBoundItem(13) = 1
+            dgv.SelectedRows(0).DataBoundItem(16) = 1
             dgv.SelectedRows(0).Cells(16).Value = 1
             Diagnostics.Process.Start(Path.GetDirectoryName(sFilePath))
 
@@ -583,7 +676,7 @@ Partial Public Class ucRecordUsagesList
                 Exit Sub
             End If
 
-            dgv.SelectedRows(0).DataBoundItem(13) = 1
+            dgv.SelectedRows(0).DataBoundItem(16) = 1
             dgv.SelectedRows(0).Cells(16).Value = 1
 
             ' The audio editor is launched from the utility folder below the program folder.

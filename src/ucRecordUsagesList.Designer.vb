@@ -48,6 +48,7 @@ Partial Class ucRecordUsagesList
         Me.GREGORIANSAVEDATEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.PERSIANSAVEDATEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.SAVETIMEDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.PATHDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DAYOFWEEKDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.COMMENTDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.MDCDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -222,7 +223,7 @@ Partial Class ucRecordUsagesList
         Me.dgv.CellBorderStyle = System.Windows.Forms.DataGridViewCellBorderStyle.SingleHorizontal
         Me.dgv.ColumnHeadersBorderStyle = System.Windows.Forms.DataGridViewHeaderBorderStyle.None
         Me.dgv.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.dgv.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CallIdDataGridViewTextBoxColumn, Me.IIDDataGridViewTextBoxColumn, Me.ICPIDDataGridViewTextBoxColumn, Me.CHSYSTEMUSERNAMEDataGridViewTextBoxColumn, Me.CHUSERNAMEDataGridViewTextBoxColumn, Me.IUSERIDDataGridViewTextBoxColumn, Me.CHIPDataGridViewTextBoxColumn, Me.CHDATEPDataGridViewTextBoxColumn, Me.CHDATEGDataGridViewTextBoxColumn, Me.CHTIMEDataGridViewTextBoxColumn, Me.BPROFPLAYDataGridViewCheckBoxColumn, Me.IPROJECTCDDataGridViewTextBoxColumn, Me.ITYPEDataGridViewTextBoxColumn, Me.CHCOMMETDataGridViewTextBoxColumn, Me.CHCOMMENTDataGridViewTextBoxColumn, Me.LOCKDataGridViewTextBoxColumn, Me.PLAYEDDataGridViewTextBoxColumn, Me.PHONEBOOKNAMEDataGridViewTextBoxColumn, Me.SERVERNAMEDataGridViewTextBoxColumn, Me.CARDIDDataGridViewTextBoxColumn, Me.CHANNELIDDataGridViewTextBoxColumn, Me.CHANNELNAMEDataGridViewTextBoxColumn, Me.CIDDataGridViewTextBoxColumn, Me.CIDTYPEDataGridViewTextBoxColumn, Me.CALLTYPEDataGridViewTextBoxColumn, Me.HWCALLDataGridViewTextBoxColumn, Me.DURATIONDataGridViewTextBoxColumn, Me.SUBSCRIBERSDataGridViewTextBoxColumn, Me.RINGCOUNTDataGridViewTextBoxColumn, Me.STARTSAVEMODEDataGridViewTextBoxColumn, Me.ENDSAVEMODEDataGridViewTextBoxColumn, Me.SWCALLDataGridViewTextBoxColumn, Me.SWCIDDataGridViewTextBoxColumn, Me.GREGORIANSAVEDATEDataGridViewTextBoxColumn, Me.PERSIANSAVEDATEDataGridViewTextBoxColumn, Me.SAVETIMEDataGridViewTextBoxColumn, Me.DAYOFWEEKDataGridViewTextBoxColumn, Me.COMMENTDataGridViewTextBoxColumn, Me.MDCDataGridViewTextBoxColumn, Me.PRICALLERIDDataGridViewTextBoxColumn, Me.PRISUBSCRIBERDataGridViewTextBoxColumn, Me.CARTABLIDDataGridViewTextBoxColumn, Me.FAXIDDataGridViewTextBoxColumn, Me.PALSNUMBERDataGridViewTextBoxColumn, Me.PHONEBOOKIDDataGridViewTextBoxColumn, Me.SECURITYCARTABLIDDataGridViewTextBoxColumn, Me.Row, Me.colActionType, Me.colAction, Me.CartableName})
+        Me.dgv.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CallIdDataGridViewTextBoxColumn, Me.IIDDataGridViewTextBoxColumn, Me.ICPIDDataGridViewTextBoxColumn, Me.CHSYSTEMUSERNAMEDataGridViewTextBoxColumn, Me.CHUSERNAMEDataGridViewTextBoxColumn, Me.IUSERIDDataGridViewTextBoxColumn, Me.CHIPDataGridViewTextBoxColumn, Me.CHDATEPDataGridViewTextBoxColumn, Me.CHDATEGDataGridViewTextBoxColumn, Me.CHTIMEDataGridViewTextBoxColumn, Me.BPROFPLAYDataGridViewCheckBoxColumn, Me.IPROJECTCDDataGridViewTextBoxColumn, Me.ITYPEDataGridViewTextBoxColumn, Me.CHCOMMETDataGridViewTextBoxColumn, Me.CHCOMMENTDataGridViewTextBoxColumn, Me.LOCKDataGridViewTextBoxColumn, Me.PLAYEDDataGridViewTextBoxColumn, Me.PHONEBOOKNAMEDataGridViewTextBoxColumn, Me.SERVERNAMEDataGridViewTextBoxColumn, Me.CARDIDDataGridViewTextBoxColumn, Me.CHANNELIDDataGridViewTextBoxColumn, Me.CHANNELNAMEDataGridViewTextBoxColumn, Me.CIDDataGridViewTextBoxColumn, Me.CIDTYPEDataGridViewTextBoxColumn, Me.CALLTYPEDataGridViewTextBoxColumn, Me.HWCALLDataGridViewTextBoxColumn, Me.DURATIONDataGridViewTextBoxColumn, Me.SUBSCRIBERSDataGridViewTextBoxColumn, Me.RINGCOUNTDataGridViewTextBoxColumn, Me.STARTSAVEMODEDataGridViewTextBoxColumn, Me.ENDSAVEMODEDataGridViewTextBoxColumn, Me.SWCALLDataGridViewTextBoxColumn, Me.SWCIDDataGridViewTextBoxColumn, Me.GREGORIANSAVEDATEDataGridViewTextBoxColumn, Me.PERSIANSAVEDATEDataGridViewTextBoxColumn, Me.SAVETIMEDataGridViewTextBoxColumn, Me.PATHDataGridViewTextBoxColumn, Me.DAYOFWEEKDataGridViewTextBoxColumn, Me.COMMENTDataGridViewTextBoxColumn, Me.MDCDataGridViewTextBoxColumn, Me.PRISUBSCRIBERDataGridViewTextBoxColumn, Me.CARTABLIDDataGridViewTextBoxColumn, Me.FAXIDDataGridViewTextBoxColumn, Me.PALSNUMBERDataGridViewTextBoxColumn, Me.PHONEBOOKIDDataGridViewTextBoxColumn, Me.SECURITYCARTABLIDDataGridViewTextBoxColumn, Me.PRICALLERIDDataGridViewTextBoxColumn, Me.Row, Me.colActionType, Me.colAction, Me.CartableName})
         Me.dgv.ContextMenuStrip = Me.cmsMain
         Me.dgv.DataSource = Me.BindingSource1
         Me.dgv.Dock = System.Windows.Forms.DockStyle.Fill
@@ -485,6 +486,13 @@ Partial Class ucRecordUsagesList
         Me.SAVETIMEDataGridViewTextBoxColumn.HeaderText = "SAVETIME"
         Me.SAVETIMEDataGridViewTextBoxColumn.Name = "SAVETIMEDataGridViewTextBoxColumn"
         Me.SAVETIMEDataGridViewTextBoxColumn.ReadOnly = True
+        '
+        'PATHDataGridViewTextBoxColumn
+        '
+        Me.PATHDataGridViewTextBoxColumn.DataPropertyName = "path"
+        Me.PATHDataGridViewTextBoxColumn.HeaderText = "path"
+        Me.PATHDataGridViewTextBoxColumn.Name = "PATHDataGridViewTextBoxColumn"
+        Me.PATHDataGridViewTextBoxColumn.ReadOnly = True
         '
         'DAYOFWEEKDataGridViewTextBoxColumn
         '

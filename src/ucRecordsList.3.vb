@@ -47,6 +47,48 @@ Partial Public Class ucRecordsList
     End Function
 
     ''' <summary>
+    ''' The call-info table joined to its path, channel and server under the aliases that
+    ''' sColumnNames uses, deleted calls left out.
+    ''' </summary>
+    Private Const sCallFrom As String = " FROM [OfflineCallInfo] i inner join OfflinePath l on i.[LocationID] = l.[CallId] inner join OfflineChannel c on i.ChannelId = c.ChannelId inner join OfflineRecordServers rs on i.[RecordServerID] = rs.[ServerId] Where IsDeleted = 0 "
+
+    Private Function CallWhere(ByVal sQuery As String) As String
+        If sQuery.Length > 0 Then Return sCallFrom & " And (" & sQuery & ")"
+        Return sCallFrom
+    End Function
+
+    ''' <summary>
+    ''' One page of calls in OfflineCallInfo's column order: m_iCount calls after the first m_iStart
+    ''' in m_sOrder's order, narrowed by sQuery when it is given.
+    ''' </summary>
+    Private Function SelectQuery(Optional ByVal sQuery As String = "") As String
+        Dim sSelect As String = "SELECT TOP " & m_iCount.ToString & " i.[CallId], i.[PlayLock] as lock, i.[Played] as played, i.[PhoneBookName] as PhoneBookName, rs.[ServerName] as ServerName, l.[CardNum] as CardId, l.[ChannelNum] as ChannelId, c.[name] as ChannelName, [CallerID] as cid, [CallerIDType] as CIDType, [CallType] as CallType, [CallNumbers] as HWCall, [Duration] as Duration, [CallCenterSubscriber] as Subscribers, [RingCount] as RingCount, [StartSaveMode], [EndSaveMode], [OfflineTone] as SWCall, [OfflineCid] as SWCid, " & _
+            "[StartSaveDataGregorian] as GregorianSaveDate, [StartSaveDatePersian] as PersianSaveDate, [StartSaveTime] as SaveTime, " & sColumnNames(22) & " AS path, Cast([WeekDay] as nvarchar(10)) as DayOfweek, [Comment], [Mdc] as Mdc, [PRICallerId], [PRISubscriber], i.[CartablID], i.[FaxID] as FaxID, i.[PalsNumber], [PhoneBookID], i.[SecurityCartablId] as SecurityCartablId" & CallWhere(sQuery)
+        If m_iStart > 0 Then
+            sSelect &= " And i.CallId NOT IN (SELECT TOP " & m_iStart.ToString & " i.CallId" & CallWhere(sQuery) & m_sOrder & ")"
+        End If
+        Return sSelect
+    End Function
+
+    ''' <summary>
+    ''' The summed duration, in seconds, of the calls.
+    ''' </summary>
+    Private Function SumQuery(Optional ByVal sQuery As String = "") As String
+        Return "SELECT SUM([Duration])" & CallWhere(sQuery)
+    End Function
+
+    Private Function CountQuery(Optional ByVal sQuery As String = "") As String
+        Return "SELECT COUNT(*)" & CallWhere(sQuery)
+    End Function
+
+    ''' <summary>
+    ''' The signed-in user's cartables (ID, CartableName, CartableColor).
+    ''' </summary>
+    Private Function CartableQuery() As String
+        Return "SELECT ID, CartableName, CartableColor FROM Cartables WHERE ID IN (SELECT CartableId FROM UserCartables WHERE iUserId = " & m_uc.m_UserInfo.iId.ToString & ")"
+    End Function
+
+    ''' <summary>
     ''' Sets the button and menu labels from bIsFarsi: Farsi text when it is True, English text
     ''' otherwise. Every label set in one branch is also set in the other, so switching language
     ''' leaves no label in the old one.

@@ -37,7 +37,7 @@ Partial Public Class ucRecordsList
     ''' </summary>
     Friend WithEvents bw As System.ComponentModel.BackgroundWorker
     Friend WithEvents BindingSource1 As System.Windows.Forms.BindingSource
-    Friend WithEvents NorvivexCoDataSet As NorvivexCoDataBaseManagement.NorvivexCoDataSet
+    Friend WithEvents NorvivexCoDataSet As MitaVo.NorvivexCoDataSet
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel

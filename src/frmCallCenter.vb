@@ -1,0 +1,3 @@
+Public Class frmCallCenter
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmResetOrSearch
+    Inherits System.Windows.Forms.Form
+End Class
