@@ -55,7 +55,7 @@ Partial Public Class frmSearch
 
         End Try
     End Sub
-    Private Sub tvFCard_AfterLabelEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs)
+    Private Sub tvFCard_AfterLabelEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles tvFCard.AfterLabelEdit
         Try
             ' Only channel nodes, which are the third tree level under server and card, can be
             ' renamed. A server or card label edit is always cancelled.
@@ -64,7 +64,7 @@ Partial Public Class frmSearch
                 If e.Label Is Nothing Then Exit Sub
                 Dim ID As Integer = 0
                 ' The channel node's Tag holds chid. If the Tag is not an integer or the rename
-                ' fails, cancelling puts the old label back.
+                ' fails or throws, cancelling puts the old label back.
                 If Integer.TryParse(e.Node.Tag, ID) = False OrElse clsChannel.Rename(ID, e.Label) = False Then
                     e.CancelEdit = True
                 End If
@@ -72,10 +72,20 @@ Partial Public Class frmSearch
                 e.CancelEdit = True
             End If
         Catch ex As Exception
+            e.CancelEdit = True
+            AddTextLog(ex.Message, "tvFCard_AfterLabelEdit")
         End Try
     End Sub
 
-    Private Sub cmsF_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    ''' <summary>
+    ''' A right click selects its node, as a left click does, so that cmsF and its items work on
+    ''' the node under the mouse.
+    ''' </summary>
+    Private Sub tvFCard_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles tvFCard.NodeMouseClick
+        If e.Button = MouseButtons.Right Then Me.tvFCard.SelectedNode = e.Node
+    End Sub
+
+    Private Sub cmsF_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsF.Opening
         ' Channel nodes get only Rename, card nodes only the activity items, and server nodes or
         ' no selection get none of them.
         If Me.tvFCard.SelectedNode IsNot Nothing AndAlso Me.tvFCard.SelectedNode.Parent IsNot Nothing AndAlso Me.tvFCard.SelectedNode.Parent.Parent IsNot Nothing Then
@@ -106,7 +116,7 @@ Partial Public Class frmSearch
         End If
     End Sub
 
-    Private Sub tmiRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tmiRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmiRename.Click
         Try
             If Me.tvFCard.SelectedNode IsNot Nothing Then
                 Me.tvFCard.SelectedNode.BeginEdit()
@@ -116,7 +126,7 @@ Partial Public Class frmSearch
 
     End Sub
 
-    Private Sub chkFAllUsers_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkFAllUsers_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFAllUsers.Click
         Try
             If chkFAllUsers.Checked = False Then Exit Sub
 
@@ -129,7 +139,7 @@ Partial Public Class frmSearch
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub chkAllCartables_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkAllCartables_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFAllCartables.Click
         Try
             ' Runs whatever the box state is, checking every cartable.
             Dim ni As Integer = Me.lvFCartables.Items.Count - 1
@@ -140,15 +150,16 @@ Partial Public Class frmSearch
         End Try
     End Sub
 
-    Private Sub chkNoCartables_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkNoCartables_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFNoCartable.Click
         If Me.chkFNoCartable.Checked Then
             Me.lvFCartables.Enabled = False
             Me.chkFAllCartables.Enabled = False
             Me.chkFOnlyCartable.Enabled = False
-            ' Re-applies the only-cartable rule, which may re-enable the list, so the next line
-            ' disables it again.
+            ' Re-applies the only-cartable rule, which may re-enable the list and its all box, so
+            ' the next lines disable them again.
             chkOnlyCartable_CheckedChanged(Me, Nothing)
             Me.lvFCartables.Enabled = False
+            Me.chkFAllCartables.Enabled = False
         Else
             Me.lvFCartables.Enabled = True
             Me.chkFAllCartables.Enabled = True
@@ -160,7 +171,7 @@ Partial Public Class frmSearch
 
     End Sub
 
-    Private Sub chkOnlyCartable_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkOnlyCartable_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFOnlyCartable.CheckedChanged
         If Me.chkFOnlyCartable.Checked = True Then
             Me.lvFCartables.Enabled = True
             Me.chkFAllCartables.Enabled = True
@@ -169,7 +180,7 @@ Partial Public Class frmSearch
             Me.chkFAllCartables.Enabled = False
         End If
     End Sub
-    Private Sub lvFCartables_ItemChecked(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckedEventArgs)
+    Private Sub lvFCartables_ItemChecked(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemCheckedEventArgs) Handles lvFCartables.ItemChecked
         Try
             Dim bAny As Boolean = False
             ' With an empty list bAll stays True, so the all-cartables box ends up checked.
@@ -290,18 +301,20 @@ Partial Public Class frmSearch
     End Function
 
     ''' <summary>
-    ''' Runs off the UI thread, so it only fills tb. The tree is built in RunWorkerCompleted. If
-    ''' AllChannels throws, tb keeps its previous value.
+    ''' Runs off the UI thread, so it only fills tb, with the inactive cards too while they are
+    ''' shown. The tree is built in RunWorkerCompleted. If AllChannels throws, tb keeps its
+    ''' previous value.
     ''' </summary>
-    Private Sub bwRefreshCards_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub bwRefreshCards_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwRefreshCards.DoWork
         Try
             Dim obj As New clsUsers
-            tb = obj.AllChannels(False)
+            tb = obj.AllChannels(bShowInActiveCard)
         Catch ex As Exception
+            AddTextLog(ex.Message, "bwRefreshCards_DoWork")
         End Try
     End Sub
 
-    Private Sub bwRefreshCards_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub bwRefreshCards_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwRefreshCards.RunWorkerCompleted
         Try
             RefreshCards_1()
         Catch ex As Exception
@@ -309,40 +322,47 @@ Partial Public Class frmSearch
     End Sub
 
     ''' <summary>
-    ''' Both branches only reload the cards. The menu check state does not change what is loaded.
+    ''' Turns the showing of inactive cards on or off, as the menu's check mark shows, and reloads
+    ''' the cards.
     ''' </summary>
-    Private Sub ShowInActiveCardsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ShowInActiveCardsToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowInActiveCardsToolStripMenuItem.Click
         If ShowInActiveCardsToolStripMenuItem.Checked = False Then
+            bShowInActiveCard = True
             If bwRefreshCards.IsBusy = False Then
                 bwRefreshCards.RunWorkerAsync()
             End If
         Else
-
+            bShowInActiveCard = False
             If bwRefreshCards.IsBusy = False Then
                 bwRefreshCards.RunWorkerAsync()
             End If
         End If
     End Sub
 
-    Private Sub SetInActiveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SetInActiveToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetInActiveToolStripMenuItem.Click
         Dim ah As New clsArchiveServerHelper
         Try
             ' The menu shows this item only on card nodes, so the parent is the server node. With
-            ' no selection the exception is swallowed.
+            ' no selection the exception is only logged.
             Dim ServerName As String = Me.tvFCard.SelectedNode.Parent.Text
             Dim cardNum As String = Me.tvFCard.SelectedNode.Text.ToUpper.Replace("CARD", "").Replace(" ", "")
             ah.SetCardActivity(ServerName, cardNum, False)
+            ' Reloaded, so that the card leaves the tree unless inactive cards are shown.
+            If bwRefreshCards.IsBusy = False Then bwRefreshCards.RunWorkerAsync()
         Catch ex As Exception
+            AddTextLog(ex.Message, "SetInActiveToolStripMenuItem_Click")
         End Try
     End Sub
 
-    Private Sub SetActiveCardToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub SetActiveCardToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SetActiveCardToolStripMenuItem.Click
         Dim ah As New clsArchiveServerHelper
         Try
             Dim ServerName As String = Me.tvFCard.SelectedNode.Parent.Text
             Dim cardNum As String = Me.tvFCard.SelectedNode.Text.ToUpper.Replace("CARD", "").Replace(" ", "")
             ah.SetCardActivity(ServerName, cardNum, True)
+            If bwRefreshCards.IsBusy = False Then bwRefreshCards.RunWorkerAsync()
         Catch ex As Exception
+            AddTextLog(ex.Message, "SetActiveCardToolStripMenuItem_Click")
         End Try
     End Sub
 
@@ -350,7 +370,7 @@ Partial Public Class frmSearch
     ''' The result order is users, system names, cartables, which RunWorkerCompleted reads by index.
     ''' On failure Result stays Nothing and the lists are left untouched.
     ''' </summary>
-    Private Sub bwListView_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub bwListView_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwListView.DoWork
         Try
             Dim obj As New clsUsers
             obj.AllAccessibleUsers(ucRecordUsagesList.m_uc.m_UserInfo.iId)
@@ -363,7 +383,7 @@ Partial Public Class frmSearch
         End Try
     End Sub
 
-    Private Sub bwListView_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub bwListView_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwListView.RunWorkerCompleted
         Try
             If e.Result IsNot Nothing Then
 
@@ -384,6 +404,8 @@ Partial Public Class frmSearch
                     For l = 0 To allUsers.Count - 1
                         Me.lvFUsers.Items.Add(allUsers.Item(l).chName, 3)
                         Me.lvFUsers.Items.Item(Me.lvFUsers.Items.Count - 1).Checked = True
+                        ' The user's id, for the search's condition on p.iUserId.
+                        Me.lvFUsers.Items.Item(Me.lvFUsers.Items.Count - 1).Tag = allUsers.Item(l).iId
                     Next
 
                     For s As Integer = 0 To sysparts.Length - 1
@@ -421,7 +443,7 @@ Partial Public Class frmSearch
         End Try
     End Sub
 
-    Private Sub chkAllActionType_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkAllActionType_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAllActionType.Click
         Try
 
             ' Copies the all-actions state onto all ten action boxes.
@@ -440,10 +462,12 @@ Partial Public Class frmSearch
         End Try
     End Sub
 
-    Private Sub chkAWPlay_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub chkAWPlay_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkAWPlay.Click, chkASendTo.Click, chkACartable.Click, chkAArchive.Click, chkAFax.Click, chkAFindTarget.Click, chkALock.Click, chkAUnLock.Click, chkADelete.Click, chkAGPlay.Click
         Try
 
-            Me.chkAllActionType.Checked = chkAArchive.Checked And chkACartable.Checked = chkAllActionType.Checked And chkADelete.Checked And chkAFax.Checked And chkAFindTarget.Checked
+            ' All is ticked exactly when each of the ten action boxes is.
+            Me.chkAllActionType.Checked = chkAArchive.Checked And chkACartable.Checked And chkADelete.Checked And chkAFax.Checked And chkAFindTarget.Checked And _
+                chkAGPlay.Checked And chkASendTo.Checked And chkAUnLock.Checked And chkAWPlay.Checked And chkALock.Checked
         Catch ex As Exception
 
         End Try
