@@ -16,11 +16,136 @@ Partial Public Class frmSearch
         FNewSearch()
     End Sub
 
+    ''' <summary>
+    ''' The first and last save and usage dates of the form's first state: the Gregorian pickers'
+    ''' Designer values, which the Persian pickers take too.
+    ''' </summary>
+    Private Shared ReadOnly dtFirst As Date = New Date(1995, 1, 1)
+    Private Shared ReadOnly dtLast As Date = New Date(9998, 12, 31)
+    Private Shared ReadOnly tsLastTime As TimeSpan = New TimeSpan(23, 59, 59)
+
+    ''' <summary>
+    ''' Puts the form back to its first state, in which it adds no condition: all calls (every
+    ''' date, time, length, channel, type and mode), all users, computers and actions, all
+    ''' cartables, and no text.
+    ''' </summary>
     Private Sub FNewSearch()
+        Try
+            Me.rbFF.Checked = True
+            Me.dFFDFrom.SelectedDateTime = dtFirst
+            Me.dFFDTo.SelectedDateTime = dtLast
+            Me.dFGDFrom.Value = dtFirst
+            Me.dFGDTo.Value = dtLast
+            Me.dFTFrom.Value = Me.dFTFrom.Value.Date
+            Me.dFTTo.Value = Me.dFTTo.Value.Date.Add(tsLastTime)
+            Me.nudFDurationFrom.Value = Me.nudFDurationFrom.Minimum
+            Me.nudFDurationTo.Value = Me.nudFDurationTo.Maximum
+            Me.nudFRingFrom.Value = Me.nudFRingFrom.Minimum
+            Me.nudFRingTo.Value = Me.nudFRingTo.Maximum
+            Me.rbFBothCid.Checked = True
+
+            FCheckNodes(Me.tvFCard.Nodes)
+
+            Me.chkFAll.Checked = True
+            Me.chkFMissed.Checked = True
+            Me.chkFInComming.Checked = True
+            Me.chkFOutComming.Checked = True
+            Me.rbFTelContains.Checked = True
+            Me.txtFPhoneNumber.Text = ""
+            Me.txtFSubs.Text = ""
+            Me.txtFRef.Text = ""
+            Me.rbFContain.Checked = True
+            Me.txtFComment.Text = ""
+            Me.cmbFStartSaveMode.SelectedIndex = Me.cmbFStartSaveMode.Items.Count - 1
+            Me.cmbFEndSaveMode.SelectedIndex = Me.cmbFEndSaveMode.Items.Count - 1
+
+            Me.chkFOnlyFax.Checked = False
+            Me.nudFPageFrom.Value = Me.nudFPageFrom.Minimum
+            Me.nudFPageTo.Value = Me.nudFPageTo.Maximum
+            Me.cmbFProtocol.SelectedIndex = 0
+
+            Me.chkFOnlyCartable.Checked = False
+            Me.chkFNoCartable.Checked = False
+            Me.chkFLocks.Checked = False
+            Me.chkFMarked.Checked = False
+            For Each lvi As ListViewItem In Me.lvFCartables.Items
+                lvi.Checked = True
+            Next
+            Me.chkFAllCartables.Checked = True
+            chkNoCartables_Click(Me, Nothing)
+
+            Me.rbFCP.Checked = True
+            For Each cmb As ComboBox In New ComboBox() {Me.cmbFchPFName, Me.cmbFPchName, Me.cmbFCchName, Me.cmbFCreator, Me.cmbFQ, Me.cmbFSys}
+                cmb.SelectedIndex = -1
+                cmb.Text = ""
+            Next
+
+            Me.chkFAllUsers.Checked = True
+            chkFAllUsers_Click(Me, Nothing)
+            Me.chkAllActionType.Checked = True
+            chkAllActionType_Click(Me, Nothing)
+            Me.FromUsageDate.SelectedDateTime = dtFirst
+            Me.ToUsageDate.SelectedDateTime = dtLast
+            Me.nudFromUsageTime.Value = Me.nudFromUsageTime.Value.Date
+            Me.nudToUsageTime.Value = Me.nudToUsageTime.Value.Date.Add(tsLastTime)
+            Me.nudUsageُSumFrom.Value = Me.nudUsageُSumFrom.Minimum
+            Me.nudUsageSumTo.Value = Me.nudUsageSumTo.Maximum
+        Catch ex As Exception
+            AddTextLog(ex.Message, "FNewSearch")
+        End Try
     End Sub
 
-    Private Sub FCheckTab()
+    ''' <summary>Ticks the nodes and every node under them.</summary>
+    Private Sub FCheckNodes(ByVal nodes As TreeNodeCollection)
+        For Each n As TreeNode In nodes
+            n.Checked = True
+            FCheckNodes(n.Nodes)
+        Next
     End Sub
+
+    ''' <summary>
+    ''' Enables the parts of the form that the user's rights allow, as bwListView_RunWorkerCompleted
+    ''' fills the lists: users and computers with records-list access, cartables with cartable
+    ''' access, faxes with fax access and contacts with phone book access.
+    ''' </summary>
+    Private Sub FCheckTab()
+        Try
+            Dim info As clsUserInfo = ucRecordUsagesList.m_uc.m_UserInfo
+            Me.lvFUsers.Enabled = info.bAccessToPRecordsList
+            Me.chkFAllUsers.Enabled = info.bAccessToPRecordsList
+            Me.cmbFSys.Enabled = info.bAccessToPRecordsList
+            Me.gbCartabls.Enabled = info.bAccessToCartables
+            Me.gbFax.Enabled = info.bAccessToRFax
+            Me.gbContacts.Enabled = info.bAccessToWPhoneBook
+        Catch ex As Exception
+            AddTextLog(ex.Message, "FCheckTab")
+        End Try
+    End Sub
+
+    ''' <summary>The Persian date panel is used while its button is chosen, the Gregorian one otherwise.</summary>
+    Private Sub rbFF_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbFF.CheckedChanged, rbFG.CheckedChanged
+        Me.pnlFF.Enabled = Me.rbFF.Checked
+        Me.pnlFG.Enabled = Me.rbFG.Checked
+    End Sub
+
+    Private Sub chkFOnlyFax_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFOnlyFax.CheckedChanged
+        Me.pnlFFax.Enabled = Me.chkFOnlyFax.Checked
+    End Sub
+
+    ''' <summary>
+    ''' The start time and usage time labels are lit while their range narrows the search, and
+    ''' grey, as the Designer starts them, while it spans the whole day.
+    ''' </summary>
+    Private Sub dFT_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dFTFrom.ValueChanged, dFTTo.ValueChanged, nudFromUsageTime.ValueChanged, nudToUsageTime.ValueChanged
+        Me.Label15.Enabled = FNarrowsDay(Me.dFTFrom, Me.dFTTo)
+        Me.Label16.Enabled = Me.Label15.Enabled
+        Me.Label26.Enabled = FNarrowsDay(Me.nudFromUsageTime, Me.nudToUsageTime)
+    End Sub
+
+    ''' <summary>False for a range from 00:00:00 to 23:59:59; only the time of day counts.</summary>
+    Private Shared Function FNarrowsDay(ByVal dFrom As DateTimePicker, ByVal dTo As DateTimePicker) As Boolean
+        Return dFrom.Value.TimeOfDay > TimeSpan.Zero OrElse dTo.Value.TimeOfDay < tsLastTime
+    End Function
 
     Private Sub frmSearch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Cards load only when the tree is empty.
@@ -471,5 +596,9 @@ Partial Public Class frmSearch
         Catch ex As Exception
 
         End Try
+    End Sub
+
+    Private Sub btnFNewSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFNewSearch.Click
+        FNewSearch()
     End Sub
 End Class
