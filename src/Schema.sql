@@ -31,4 +31,7 @@ CREATE TABLE Users (
 CREATE TABLE Cartables (ID int PRIMARY KEY, CartableName nvarchar(100), CartableColor nvarchar(20));
 CREATE TABLE UserCartables (iUserId int, CartableId int, bDelete bit, bPlay bit, bEdit bit, PRIMARY KEY (iUserId, CartableId));
 
-CREATE TABLE PhoneBook (ID int IDENTITY(1,1) PRIMARY KEY, chName nvarchar(100), chNumber nvarchar(50));
+-- PhoneBook: a company (bCompany 1; chName its name) or a person (chName the family name, chFName the
+-- first name); chCompanyName the company (a company's own name), and the users who made and own it.
+CREATE TABLE PhoneBook (ID int IDENTITY(1,1) PRIMARY KEY, chName nvarchar(100), chNumber nvarchar(50),
+    bCompany bit, chFName nvarchar(100), chCompanyName nvarchar(100), iCreatorId int, iOwnerId int);

@@ -601,4 +601,67 @@ Partial Public Class frmSearch
     Private Sub btnFNewSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFNewSearch.Click
         FNewSearch()
     End Sub
+
+    Private Sub btnFRefresh_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFRefresh.Click
+        Try
+            If bwRefreshContact.IsBusy = False Then
+                bwRefreshContact.RunWorkerAsync()
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnFRefresh_Click")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Reads from the phone book the first names, family names and company names, and the users
+    ''' (Id, NickName) that may have created or own a contact, in that order; on failure Result
+    ''' stays Nothing and the lists are left as they are.
+    ''' </summary>
+    Private Sub bwRefreshContact_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwRefreshContact.DoWork
+        Try
+            Dim ds As New DataSet
+            Dim sQueries() As String = {"SELECT DISTINCT chFName FROM PhoneBook WHERE chFName IS NOT NULL ORDER BY chFName", _
+                "SELECT DISTINCT chName FROM PhoneBook WHERE (bCompany IS NULL Or bCompany = 0) And chName IS NOT NULL ORDER BY chName", _
+                "SELECT DISTINCT chCompanyName FROM PhoneBook WHERE chCompanyName IS NOT NULL ORDER BY chCompanyName", _
+                "SELECT iId AS Id, chName AS NickName FROM Users ORDER BY chName", _
+                "SELECT iId AS Id, chName AS NickName FROM Users ORDER BY chName"}
+            Using conn As New SqlClient.SqlConnection(clsSQLConnection.sConnectionString)
+                For Each sQuery As String In sQueries
+                    Using da As New SqlClient.SqlDataAdapter(sQuery, conn)
+                        da.Fill(ds.Tables.Add())
+                    End Using
+                Next
+            End Using
+            e.Result = ds
+        Catch ex As Exception
+            AddTextLog(ex.Message, "bwRefreshContact_DoWork")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Fills the name lists and binds the creator and ownership lists to their users; the text in
+    ''' each box stays, so loading the lists chooses nothing.
+    ''' </summary>
+    Private Sub bwRefreshContact_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwRefreshContact.RunWorkerCompleted
+        Try
+            If e.Result Is Nothing Then Exit Sub
+            Dim ds As DataSet = e.Result
+            Dim combos() As ComboBox = {Me.cmbFchPFName, Me.cmbFPchName, Me.cmbFCchName, Me.cmbFCreator, Me.cmbFQ}
+            For t As Integer = 0 To combos.Length - 1
+                Dim sText As String = combos(t).Text
+                If t < 3 Then
+                    combos(t).Items.Clear()
+                    For Each r As DataRow In ds.Tables(t).Rows
+                        combos(t).Items.Add(r(0).ToString)
+                    Next
+                Else
+                    combos(t).DataSource = ds.Tables(t)
+                End If
+                combos(t).SelectedIndex = -1
+                combos(t).Text = sText
+            Next
+        Catch ex As Exception
+            AddTextLog(ex.Message, "bwRefreshContact_RunWorkerCompleted")
+        End Try
+    End Sub
 End Class

@@ -32,3 +32,9 @@ INSERT INTO PlayedLog (CallId, iCPId, chSystemUserName, chUserName, iUserId, chI
  ('c0000000-0000-0000-0000-000000000003', 0, N'DESK1', N'admin', 1, N'10.0.0.1', N'1405/09/23', N'2026/12/14', N'08:15:00', 0, 0, 5),
  ('c0000000-0000-0000-0000-000000000001', 0, N'DESK2', N'operator', 2, N'10.0.0.2', N'1405/09/23', N'2026/12/14', N'16:45:00', 0, 0, 2),
  ('c0000000-0000-0000-0000-000000000002', 0, N'DESK1', N'admin', 1, N'10.0.0.1', N'1405/09/24', N'2026/12/15', N'08:00:00', 0, 0, 3);
+-- The phone book: a company, one of its people and a private contact; a call links to the entry with its number.
+INSERT INTO PhoneBook (chName, chNumber, bCompany, chFName, chCompanyName, iCreatorId, iOwnerId) VALUES
+ (N'Pars Trading', N'02188001122', 1, NULL, N'Pars Trading', 1, 1),
+ (N'Ahmadi', N'09121234567', 0, N'Ali', N'Pars Trading', 1, 2),
+ (N'Karimi', N'02166554433', 0, N'Sara', NULL, 2, 2);
+UPDATE OfflineCallInfo SET PhoneBookID = (SELECT MIN(ID) FROM PhoneBook WHERE PhoneBook.chNumber = OfflineCallInfo.CallerID);
