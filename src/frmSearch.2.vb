@@ -23,6 +23,14 @@ Partial Public Class frmSearch
     Private Shared ReadOnly dtFirst As Date = New Date(1995, 1, 1)
     Private Shared ReadOnly dtLast As Date = New Date(9998, 12, 31)
     Private Shared ReadOnly tsLastTime As TimeSpan = New TimeSpan(23, 59, 59)
+    Private Shared ReadOnly pc As New Globalization.PersianCalendar
+
+    ''' <summary>
+    ''' The list's conditions that this form did not make (the host's), kept under every search
+    ''' when the user chose at the first search to search in them; Nothing until then.
+    ''' </summary>
+    Private m_sBaseCallInfo As String = Nothing
+    Private m_sBasePlayed As String = Nothing
 
     ''' <summary>
     ''' Puts the form back to its first state, in which it adds no condition: all calls (every
@@ -664,4 +672,263 @@ Partial Public Class frmSearch
             AddTextLog(ex.Message, "bwRefreshContact_RunWorkerCompleted")
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Turns the criteria into the usage list's conditions, call-info ones into m_sCallInfoQuery and
+    ''' usage ones into m_sPlayedQuery, and closes the form with OK, so that the list searches
+    ''' again. Those conditions are text that the list runs later, so values go in inline: texts
+    ''' quoted with their quotes doubled, numbers and dates as formatted literals. A criterion in
+    ''' its first state (see FNewSearch) adds nothing, and a From after its To finds nothing.
+    ''' </summary>
+    Private Sub btnFSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnFSearch.Click
+        Try
+            ' At the first search, conditions that the list already holds came from the host: the
+            ' user keeps them under every search of this form, or resets them.
+            If m_sBaseCallInfo Is Nothing Then
+                If ucRecordUsagesList.m_sCallInfoQuery.Length > 2 OrElse ucRecordUsagesList.m_sPlayedQuery.Length > 2 Then
+                    If m_resetOrsearch Is Nothing OrElse m_resetOrsearch.IsDisposed Then
+                        m_resetOrsearch = New frmResetOrSearch
+                    End If
+                    Select Case m_resetOrsearch.ShowDialog(Me)
+                        Case DialogResult.Yes
+                            m_sBaseCallInfo = ucRecordUsagesList.m_sCallInfoQuery
+                            m_sBasePlayed = ucRecordUsagesList.m_sPlayedQuery
+                        Case DialogResult.No
+                            m_sBaseCallInfo = ""
+                            m_sBasePlayed = ""
+                        Case Else
+                            Exit Sub
+                    End Select
+                Else
+                    m_sBaseCallInfo = ""
+                    m_sBasePlayed = ""
+                End If
+            End If
+
+            Dim sCallInfo As String = FCallInfoQuery()
+            Dim sPlayed As String = FPlayedQuery()
+            If m_sBaseCallInfo.Length > 2 Then sCallInfo = IIf(sCallInfo.Length > 0, "(" & m_sBaseCallInfo & ") And " & sCallInfo, m_sBaseCallInfo)
+            If m_sBasePlayed.Length > 2 Then sPlayed = IIf(sPlayed.Length > 0, "(" & m_sBasePlayed & ") And " & sPlayed, m_sBasePlayed)
+            ucRecordUsagesList.m_sCallInfoQuery = sCallInfo
+            ucRecordUsagesList.m_sPlayedQuery = sPlayed
+            Me.DialogResult = DialogResult.OK
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnFSearch_Click")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The call-info conditions on the aliases of the usage list's queries (i = OfflineCallInfo),
+    ''' each in parentheses, joined with And; empty when none narrows.
+    ''' </summary>
+    Private Function FCallInfoQuery() As String
+        Dim sQuery As String = ""
+
+        ' Save date, as the yyyyMMdd numbers the calls keep for either calendar.
+        If Me.rbFF.Checked Then
+            If Me.dFFDFrom.SelectedDateTime > dtFirst OrElse Me.dFFDTo.SelectedDateTime < dtLast Then
+                FAddCondition(sQuery, "i.StartSaveDatePersian BETWEEN " & FPersianDate(Me.dFFDFrom.SelectedDateTime).Replace("/", "") & " AND " & FPersianDate(Me.dFFDTo.SelectedDateTime).Replace("/", ""))
+            End If
+        ElseIf Me.dFGDFrom.Value.Date > dtFirst OrElse Me.dFGDTo.Value.Date < dtLast Then
+            FAddCondition(sQuery, "i.StartSaveDataGregorian BETWEEN " & Me.dFGDFrom.Value.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture) & " AND " & Me.dFGDTo.Value.ToString("yyyyMMdd", Globalization.CultureInfo.InvariantCulture))
+        End If
+        ' Start time of day, as the HHmmss number the calls keep.
+        If FNarrowsDay(Me.dFTFrom, Me.dFTTo) Then
+            FAddCondition(sQuery, "i.StartSaveTime BETWEEN " & CInt(Me.dFTFrom.Value.ToString("HHmmss", Globalization.CultureInfo.InvariantCulture)) & " AND " & CInt(Me.dFTTo.Value.ToString("HHmmss", Globalization.CultureInfo.InvariantCulture)))
+        End If
+        FAddRange(sQuery, "i.Duration", Me.nudFDurationFrom, Me.nudFDurationTo)
+        FAddRange(sQuery, "i.RingCount", Me.nudFRingFrom, Me.nudFRingTo)
+        If Me.rbFDTMF.Checked Then FAddCondition(sQuery, "i.CallerIDType = 1")
+        If Me.rbFFSK.Checked Then FAddCondition(sQuery, "i.CallerIDType = 2")
+
+        ' A channel is searched while it, its card and its server are ticked (chid in its Tag).
+        Dim sChannels As String = ""
+        Dim bAllChannels As Boolean = True
+        For Each nServer As TreeNode In Me.tvFCard.Nodes
+            For Each nCard As TreeNode In nServer.Nodes
+                For Each nChannel As TreeNode In nCard.Nodes
+                    If nServer.Checked AndAlso nCard.Checked AndAlso nChannel.Checked Then
+                        If sChannels.Length > 0 Then sChannels &= ", "
+                        sChannels &= CInt(nChannel.Tag).ToString
+                    Else
+                        bAllChannels = False
+                    End If
+                Next
+            Next
+        Next
+        If bAllChannels = False Then FAddIn(sQuery, "i.ChannelId", sChannels)
+
+        ' All calls, or only the ticked types (GetCallType: missed 16, incoming 17, outgoing 32).
+        If Me.chkFAll.Checked = False Then
+            Dim sTypes As String = ""
+            If Me.chkFMissed.Checked Then sTypes &= ", 16"
+            If Me.chkFInComming.Checked Then sTypes &= ", 17"
+            If Me.chkFOutComming.Checked Then sTypes &= ", 32"
+            FAddIn(sQuery, "i.CallType", sTypes.TrimStart(","c, " "c))
+        End If
+        ' The phone number, extension (subscriber) and reference code are matched as the phone
+        ' buttons choose.
+        FAddText(sQuery, "i.CallerID", Me.txtFPhoneNumber.Text)
+        FAddText(sQuery, "i.CallCenterSubscriber", Me.txtFSubs.Text)
+        FAddText(sQuery, "i.Mdc", Me.txtFRef.Text)
+
+        If Me.rbFBlank.Checked Then
+            FAddCondition(sQuery, "i.Comment IS NULL Or i.Comment = N''")
+        ElseIf Me.rbFNoBlank.Checked Then
+            FAddCondition(sQuery, "i.Comment IS NOT NULL And i.Comment <> N''")
+        ElseIf Me.txtFComment.Text.Trim.Length > 0 Then
+            FAddCondition(sQuery, "CHARINDEX(" & FQuote(Me.txtFComment.Text.Trim) & ", i.Comment) > 0")
+        End If
+        FAddSaveMode(sQuery, "i.StartSaveMode", Me.cmbFStartSaveMode)
+        FAddSaveMode(sQuery, "i.EndSaveMode", Me.cmbFEndSaveMode)
+
+        If Me.chkFOnlyFax.Checked Then
+            Dim sFax As String = "Pages BETWEEN " & CInt(Me.nudFPageFrom.Value) & " AND " & CInt(Me.nudFPageTo.Value)
+            If Me.cmbFProtocol.Text.Length > 0 AndAlso Me.cmbFProtocol.Text <> Me.cmbFProtocol.Items(0).ToString Then
+                sFax &= " And Protocol = " & FQuote(Me.cmbFProtocol.Text)
+            End If
+            FAddCondition(sQuery, "i.FaxID IN (SELECT FaxID FROM FaxInfo WHERE " & sFax & ")")
+        End If
+
+        ' Cartables are kept in SecurityCartablId as "|id|id|", matched whole as CheckQuery does.
+        If Me.chkFNoCartable.Checked Then
+            FAddCondition(sQuery, "i.SecurityCartablId IS NULL Or REPLACE(i.SecurityCartablId, N'|', N'') = N''")
+        ElseIf Me.chkFOnlyCartable.Checked Then
+            Dim sCartables As String = ""
+            For Each lvi As ListViewItem In Me.lvFCartables.Items
+                If lvi.Checked Then
+                    If sCartables.Length > 0 Then sCartables &= " Or "
+                    sCartables &= "CHARINDEX(N'|" & CInt(lvi.Tag) & "|', N'|' + i.SecurityCartablId + N'|') > 0"
+                End If
+            Next
+            FAddCondition(sQuery, IIf(sCartables.Length > 0, sCartables, "1 = 0"))
+        End If
+        If Me.chkFLocks.Checked Then FAddCondition(sQuery, "i.PlayLock <> 0")
+        ' Marked: the calls marked as played, the mark that the lists show as each row's image.
+        If Me.chkFMarked.Checked Then FAddCondition(sQuery, "i.Played <> 0")
+
+        ' Contacts: the phone book entry that a call is linked to.
+        Dim sContact As String = ""
+        If Me.rbFC.Checked Then FAddCondition(sContact, "bCompany = 1")
+        If Me.rbFP.Checked Then FAddCondition(sContact, "bCompany IS NULL Or bCompany = 0")
+        If Me.cmbFchPFName.Text.Trim.Length > 0 Then FAddCondition(sContact, "chFName = " & FQuote(Me.cmbFchPFName.Text.Trim))
+        If Me.cmbFPchName.Text.Trim.Length > 0 Then FAddCondition(sContact, "(bCompany IS NULL Or bCompany = 0) And chName = " & FQuote(Me.cmbFPchName.Text.Trim))
+        If Me.cmbFCchName.Text.Trim.Length > 0 Then FAddCondition(sContact, "chCompanyName = " & FQuote(Me.cmbFCchName.Text.Trim))
+        If Me.cmbFCreator.Text.Trim.Length > 0 Then FAddCondition(sContact, "iCreatorId IN (SELECT iId FROM Users WHERE chName = " & FQuote(Me.cmbFCreator.Text.Trim) & ")")
+        If Me.cmbFQ.Text.Trim.Length > 0 Then FAddCondition(sContact, "iOwnerId IN (SELECT iId FROM Users WHERE chName = " & FQuote(Me.cmbFQ.Text.Trim) & ")")
+        If sContact.Length > 0 Then FAddCondition(sQuery, "i.PhoneBookID IN (SELECT ID FROM PhoneBook WHERE " & sContact & ")")
+        Return sQuery
+    End Function
+
+    ''' <summary>
+    ''' The usage conditions on the usage row (p = PlayedLog), each in parentheses, joined with
+    ''' And; empty when none narrows.
+    ''' </summary>
+    Private Function FPlayedQuery() As String
+        Dim sQuery As String = ""
+
+        ' Users: only the ticked ones, unless all are (the list is empty without the right).
+        Dim sUsers As String = ""
+        Dim bAllUsers As Boolean = True
+        For Each lvi As ListViewItem In Me.lvFUsers.Items
+            If lvi.Checked Then
+                If sUsers.Length > 0 Then sUsers &= ", "
+                sUsers &= CInt(lvi.Tag).ToString
+            Else
+                bAllUsers = False
+            End If
+        Next
+        If bAllUsers = False Then FAddIn(sQuery, "p.iUserId", sUsers)
+        If Me.cmbFSys.Text.Trim.Length > 0 Then FAddCondition(sQuery, "p.chSystemUserName = " & FQuote(Me.cmbFSys.Text.Trim))
+
+        ' Action types (clsPlayedLog.CallInfoActionType): a play with the editor is GPlay, or a
+        ' Play that bProfPlay marks. Properties (6) has no box, so it is found only with all ten.
+        If Me.chkAllActionType.Checked = False Then
+            Dim sTypes As String = ""
+            Dim boxes() As CheckBox = {Me.chkASendTo, Me.chkACartable, Me.chkAArchive, Me.chkAFax, Me.chkAFindTarget, Me.chkALock, Me.chkAUnLock, Me.chkADelete}
+            Dim types() As clsPlayedLog.CallInfoActionType = {clsPlayedLog.CallInfoActionType.SendeTo, clsPlayedLog.CallInfoActionType.Cartable, clsPlayedLog.CallInfoActionType.Archive, clsPlayedLog.CallInfoActionType.ViewFax, _
+                clsPlayedLog.CallInfoActionType.Find, clsPlayedLog.CallInfoActionType.Locking, clsPlayedLog.CallInfoActionType.UnLock, clsPlayedLog.CallInfoActionType.Delete}
+            For i As Integer = 0 To boxes.Length - 1
+                If boxes(i).Checked Then sTypes &= ", " & CInt(types(i)).ToString
+            Next
+            Dim sActions As String = ""
+            If sTypes.Length > 0 Then sActions = "p.iType IN (" & sTypes.Substring(2) & ")"
+            If Me.chkAWPlay.Checked Then sActions &= IIf(sActions.Length > 0, " Or ", "") & "(p.iType = 0 And (p.bProfPlay IS NULL Or p.bProfPlay = 0))"
+            If Me.chkAGPlay.Checked Then sActions &= IIf(sActions.Length > 0, " Or ", "") & "p.iType = 10 Or (p.iType = 0 And p.bProfPlay = 1)"
+            FAddCondition(sQuery, IIf(sActions.Length > 0, sActions, "1 = 0"))
+        End If
+
+        ' Usage date and time, as the texts the usage row keeps ('yyyy/MM/dd' Persian, 'HH:mm:ss').
+        If Me.FromUsageDate.SelectedDateTime > dtFirst OrElse Me.ToUsageDate.SelectedDateTime < dtLast Then
+            FAddCondition(sQuery, "p.chDateP BETWEEN N'" & FPersianDate(Me.FromUsageDate.SelectedDateTime) & "' AND N'" & FPersianDate(Me.ToUsageDate.SelectedDateTime) & "'")
+        End If
+        If FNarrowsDay(Me.nudFromUsageTime, Me.nudToUsageTime) Then
+            FAddCondition(sQuery, "p.chTime BETWEEN N'" & Me.nudFromUsageTime.Value.ToString("HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "' AND N'" & Me.nudToUsageTime.Value.ToString("HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'")
+        End If
+        ' Summed usage time: the users whose usages add up, over the lengths of the calls they
+        ' used, to a total within the range.
+        If Me.nudUsageُSumFrom.Value > Me.nudUsageُSumFrom.Minimum OrElse Me.nudUsageSumTo.Value < Me.nudUsageSumTo.Maximum Then
+            FAddCondition(sQuery, "p.iUserId IN (SELECT pu.iUserId FROM PlayedLog pu INNER JOIN OfflineCallInfo iu ON pu.CallId = iu.CallId GROUP BY pu.iUserId HAVING SUM(iu.Duration) BETWEEN " & _
+                CInt(Me.nudUsageُSumFrom.Value) & " AND " & CInt(Me.nudUsageSumTo.Value) & ")")
+        End If
+        Return sQuery
+    End Function
+
+    ''' <summary>Adds a condition, in parentheses, with And after those before it.</summary>
+    Private Shared Sub FAddCondition(ByRef sQuery As String, ByVal sCondition As String)
+        If sQuery.Length > 0 Then sQuery &= " And "
+        sQuery &= "(" & sCondition & ")"
+    End Sub
+
+    ''' <summary>Column IN the comma-separated values; none finds nothing.</summary>
+    Private Shared Sub FAddIn(ByRef sQuery As String, ByVal sColumn As String, ByVal sValues As String)
+        FAddCondition(sQuery, IIf(sValues.Length > 0, sColumn & " IN (" & sValues & ")", "1 = 0"))
+    End Sub
+
+    ''' <summary>Column BETWEEN the two boxes, unless they hold their Minimum and Maximum.</summary>
+    Private Shared Sub FAddRange(ByRef sQuery As String, ByVal sColumn As String, ByVal nudFrom As NumericUpDown, ByVal nudTo As NumericUpDown)
+        If nudFrom.Value > nudFrom.Minimum OrElse nudTo.Value < nudTo.Maximum Then
+            FAddCondition(sQuery, sColumn & " BETWEEN " & CInt(nudFrom.Value) & " AND " & CInt(nudTo.Value))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A text starting, containing or equal to the box's text, as the phone buttons choose;
+    ''' nothing for an empty box. CHARINDEX keeps % and _ in the text plain.
+    ''' </summary>
+    Private Sub FAddText(ByRef sQuery As String, ByVal sColumn As String, ByVal sText As String)
+        sText = sText.Trim
+        If sText.Length = 0 Then Exit Sub
+        If Me.rbFTelStartWith.Checked Then
+            FAddCondition(sQuery, "CHARINDEX(" & FQuote(sText) & ", " & sColumn & ") = 1")
+        ElseIf Me.rbFTelContains.Checked Then
+            FAddCondition(sQuery, "CHARINDEX(" & FQuote(sText) & ", " & sColumn & ") > 0")
+        Else
+            FAddCondition(sQuery, sColumn & " = " & FQuote(sText))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The save mode the box names: item i is the flag 2^i (GetSaveMode), UNKNOWN any other
+    ''' value; All, the last item, or an empty box adds nothing.
+    ''' </summary>
+    Private Shared Sub FAddSaveMode(ByRef sQuery As String, ByVal sColumn As String, ByVal cmb As ComboBox)
+        Dim i As Integer = cmb.Items.IndexOf(cmb.Text)
+        If i < 0 OrElse i = cmb.Items.Count - 1 Then Exit Sub
+        If cmb.Items(i).ToString = "UNKNOWN" Then
+            FAddCondition(sQuery, sColumn & " IS NULL Or " & sColumn & " NOT IN (1, 2, 4, 8, 16, 32, 64)")
+        Else
+            FAddCondition(sQuery, sColumn & " = " & (1 << i).ToString)
+        End If
+    End Sub
+
+    ''' <summary>A text as a T-SQL Unicode literal, its quotes doubled: O'Neil gives N'O''Neil'.</summary>
+    Private Shared Function FQuote(ByVal sText As String) As String
+        Return "N'" & sText.Replace("'", "''") & "'"
+    End Function
+
+    ''' <summary>The Persian yyyy/MM/dd of a date, e.g. 2026/12/01 gives 1405/09/10.</summary>
+    Private Shared Function FPersianDate(ByVal dt As Date) As String
+        Return pc.GetYear(dt).ToString("0000") & "/" & pc.GetMonth(dt).ToString("00") & "/" & pc.GetDayOfMonth(dt).ToString("00")
+    End Function
 End Class

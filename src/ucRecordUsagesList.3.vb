@@ -154,4 +154,23 @@ Partial Public Class ucRecordUsagesList
 
 
     End Function
+
+    ''' <summary>
+    ''' Shows the search form, one for the list and kept with its criteria between searches; when a
+    ''' search was made (OK), the list is rebuilt on the new conditions from its first page.
+    ''' </summary>
+    Private Sub btnSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSearch.Click
+        Try
+            If m_Search Is Nothing OrElse m_Search.IsDisposed Then
+                m_Search = New frmSearch
+            End If
+            If m_Search.ShowDialog(Me.FindForm) = DialogResult.OK Then
+                m_iStart = 0
+                InitQuery()
+                RefreshData()
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnSearch_Click")
+        End Try
+    End Sub
 End Class
