@@ -28,19 +28,19 @@ Partial Public Class ucRecordsList
         If m_sQuery.Length < 2 Then
 
 
-            m_sFillQuery = SelectQuery()
-            m_sSumQuery = SumQuery()
+            clsMitaVo.m_sFillQuery = SelectQuery()
+            clsMitaVo.m_sSumQuery = SumQuery()
             m_sCartableQuery = CartableQuery()
-            m_sCountQuery = CountQuery()
+            clsMitaVo.m_sCountQuery = CountQuery()
             'end of simple query 
         Else
 
-            m_sFillQuery = SelectQuery(m_sQuery)
-            m_sSumQuery = SumQuery(m_sQuery)
+            clsMitaVo.m_sFillQuery = SelectQuery(m_sQuery)
+            clsMitaVo.m_sSumQuery = SumQuery(m_sQuery)
             ' The cartable query takes no argument in either branch, so a custom query never
             ' narrows it.
             m_sCartableQuery = CartableQuery()
-            m_sCountQuery = CountQuery(m_sQuery)
+            clsMitaVo.m_sCountQuery = CountQuery(m_sQuery)
 
         End If
 

@@ -23,6 +23,11 @@ Partial Public Class ucRecordsList
         m_DBlogger = New clsPlayedLog()
         m_db = New clsOfflineCallInfo()
         m_sc = New clsSecurityCartabls()
+        da = New SqlDataAdapter()
+        cmd = New SqlCommand()
+        tbCartable = New DataTable()
+        sMarkedCallId = New ArrayList()
+        sDelimiter = New String() {"|"}
     End Sub
 
     Private Sub frmRecords_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -134,14 +139,6 @@ Partial Public Class ucRecordsList
             lblStatus.Visible = False
             picWait.Visible = True
 
-            ' Each refresh restarts from the base queries in clsMitaVo, so conditions added
-            ' earlier by CheckQuery or RefreshFilter do not pile up. CheckQuery must run after
-            ' this reset.
-            m_sCountQuery = clsMitaVo.m_sCountQuery
-            m_sFillQuery = clsMitaVo.m_sFillQuery
-            m_sSumQuery = clsMitaVo.m_sSumQuery
-
-            CheckQuery()
             Try
                 Dim iCount As Integer = m_iCount
                 ' Text that is not a number, or a count of zero or less, leaves
@@ -154,6 +151,16 @@ Partial Public Class ucRecordsList
             Catch ex As Exception
                 AddTextLog(ex.Message, "RefreshData")
             End Try
+            ' The base queries are rebuilt for the current page and page size.
+            InitQuery()
+            ' Each refresh restarts from the base queries in clsMitaVo, so conditions added
+            ' earlier by CheckQuery or RefreshFilter do not pile up. CheckQuery must run after
+            ' this reset.
+            m_sCountQuery = clsMitaVo.m_sCountQuery
+            m_sFillQuery = clsMitaVo.m_sFillQuery
+            m_sSumQuery = clsMitaVo.m_sSumQuery
+
+            CheckQuery()
 
             dgv.Visible = False
             startTime = Now

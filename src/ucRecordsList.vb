@@ -101,8 +101,7 @@ Partial Public Class ucRecordsList
     Private m_bOnline As Boolean
     ''' <summary>
     ''' An untyped ArrayList, so each element comes back as Object and must be converted before
-    ''' comparing with a call id. It is Nothing until assigned, so it must be created before any
-    ''' use.
+    ''' comparing with a call id. New() creates it, before any use.
     ''' </summary>
     Private sMarkedCallId As ArrayList
     ''' <summary>
@@ -120,8 +119,8 @@ Partial Public Class ucRecordsList
     Public Event OnChangeFont As OnChangeFontEventHandler
 
     ''' <summary>
-    ''' An array field that stays Nothing until assigned. Indexing it or reading its Length before
-    ''' then throws.
+    ''' The separator of the cartable id lists ("|"), assigned in New(). Indexing it or reading
+    ''' its Length before then throws.
     ''' </summary>
     Private sDelimiter() As String
     Private m_SelOrAll As frmSelectedOrAll
