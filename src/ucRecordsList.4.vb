@@ -107,8 +107,10 @@ Partial Public Class ucRecordsList
 
                     If sCartables.Length > 0 Then
                         ' The same condition goes into the fill, sum and count queries, so the
-                        ' totals describe the same rows that are listed.
-                        m_sFillQuery &= " And (" & sCartables & ")"
+                        ' totals describe the same rows that are listed. The fill query is built
+                        ' again with it, so that the calls of the earlier pages (its NOT IN list)
+                        ' are taken from the same calls.
+                        m_sFillQuery = SelectQuery(IIf(m_sQuery.Length < 2, "", "(" & m_sQuery & ") And ") & "(" & sCartables & ")")
                         m_sSumQuery &= " And (" & sCartables & ")"
                         m_sCountQuery &= " And (" & sCartables & ")"
                     End If
