@@ -191,7 +191,8 @@ Partial Class ucRecordsList
         Me.dgv.AllowUserToResizeRows = False
         Me.dgv.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.dgv.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.PlayImage, Me.Row, Me.CartableName})
-        Me.dgv.DataMember = "OfflineCallInfo"
+        Me.dgv.ContextMenuStrip = Me.cmsMain
+        Me.dgv.DataSource = Me.BindingSource1
         Me.dgv.Dock = System.Windows.Forms.DockStyle.Fill
         Me.dgv.Location = New System.Drawing.Point(0, 0)
         Me.dgv.Name = "dgv"
@@ -885,6 +886,7 @@ Partial Class ucRecordsList
         '
         'BindingSource1
         '
+        Me.BindingSource1.DataMember = "OfflineCallInfo"
         Me.BindingSource1.DataSource = Me.NorvivexCoDataSet
         Me.BindingSource1.Position = 0
         '
@@ -902,6 +904,7 @@ Partial Class ucRecordsList
         Me.StatusStrip1.Size = New System.Drawing.Size(718, 24)
         Me.StatusStrip1.TabIndex = 31
         Me.StatusStrip1.Text = "StatusStrip1"
+        Me.StatusStrip1.Visible = False
         '
         'ToolStripStatusLabel1
         '
