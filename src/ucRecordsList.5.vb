@@ -483,6 +483,52 @@ Partial Public Class ucRecordsList
             AddTextLog(ex.Message, "btnFilter_Click")
         End Try
     End Sub
+
+    Private Sub dgv_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles dgv.MouseUp
+        ' The cells picked after Filter by... are the filter; releasing the mouse applies it and
+        ' brings row selection back.
+        If dgv.SelectionMode = DataGridViewSelectionMode.CellSelect AndAlso dgv.SelectedCells.Count > 0 Then
+            RefreshFilter()
+            dgv.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            dgv.Cursor = Cursors.Default
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows or hides the column whose header GridChangeUI copies into the clicked View item; the
+    ''' item ticks itself.
+    ''' </summary>
+    Private Sub tsmiView_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiUsed.Click, tsmiRow.Click, tsmiPhoneBookName.Click, tsmiServerName.Click, tsmiCardID.Click, tsmiChannelID.Click, tsmiChannelName.Click, tsmiHWCid.Click, tsmiCidType.Click, tsmiCallType.Click, tsmiHWCall.Click, tsmiDuration.Click, tsmiSubscriber.Click, tsmiRingCount.Click, tsmiStartSaveMode.Click, tsmiEndSaveMode.Click, tsmiSWCall.Click, tsmiSWCid.Click, tsmiGregorianSaveDate.Click, tsmiPersianSaveDate.Click, tsmiSaveTime.Click, tsmiPath.Click, tsmiWeekDay.Click, tsmiComment.Click, tsmiMDC.Click, tsmiPalseNumber.Click, tsmiCartableName.Click
+        Try
+            Dim items() As ToolStripMenuItem = {tsmiUsed, tsmiRow, tsmiPhoneBookName, tsmiServerName, tsmiCardID, tsmiChannelID, tsmiChannelName, tsmiHWCid, tsmiCidType, tsmiCallType, tsmiHWCall, tsmiDuration, tsmiSubscriber, tsmiRingCount, tsmiStartSaveMode, tsmiEndSaveMode, tsmiSWCall, tsmiSWCid, tsmiGregorianSaveDate, tsmiPersianSaveDate, tsmiSaveTime, tsmiPath, tsmiWeekDay, tsmiComment, tsmiMDC, tsmiPalseNumber, tsmiCartableName}
+            Dim columns() As Integer = {0, 1, 6, 7, 8, 9, 10, 11, 12, 13, 14, 15, 16, 17, 18, 19, 20, 21, 22, 23, 24, 25, 26, 27, 28, 33, 2}
+            Dim item As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
+            dgv.Columns(columns(Array.IndexOf(items, item))).Visible = item.Checked
+        Catch ex As Exception
+            AddTextLog(ex.Message, "tsmiView_Click")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' On the first page, polls for new calls through the worker's online path.
+    ''' </summary>
+    Private Sub timerOnline_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timerOnline.Tick
+        If m_iStart = 0 AndAlso Not bw.IsBusy Then
+            picUpdate.Visible = True
+            bw.RunWorkerAsync()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Shows the time spent loading until the worker ends.
+    ''' </summary>
+    Private Sub timerLoading_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles timerLoading.Tick
+        If bw.IsBusy Then
+            picWait.Text = IIf(bIsFarsi, "...بازیابی ", "Loading... ") & GetFormattedTime((Now - startTime).TotalSeconds)
+        Else
+            timerLoading.Enabled = False
+        End If
+    End Sub
 #End Region
 
 #Region "Backgroundworker"
@@ -616,6 +662,130 @@ L:
         Catch ex As Exception
             AddTextLog(ex.Message, "bw_ProgressChanged")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the loaded page: the rows in the grid, the totals in the status strip and the range in
+    ''' the caption. A non-null Result only clears the cartable list so it is rebuilt below; the grid
+    ''' and totals are left as they were. The cartable list is filled once, every cartable ticked,
+    ''' with its id in Tag for CheckQuery.
+    ''' </summary>
+    Private Sub bw_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bw.RunWorkerCompleted
+        Dim bFirstCartables As Boolean = False
+        If e.Result IsNot Nothing Then
+            lvCartabls.Items.Clear()
+        Else
+            ' Tag "2" is an online poll that found no new calls; the grid stays as it is.
+            If timerOnline.Tag IsNot Nothing AndAlso timerOnline.Tag.ToString = "2" Then
+                timerOnline.Tag = Nothing
+                picUpdate.Visible = False
+                Exit Sub
+            End If
+            dgv.Cursor = Cursors.WaitCursor
+            Try
+                ' The selection is remembered only when fewer than 10 rows are selected.
+                If dgv.SelectedRows.Count < 10 Then
+                    sMarkedCallId.Clear()
+                    For i As Integer = 0 To dgv.SelectedRows.Count - 1
+                        sMarkedCallId.Add(dgv.SelectedRows(i).Cells(3).Value.ToString)
+                    Next
+                End If
+            Catch ex As Exception
+                AddTextLog(ex.Message, "bw_RunWorkerCompleted")
+            End Try
+            Try
+                ' The table is cleared before merging so rows from the previous page do not remain
+                ' beside the new ones.
+                NorvivexCoDataSet.OfflineCallInfo.Clear()
+                NorvivexCoDataSet.OfflineCallInfo.Merge(tb)
+            Catch ex As Exception
+                AddTextLog(ex.Message, "bw_RunWorkerCompleted merge")
+            End Try
+            dgv.Cursor = Cursors.Default
+            ' The call id, lock and played flags and the ids behind the shown names stay hidden.
+            For Each iColumn As Integer In New Integer() {3, 4, 5, 29, 30, 31, 32, 34, 35}
+                dgv.Columns(iColumn).Visible = False
+            Next
+            For Each iColumn As Integer In New Integer() {DgvColumn.CallType, DgvColumn.CIDType, DgvColumn.DayOfweek, DgvColumn.Duration, DgvColumn.EndSaveMode, DgvColumn.StartSaveMode}
+                dgv.Columns(iColumn).SortMode = DataGridViewColumnSortMode.Automatic
+            Next
+            GridChangeUI()
+            ' Ok is replaced by Errored when no table came back, and by Warning when it is empty.
+            If tb Is Nothing Then
+                picStatus.Image = My.Resources.Errored
+            ElseIf tb.Rows.Count = 0 Then
+                picStatus.Image = My.Resources.Warning
+            Else
+                picStatus.Image = My.Resources.Ok
+            End If
+            lblSumTime.Text = oTime
+            lblSumTime.Visible = True
+            picStatus.Visible = True
+            picWait.Visible = False
+            Dim sStartRow As String = (m_iStart + 1).ToString
+            Dim sLastRow As String = (m_iStart + dgv.Rows.Count).ToString
+            Dim sCount As String = nCount.ToString
+            If bIsFarsi Then
+                ' Only the numbers are localised; the words stay in English.
+                Dim ci As New System.Globalization.CultureInfo("fa-IR")
+                For j As Integer = 0 To 9
+                    sStartRow = sStartRow.Replace(j.ToString, ci.NumberFormat.NativeDigits(j))
+                    sLastRow = sLastRow.Replace(j.ToString, ci.NumberFormat.NativeDigits(j))
+                    sCount = sCount.Replace(j.ToString, ci.NumberFormat.NativeDigits(j))
+                Next
+            End If
+            Me.Text = "[" & sStartRow & " - " & sLastRow & "] From " & sCount & " Record(s) "
+            ' The first page is the newest, so First and Up (newer) are disabled on it; Down and
+            ' Last stay enabled while calls remain past this page.
+            btnFirst.Enabled = m_iStart > 0
+            btnUp.Enabled = m_iStart > 0
+            btnDown.Enabled = m_iStart + m_iCount < nCount
+            btnLast.Enabled = m_iStart + m_iCount < nCount
+        End If
+
+        Try
+            If Not spldgv.Panel1Collapsed AndAlso lvCartabls.Items.Count = 0 Then
+                For i As Integer = 0 To tbCartable.Rows.Count - 1
+                    Dim lvi As New ListViewItem
+                    lvi.ForeColor = Color.Black
+                    Try
+                        lvi.Text = m_sc.GetUTF8(tbCartable.Rows(i).Item("CartableName"))
+                        ' If GetColor throws, the item stays black.
+                        lvi.ForeColor = NorvivexCoDataBaseManagement.clsSecurityCartabls.GetColor(tbCartable.Rows(i).Item("CartableColor").ToString)
+                    Catch ex As Exception
+                    End Try
+                    lvi.Tag = tbCartable.Rows(i).Item("ID")
+                    lvi.Checked = True
+                    lvCartabls.Items.Add(lvi)
+                Next
+                bFirstCartables = lvCartabls.Items.Count > 0
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "bw_RunWorkerCompleted 2")
+        End Try
+
+        timerOnline.Tag = Nothing
+        picUpdate.Visible = False
+        ' The online timer is turned back on after every completed load, whatever page is shown.
+        timerOnline.Enabled = True
+        dgv.Visible = True
+        Try
+            ' Earlier selected rows are found again by their call id.
+            For i As Integer = 0 To sMarkedCallId.Count - 1
+                For j As Integer = 0 To dgv.Rows.Count - 1
+                    If dgv.Rows(j).Cells(3).Value.ToString = sMarkedCallId(i).ToString Then
+                        dgv.Rows(j).Selected = True
+                        Exit For
+                    End If
+                Next
+            Next
+        Catch ex As Exception
+        End Try
+        ' The first load ran before the cartable list existed, so it is run again under the
+        ' ticked cartables.
+        If bFirstCartables Then
+            RefreshData()
+        End If
     End Sub
 
 #End Region
