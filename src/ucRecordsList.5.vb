@@ -175,6 +175,34 @@ Partial Public Class ucRecordsList
     End Sub
 
     Private Sub LockToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLock.Click
+        If Not btnLock.Enabled Then
+            Exit Sub
+        End If
+        For i As Integer = 0 To dgv.SelectedRows.Count - 1
+            ' Each row has its own Try, so one failing row does not stop the rest.
+            Try
+                Dim sCallId As String = dgv.SelectedRows(i).Cells(3).Value.ToString
+                ' In cartable-only mode, rows the user may not delete from are skipped rather than
+                ' locked.
+                If IsOnlyCartable AndAlso Not IsAccessibaleInCartables(dgv.SelectedRows(i).Index, enmAction.Delete) Then
+                    Continue For
+                End If
+                ' The lock is written only after its usage row, so every lock has one.
+                If AddDBLog(sCallId, NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.Locking, False) Then
+                    If m_db.SetFiled(sCallId, NorvivexCoDataBaseManagement.clsOfflineCallInfo.ColumnName.IsLock, "1", False, "") Then
+                        ' Table columns 1 (lock) and 2 (played) show in cells 4 and 5, which
+                        ' GetIsLock and GetImage read, so the lock shows without a reload.
+                        dgv.SelectedRows(i).DataBoundItem(2) = 1
+                        dgv.SelectedRows(i).DataBoundItem(1) = 1
+                        dgv.SelectedRows(i).Cells(5).Value = 1
+                        dgv.SelectedRows(i).Cells(4).Value = 1
+                        dgv.Refresh()
+                    End If
+                End If
+            Catch ex As Exception
+                AddTextLog(ex.Message, "LockToolStripMenuItem_Click")
+            End Try
+        Next
     End Sub
 
 
@@ -241,6 +269,29 @@ Partial Public Class ucRecordsList
 #Region "user events"
 
     Private Sub btnWPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWPlay.Click
+        Try
+            If Not btnWPlay.Enabled OrElse dgv.SelectedRows.Count = 0 Then
+                Exit Sub
+            End If
+            Dim sQuery As String = "Select CallId From " & strCallInfoTable & " Where "
+            Dim sCallIds As String = ""
+            For i As Integer = dgv.SelectedRows.Count - 1 To 0 Step -1
+                ' In cartable-only mode, rows whose cartables lack the Play right are left out.
+                If Not IsOnlyCartable OrElse IsAccessibaleInCartables(dgv.SelectedRows(i).Index, enmAction.Play) Then
+                    If sCallIds.Length > 0 Then
+                        sCallIds &= " Or "
+                    End If
+                    sCallIds &= " CallId = '" & dgv.SelectedRows(i).Cells(3).Value.ToString.Replace("'", "''") & "' "
+                End If
+            Next
+            ' The player logs each call it plays. It is not started when no row is left, since
+            ' "()" is no condition.
+            If sCallIds.Length > 0 Then
+                NorvivexMediaPlayerUC1.Init(sConnectionString, m_uc.m_UserInfo.iId, "", sQuery & "(" & sCallIds & ")|" & strCallInfoTable)
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnWPlay_Click")
+        End Try
     End Sub
     Private Sub btnFirst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFirst.Click
         m_iStart = 0
@@ -297,6 +348,59 @@ Partial Public Class ucRecordsList
     End Sub
 
     Private Sub cmsMain_Opening(ByVal sender As System.Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsMain.Opening
+        Try
+            ' With nothing selected the menu is cancelled. Otherwise every choice below follows the
+            ' first selected row only: cell 4 is the lock, 32 the fax, 34 the phone book entry.
+            If dgv.SelectedRows.Count = 0 Then
+                e.Cancel = True
+                Exit Sub
+            End If
+            Dim oFax As Object = dgv.SelectedRows(0).Cells(32).Value
+            Dim oLock As Object = dgv.SelectedRows(0).Cells(4).Value
+            Dim oPhonebook As Object = dgv.SelectedRows(0).Cells(34).Value
+            Dim bLocked As Boolean = Not IsDBNull(oLock) AndAlso oLock <> 0
+            ' Lock, unlock and delete need the D right; in cartable-only mode the right to delete
+            ' from one of the row's cartables (cell 35), which the handlers check for each row.
+            Dim bDelete As Boolean = m_uc.m_UserInfo.bAccessToDRecordsList
+            ' In cartable-only mode the play actions are offered; the handlers check the Play
+            ' right of each row's cartables.
+            Dim bPlay As Boolean = m_uc.m_UserInfo.bAccessToPRecordsList
+            If IsOnlyCartable Then
+                bDelete = IsAccessibaleInCartables(dgv.SelectedRows(0).Index, enmAction.Delete)
+                bPlay = True
+            End If
+            ' A locked row offers Unlock and hides Lock and Delete; an unlocked row gets the
+            ' reverse. Delete All appears only when more than 20 rows are selected.
+            btnUnLock.Visible = bDelete AndAlso bLocked
+            btnUnLock.Enabled = bDelete AndAlso bLocked
+            btnLock.Visible = bDelete AndAlso Not bLocked
+            btnLock.Enabled = bDelete AndAlso Not bLocked
+            btnDelete.Visible = bDelete AndAlso Not bLocked
+            btnDelete.Enabled = bDelete AndAlso Not bLocked
+            btnDeleteAll.Visible = bDelete AndAlso dgv.SelectedRows.Count > 20
+            btnDeleteAll.Enabled = bDelete AndAlso dgv.SelectedRows.Count > 20
+            btnWPlay.Visible = bPlay
+            btnGPlay.Visible = bPlay
+            btnSendTo.Visible = bPlay
+            btnWPlay.Enabled = bPlay
+            btnGPlay.Enabled = bPlay
+            btnSendTo.Enabled = bPlay
+            ' View Fax is offered for a fax, to a user with the fax right.
+            btnViewFax.Visible = Not IsDBNull(oFax) AndAlso m_uc.m_UserInfo.bAccessToRFax
+            btnViewFax.Enabled = Not IsDBNull(oFax) AndAlso m_uc.m_UserInfo.bAccessToRFax
+            If m_uc.m_UserInfo.bAccessToWPhoneBook Then
+                ' Null, 0 and -1 all mean the number has no phone book entry yet.
+                If IsDBNull(oPhonebook) OrElse oPhonebook = 0 OrElse oPhonebook = -1 Then
+                    btnAddToPhonbook.Text = "Add to PhoneBook"
+                Else
+                    btnAddToPhonbook.Text = "Edit in PhoneBook"
+                End If
+            End If
+            btnAddToPhonbook.Visible = m_uc.m_UserInfo.bAccessToWPhoneBook
+            btnAddToPhonbook.Enabled = m_uc.m_UserInfo.bAccessToWPhoneBook
+        Catch ex As Exception
+            AddTextLog(ex.Message, "cmsMain_Opening")
+        End Try
     End Sub
     Private Sub btnPropertise_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPropertise.Click
         Try
@@ -391,12 +495,80 @@ Partial Public Class ucRecordsList
     End Sub
 
     Private Sub btnFindTarget_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFindTarget.Click
+        Try
+            If Not btnFindTarget.Enabled Then
+                Exit Sub
+            End If
+            Dim sFilePath As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(0).Cells(25).Value.ToString)
+            Dim sCallId As String = dgv.SelectedRows(0).Cells(3).Value.ToString
+            ' Rights are checked before logging, and the usage row is written before the path
+            ' check, so a missing file is still logged.
+            If IsOnlyCartable AndAlso Not IsAccessibaleInCartables(dgv.SelectedRows(0).Index, enmAction.Play) Then
+                Exit Sub
+            End If
+            If Not AddDBLog(sCallId, NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.Find, False) Then
+                Exit Sub
+            End If
+            If Not NorvivexSecurityManager.clsFileInfo.GetCheckedPath(sFilePath, m_sServer) Then
+                Exit Sub
+            End If
+            dgv.SelectedRows(0).DataBoundItem(2) = 1
+            dgv.SelectedRows(0).Cells(5).Value = 1
+            Diagnostics.Process.Start(System.IO.Path.GetDirectoryName(sFilePath))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
     End Sub
 
     Private Sub btnAddToCartable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddToCartable.Click
+        Try
+            If Not btnAddToCartable.Enabled Then
+                Exit Sub
+            End If
+            Dim sWhere As String = ""
+            For i As Integer = 0 To dgv.SelectedRows.Count - 1
+                If sWhere.Length > 0 Then
+                    sWhere &= " Or "
+                End If
+                sWhere &= " CallId = '" & dgv.SelectedRows(i).DataBoundItem("CallId").ToString.Replace("'", "''") & "' "
+            Next
+            ' The cartable module asks for the cartables, adds the calls and logs each; a non-empty
+            ' answer means calls were added.
+            If sWhere.Length > 0 Then
+                Dim sResult As String = New Norvivex4CartableManagement.clsNorvivex4CartableManagement().Main(sConnectionString, m_uc.m_UserInfo.iId, "", sWhere)
+                If sResult.Length > 0 Then
+                    RefreshData()
+                End If
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnAddToCartable_Click")
+        End Try
     End Sub
 
     Private Sub btnUnLock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUnLock.Click
+        If Not btnUnLock.Enabled Then
+            Exit Sub
+        End If
+        For i As Integer = 0 To dgv.SelectedRows.Count - 1
+            Try
+                Dim sCallId As String = dgv.SelectedRows(i).Cells(3).Value.ToString
+                ' In cartable-only mode, unlocking needs the Delete right on one of the row's
+                ' cartables.
+                If IsOnlyCartable AndAlso Not IsAccessibaleInCartables(dgv.SelectedRows(i).Index, enmAction.Delete) Then
+                    Continue For
+                End If
+                If AddDBLog(sCallId, NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.UnLock, False) Then
+                    ' Reserved "0" clears the lock; cell 4 is then zeroed so the menu offers Lock.
+                    If m_db.SetFiled(sCallId, NorvivexCoDataBaseManagement.clsOfflineCallInfo.ColumnName.Reserved, "0", False, "") Then
+                        dgv.SelectedRows(i).Cells(5).Value = 1
+                        dgv.SelectedRows(i).Cells(4).Value = 0
+                        dgv.Refresh()
+                    End If
+                End If
+            Catch ex As Exception
+                AddTextLog(ex.Message, "btnUnLock_Click")
+            End Try
+        Next
     End Sub
 
     Private Function GetTiffPath(ByVal s As String) As String
@@ -407,9 +579,57 @@ Partial Public Class ucRecordsList
         Return s
     End Function
     Private Sub btnViewFax_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnViewFax.Click
+        Try
+            If Not btnViewFax.Enabled Then
+                Exit Sub
+            End If
+            Dim sFilePath As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(0).Cells(25).Value.ToString)
+            Dim sCallId As String = dgv.SelectedRows(0).Cells(3).Value.ToString
+            If Not AddDBLog(sCallId, NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.ViewFax, False) Then
+                Exit Sub
+            End If
+            If Not NorvivexSecurityManager.clsFileInfo.GetCheckedPath(sFilePath, m_sServer) Then
+                Exit Sub
+            End If
+            sFilePath = GetTiffPath(sFilePath)
+            dgv.SelectedRows(0).DataBoundItem(2) = 1
+            dgv.SelectedRows(0).Cells(5).Value = 1
+            Diagnostics.Process.Start(System.IO.Path.GetDirectoryName(sFilePath))
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
+        End Try
     End Sub
 
     Private Sub btnGPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGPlay.Click
+        Try
+            If Not btnGPlay.Enabled Then
+                Exit Sub
+            End If
+            Dim sFilePath As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(0).Cells(25).Value.ToString)
+            Dim sCallId As String = dgv.SelectedRows(0).Cells(3).Value.ToString
+            If IsOnlyCartable AndAlso Not IsAccessibaleInCartables(dgv.SelectedRows(0).Index, enmAction.Play) Then
+                Exit Sub
+            End If
+            ' Only this editor action passes True for bgplay to the log.
+            If Not AddDBLog(sCallId, NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.GPlay, True) Then
+                Exit Sub
+            End If
+            If Not NorvivexSecurityManager.clsFileInfo.GetCheckedPath(sFilePath, m_sServer) Then
+                Exit Sub
+            End If
+            dgv.SelectedRows(0).DataBoundItem(2) = 1
+            dgv.SelectedRows(0).Cells(5).Value = 1
+            ' The audio editor is started from the utility folder below the program folder, with
+            ' the path quoted so that it stays one argument.
+            Dim sApp As String = Application.StartupPath
+            If Not sApp.EndsWith("\") Then
+                sApp &= "\"
+            End If
+            sApp &= "utility\GoldWave\GoldWave.exe"
+            Diagnostics.Process.Start(sApp, """" & sFilePath & """")
+        Catch ex As Exception
+            MsgBox("btnGPlay_Click: " & ex.Message, MsgBoxStyle.Exclamation)
+        End Try
     End Sub
     Private Function GetCheckedCartable() As String
         Try
@@ -454,8 +674,87 @@ Partial Public Class ucRecordsList
     End Function
 
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        If Not btnDelete.Enabled Then
+            Exit Sub
+        End If
+        DeleteCalls(dgv.SelectedRows.Cast(Of DataGridViewRow).ToList)
     End Sub
+    Private Sub btnDeleteAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteAll.Click
+        If Not btnDeleteAll.Enabled Then
+            Exit Sub
+        End If
+        Select Case SelOrAll.ShowDialog(Me)
+            Case DialogResult.Yes
+                DeleteCalls(dgv.SelectedRows.Cast(Of DataGridViewRow).ToList)
+            Case DialogResult.No
+                DeleteCalls(dgv.Rows.Cast(Of DataGridViewRow).ToList)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Marks deleted the calls of the rows, after logging each, and takes their rows off the grid.
+    ''' In cartable-only mode the calls leave the ticked cartables that the user may delete from
+    ''' instead, and rows without that right are skipped.
+    ''' </summary>
+    Private Sub DeleteCalls(ByVal rows As List(Of DataGridViewRow))
+        Dim sChecked() As String = GetCheckedCartable().Split("|"c)
+        For Each row As DataGridViewRow In rows
+            Try
+                Dim sCallId As String = row.Cells(3).Value.ToString
+                If IsOnlyCartable AndAlso Not IsAccessibaleInCartables(row.Index, enmAction.Delete) Then
+                    Continue For
+                End If
+                If Not AddDBLog(sCallId, NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.Delete, False) Then
+                    Continue For
+                End If
+                If IsOnlyCartable Then
+                    Dim sNew As String = GetNewSecurityCartbale(row.Cells(35).Value.ToString, sChecked)
+                    If Not m_db.SetFiled(sCallId, NorvivexCoDataBaseManagement.clsOfflineCallInfo.ColumnName.SecurityCartablId, sNew, True, "") Then
+                        Continue For
+                    End If
+                ElseIf Not m_db.SetFiled(sCallId, NorvivexCoDataBaseManagement.clsOfflineCallInfo.ColumnName.IsDeleted, "1", False, "") Then
+                    Continue For
+                End If
+                CType(row.DataBoundItem, DataRowView).Delete()
+            Catch ex As Exception
+                AddTextLog(ex.Message, "DeleteCalls")
+            End Try
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Previews the list through clsPrint: the selected rows or all of them, as the user picks when
+    ''' the two differ.
+    ''' </summary>
     Private Sub btnPrintPriview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrintPriview.Click
+        Try
+            Dim print As New clsPrint
+            Dim printGrid As DataGridView = dgv
+            print.m_nCount = nCount
+            If dgv.SelectedRows.Count > 0 AndAlso dgv.SelectedRows.Count < dgv.Rows.Count Then
+                Select Case SelOrAll.ShowDialog(Me)
+                    Case DialogResult.Yes
+                        ' A copy of the grid that holds only the selected rows, in grid order.
+                        printGrid = New DataGridView With {.Font = dgv.Font, .AllowUserToAddRows = False}
+                        For Each col As DataGridViewColumn In dgv.Columns
+                            printGrid.Columns.Add(CType(col.Clone(), DataGridViewColumn))
+                        Next
+                        For Each row As DataGridViewRow In dgv.SelectedRows.Cast(Of DataGridViewRow).OrderBy(Function(r) r.Index)
+                            printGrid.Rows.Add(row.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value).ToArray)
+                        Next
+                        print.m_nCount = printGrid.Rows.Count
+                    Case DialogResult.No
+                    Case Else
+                        Exit Sub
+                End Select
+            End If
+            print.DataGridView = printGrid
+            print.Server = m_sServer
+            PrintPreviewDialog1.Document = print.PrintDocument
+            PrintPreviewDialog1.ShowDialog(Me)
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnPrintPriview_Click")
+        End Try
     End Sub
     Public Property SelOrAll() As frmSelectedOrAll
         Get
@@ -472,6 +771,31 @@ Partial Public Class ucRecordsList
 
 
     Private Sub btnArchive_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnArchive.Click
+        Try
+            If Not btnArchive.Enabled Then
+                Exit Sub
+            End If
+            Dim sWhere As String = ""
+            For i As Integer = 0 To dgv.SelectedRows.Count - 1
+                Dim sCallId As String = dgv.SelectedRows(i).DataBoundItem("CallId").ToString
+                If Not AddDBLog(sCallId, NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.Archive, False) Then
+                    Continue For
+                End If
+                If sWhere.Length > 0 Then
+                    sWhere &= " Or "
+                End If
+                sWhere &= " CallId = '" & sCallId.Replace("'", "''") & "' "
+            Next
+            ' The archive module asks for the folder and copies the calls' files there.
+            If sWhere.Length > 0 Then
+                Dim sResult As String = New Norvivex4SClientArchive.clsSClientArchive().Main(sConnectionString, m_uc.m_UserInfo.iId, "", sWhere)
+                If sResult.Length > 0 Then
+                    RefreshData()
+                End If
+            End If
+        Catch ex As Exception
+            AddTextLog(ex.Message, "btnArchive_Click")
+        End Try
     End Sub
     Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Try
