@@ -14,7 +14,7 @@ Namespace Norvivex4SClientArchive
                 sFolder = dlg.SelectedPath
             End Using
             Dim iCopied As Integer = 0
-            For Each r As DataRow In clsSQLConnection.Fill("SELECT l.Path + i.FileName + CASE i.SaveType WHEN 0 THEN '.BIN' WHEN 4 THEN '.tif' WHEN 5 THEN '.tls' WHEN 6 THEN '.MP3' ELSE '.WAV' END FROM OfflineCallInfo i INNER JOIN OfflinePath l ON i.LocationID = l.CallId WHERE " & sWhere).Rows
+            For Each r As DataRow In clsSQLConnection.Fill("SELECT l.Path + i.FileName + CASE i.SaveType WHEN 0 THEN '.BIN' WHEN 4 THEN '.tif' WHEN 5 THEN '.tls' WHEN 6 THEN '.MP3' ELSE '.WAV' END FROM OfflineCallInfo i INNER JOIN OfflinePath l ON i.LocationID = l.CallId WHERE i.CallId IN (SELECT CallId FROM OfflineCallInfo WHERE " & sWhere & ")").Rows
                 Dim sFile As String = clsFileInfo.GetFilePath(r(0).ToString)
                 If Not clsFileInfo.GetCheckedPath(sFile, "") Then Continue For
                 File.Copy(sFile, Path.Combine(sFolder, Path.GetFileName(sFile)), True)
