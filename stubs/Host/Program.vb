@@ -36,6 +36,8 @@ Public Module Program
         Dim frm As New Form With {.Text = "Call recording client - " & uc.m_UserInfo.chName, .Size = New Size(1000, 650)}
         Dim records As New ucRecordsList With {.Dock = DockStyle.Fill}
         records.InitQuery()
+        ' The window caption carries the list's caption (the range and total of the calls shown).
+        AddHandler records.TextChanged, Sub() frm.Text = "Call recording client - " & uc.m_UserInfo.chName & "   " & records.Text
         Dim menu As New MenuStrip
         Dim mnuUsage As New ToolStripMenuItem("Usage report")
         AddHandler mnuUsage.Click, Sub()
