@@ -110,6 +110,8 @@ Public Class clsPrint
 
         ' Column layout is built only on page 1. Later pages reuse the lists that BeginPrint
         ' cleared.
+        ' Fonts and colours come from the grid itself: under Mono a column's or a row's
+        ' InheritedStyle carries no font.
         If nPageNo = 1 Then
 
             For Each oDataGridViewColumn As DataGridViewColumn In m_dgv.Columns
@@ -122,10 +124,10 @@ Public Class clsPrint
                             ' example, 100 * 600 / 400 gives 150.
                             nWidth = CType(Math.Floor(oDataGridViewColumn.Width / nTotalWidth * nTotalWidth * (e.MarginBounds.Width / nTotalWidth)), Int16)
                             If Not m_bCallCenter AndAlso oDataGridViewColumn.HeaderText <> m_dgv.Columns(14).HeaderText Then
-                                nHeaderHeight = CShort(e.Graphics.MeasureString(oDataGridViewColumn.HeaderText, oDataGridViewColumn.InheritedStyle.Font, nWidth).Height + 11)
+                                nHeaderHeight = CShort(e.Graphics.MeasureString(oDataGridViewColumn.HeaderText, m_dgv.Font, nWidth).Height + 11)
                                 nSubHeader = oColumnWidths.Count
                             Else
-                                nHeaderHeight = CShort(e.Graphics.MeasureString(oDataGridViewColumn.HeaderText, oDataGridViewColumn.InheritedStyle.Font, nWidth).Height + 11)
+                                nHeaderHeight = CShort(e.Graphics.MeasureString(oDataGridViewColumn.HeaderText, m_dgv.Font, nWidth).Height + 11)
                             End If
                             oColumnLefts.Add(nLeftOffset)
                             oColumnWidths.Add(nWidth)
@@ -175,7 +177,7 @@ Public Class clsPrint
                             If m_bCallCenter OrElse oDataGridViewColumn.HeaderText <> m_dgv.Columns(14).HeaderText Then
                                 e.Graphics.FillRectangle(New SolidBrush(Color.LightGray), New Rectangle(oColumnLefts(nCount), iY, oColumnWidths(nCount), nHeaderHeight))
                                 e.Graphics.DrawRectangle(Pens.Black, New Rectangle(oColumnLefts(nCount), iY, oColumnWidths(nCount), nHeaderHeight))
-                                e.Graphics.DrawString(oDataGridViewColumn.HeaderText, oDataGridViewColumn.InheritedStyle.Font, New SolidBrush(oDataGridViewColumn.InheritedStyle.ForeColor), New RectangleF(oColumnLefts(nCount), iY, oColumnWidths(nCount), nHeaderHeight), oStringFormat)
+                                e.Graphics.DrawString(oDataGridViewColumn.HeaderText, m_dgv.Font, New SolidBrush(m_dgv.ForeColor), New RectangleF(oColumnLefts(nCount), iY, oColumnWidths(nCount), nHeaderHeight), oStringFormat)
                                 nCount += 1
                             End If
                         End If
@@ -208,7 +210,7 @@ Public Class clsPrint
                 RowText = IIf(IsDBNull(oRow.Cells(14).Value), "", oRow.Cells(14).Value)
                 ' The note band height is its wrapped text height plus 11. It is restored at the
                 ' start of the next band.
-                nHeaderHeight = CShort(e.Graphics.MeasureString(RowText, oCurrentRow.InheritedStyle.Font, e.MarginBounds.Width - 4).Height + 11)
+                nHeaderHeight = CShort(e.Graphics.MeasureString(RowText, m_dgv.Font, e.MarginBounds.Width - 4).Height + 11)
                 e.Graphics.DrawString(RowText, m_dgv.Font, New SolidBrush(m_dgv.ForeColor), New RectangleF(e.MarginBounds.Left, iY, nTotalPageWidth, nHeaderHeight), oStringFormat)
                 e.Graphics.DrawRectangle(Pens.Black, New Rectangle(e.MarginBounds.Left, iY, nTotalPageWidth, nHeaderHeight))
                 nSub = 0

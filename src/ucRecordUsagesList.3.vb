@@ -108,6 +108,8 @@ Partial Public Class ucRecordUsagesList
         Dim oUsers As New clsUsers
         ' The loop below reads oUsers.m_Users after this call, keyed on the operator's own id.
         oUsers.AllAccessibleUsers(m_uc.m_UserInfo.iId)
+        ' chUser is cleared here too, so users of an earlier operator never carry over.
+        chUser = ""
         For i As Integer = 0 To oUsers.m_Users.Count - 1
 
             ' Each accessible user adds one equality test, joined by " Or ". Starting from an

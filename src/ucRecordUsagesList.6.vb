@@ -157,8 +157,8 @@ Partial Public Class ucRecordUsagesList
     Private Sub btnLast_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLast.Click
         Try
             ' A page size of 0 raises a division error, which is logged without refreshing.
-            m_iStart = CInt(nCount \ CLng(txtCount.Text))
-            If m_iStart > nCount Then
+            m_iStart = CInt((nCount \ CLng(txtCount.Text)) * CLng(txtCount.Text))
+            If m_iStart >= nCount Then
                 m_iStart = CInt(nCount - CDbl(txtCount.Text))
             End If
             If m_iStart < 0 Then
@@ -449,7 +449,8 @@ Partial Public Class ucRecordUsagesList
 
             dgv.SelectedRows(0).DataBoundItem(16) = 1
             dgv.SelectedRows(0).Cells(16).Value = 1
-            Diagnostics.Process.Start(Path.GetDirectoryName(sFilePath))
+            ' Under Mono the folder reaches the desktop's opener only when the opener is named.
+            Diagnostics.Process.Start(IIf(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe"), """" + Path.GetDirectoryName(sFilePath) + """")
 
         Catch ex As Exception
             MsgBox(ex.Message, vbExclamation)
@@ -526,7 +527,7 @@ Partial Public Class ucRecordUsagesList
     End Sub
 
     Private Sub btnDeleteAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDeleteAll.Click
-        If Me.btnDeleteAll.Visible = False Then
+        If Me.btnDeleteAll.Enabled = False Then
             Exit Sub
         End If
         Select Case SelOrAll.ShowDialog(Me)
@@ -645,7 +646,8 @@ Partial Public Class ucRecordUsagesList
 
             dgv.SelectedRows(0).DataBoundItem(16) = 1
             dgv.SelectedRows(0).Cells(16).Value = 1
-            Diagnostics.Process.Start(Path.GetDirectoryName(sFilePath))
+            ' Under Mono the folder reaches the desktop's opener only when the opener is named.
+            Diagnostics.Process.Start(IIf(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe"), """" + Path.GetDirectoryName(sFilePath) + """")
 
         Catch ex As Exception
             MsgBox(ex.Message, vbExclamation)

@@ -10,6 +10,8 @@ Public Module TestSupport
     Public Const RecordsFolder As String = "/tmp/mitavo/records"
     ''' <summary>Captions of the dialogs that the tests closed, newest last.</summary>
     Public ReadOnly Dialogs As New List(Of String)
+    ''' <summary>The answer given to the next dialogs; Cancel unless a test sets it.</summary>
+    Public DialogAnswer As DialogResult = DialogResult.Cancel
     Private WithEvents closer As Windows.Forms.Timer
 
     Public Function RepoFile(ByVal sPath As String) As String
@@ -31,24 +33,28 @@ Public Module TestSupport
             Next
             Call New SqlCommand(File.ReadAllText(RepoFile("stubs/demo.sql")), c).ExecuteNonQuery()
         End Using
-        For Each sFolder As String In {"card1channel1", "card1channel2", "card2channel1"}
-            Directory.CreateDirectory(Path.Combine(RecordsFolder, "Server1", sFolder))
-        Next
+        Dim sFolders() As String = {"card1channel1", "card1channel2", "card2channel1", "card1channel1", "card1channel2", "card2channel1", "card1channel1", "card2channel1"}
         For i As Integer = 1 To 8
-            Dim sFile As String = Path.Combine(RecordsFolder, "Server1", {"card1channel1", "card1channel2", "card2channel1"}((i - 1) Mod 3), "call" & i & If(i = 8, ".tif", ".WAV"))
-            File.WriteAllText(sFile, "recording " & i)
+            Directory.CreateDirectory(Path.Combine(RecordsFolder, "Server1", sFolders(i - 1)))
+            File.WriteAllText(Path.Combine(RecordsFolder, "Server1", sFolders(i - 1), "call" & i & If(i = 8, ".tif", ".WAV")), "recording " & i)
         Next
+        ' The lists' paging is shared state of the module; every test starts on the first page.
+        MitaVo.ucRecordUsagesList.m_iStart = 0
+        MitaVo.ucRecordUsagesList.m_iCount = 2500
+        MitaVo.clsMitaVo.m_iStart = 0
+        MitaVo.clsMitaVo.m_iCount = 2500
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Dialogs.Clear()
+        DialogAnswer = DialogResult.Cancel
         If closer Is Nothing Then closer = New Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
     End Sub
 
-    ''' <summary>Closes any modal dialog a test runs into, keeping its caption.</summary>
+    ''' <summary>Answers any modal dialog a test runs into with DialogAnswer, keeping its caption.</summary>
     Private Sub closer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles closer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If f.Modal Then
                 Dialogs.Add(f.Text)
-                f.Close()
+                f.DialogResult = DialogAnswer
             End If
         Next
     End Sub
@@ -62,6 +68,13 @@ Public Module TestSupport
             If sw.ElapsedMilliseconds > iTimeoutMs Then Throw New TimeoutException("condition not met")
         End While
         Application.DoEvents()
+    End Sub
+
+    ''' <summary>Adds usage rows of a demo call by the admin, dated 2026/12/10 and earlier than the demo rows.</summary>
+    Public Sub AddUsageRows(ByVal iCount As Integer, ByVal sCallId As String)
+        For i As Integer = 1 To iCount
+            Scalar("INSERT INTO PlayedLog (CallId, chSystemUserName, chUserName, iUserId, chDateP, chDateG, chTime, bProfPlay, iType) VALUES ('" & sCallId & "', 'DESK1', 'admin', 1, '1405/09/19', '2026/12/10', '" & (i \ 60).ToString("00") & ":" & (i Mod 60).ToString("00") & ":00', 0, 0)")
+        Next
     End Sub
 
     Public Function Scalar(ByVal sQuery As String) As Object

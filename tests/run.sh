@@ -8,6 +8,7 @@ dotnet build MitaVo.sln -v q -nologo || exit 1
 work="$(mktemp -d)"
 trap 'bash "$root/stubs/db.sh" stop "$work" >/dev/null 2>&1' EXIT
 bash stubs/db.sh start "$work" >/dev/null || exit 1
+bash stubs/printer.sh || exit 1
 export MITAVO_CONN="$(cat "$work/conn")" MONO_IOMAP=all
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 xvfb-run -a mono "$runner" tests/bin/Debug/net48/MitaVo.Tests.dll -noshadow -xml "$work/results.xml"
