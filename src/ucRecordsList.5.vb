@@ -514,7 +514,8 @@ Partial Public Class ucRecordsList
             End If
             dgv.SelectedRows(0).DataBoundItem(2) = 1
             dgv.SelectedRows(0).Cells(5).Value = 1
-            Diagnostics.Process.Start(System.IO.Path.GetDirectoryName(sFilePath))
+            ' Under Mono the folder reaches the desktop's opener only when the opener is named.
+            Diagnostics.Process.Start(IIf(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe"), """" & System.IO.Path.GetDirectoryName(sFilePath) & """")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -594,7 +595,8 @@ Partial Public Class ucRecordsList
             sFilePath = GetTiffPath(sFilePath)
             dgv.SelectedRows(0).DataBoundItem(2) = 1
             dgv.SelectedRows(0).Cells(5).Value = 1
-            Diagnostics.Process.Start(System.IO.Path.GetDirectoryName(sFilePath))
+            ' Under Mono the folder reaches the desktop's opener only when the opener is named.
+            Diagnostics.Process.Start(IIf(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe"), """" & System.IO.Path.GetDirectoryName(sFilePath) & """")
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
