@@ -237,7 +237,7 @@ Public Class UsageReportTests
     End Sub
 
     <Fact>
-    Public Sub FindTarget_OpensTheFolderOrReportsAMissingFile()
+    Public Sub FindAndViewFax_OpenTheFolderOrReportAMissingFile()
         Dim sOpener As String = Path.Combine(Path.GetTempPath(), "opener")
         Directory.CreateDirectory(sOpener)
         File.WriteAllText(Path.Combine(sOpener, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & sOpener & "/opened" & vbLf)
@@ -250,8 +250,19 @@ Public Class UsageReportTests
         Assert.Equal("/tmp/mitavo/records/Server1/card2channel1", File.ReadAllText(sOpener & "/opened").Trim)
         Assert.Equal(2, Usages(Call3, 5))
 
+        Scalar("INSERT INTO PlayedLog (CallId, chUserName, iUserId, chDateP, chDateG, chTime, bProfPlay, iType) VALUES ('c0000000-0000-0000-0000-000000000008', 'admin', 1, '1405/09/25', '2026/12/16', '07:00:00', 0, 0)")
+        Click(list.btnRefresh)
+        SelectRows(0)
+        OpenMenu()
+        File.Delete(sOpener & "/opened")
+        list.btnViewFax.PerformClick()
+        WaitUntil(Function() File.Exists(sOpener & "/opened"))
+        Assert.Equal("/tmp/mitavo/records/Server1/card2channel1", File.ReadAllText(sOpener & "/opened").Trim)
+        Assert.Equal(1, Usages("c0000000-0000-0000-0000-000000000008", 4))
+
         File.Delete(Path.Combine(RecordsFolder, "Server1/card2channel1/call3.WAV"))
         File.Delete(sOpener & "/opened")
+        SelectRows(list.dgv.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(0).Value.ToString = Call3).Index)
         list.btnFindTarget.PerformClick()
         Assert.Contains("File", Dialogs)
         Assert.False(File.Exists(sOpener & "/opened"))
@@ -297,5 +308,15 @@ Public Class UsageReportTests
         Assert.Equal("2", counts(ucRecordUsagesList.gAction(0)))
         Assert.Equal("1", counts(ucRecordUsagesList.gAction(10)))
         Assert.Equal(7, counts.Count)
+
+        ' After a filter on the operator's user name only the operator's usage rows count.
+        list.dgv.SelectionMode = DataGridViewSelectionMode.CellSelect
+        list.dgv.ClearSelection()
+        list.dgv.Rows(1).Cells(4).Selected = True
+        list.RefreshFilter()
+        WaitLoaded()
+        list.btnReport.PerformClick()
+        report = GetType(ucRecordUsagesList).GetField("m_UserReport", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(list)
+        Assert.Equal({"Play 1", "SendTo 1", "Cartable 1"}, report.lvReport.Items.Cast(Of ListViewItem).Select(Function(i) i.Text & " " & i.SubItems(1).Text).ToArray)
     End Sub
 End Class
