@@ -531,6 +531,14 @@ Namespace NorvivexCoDataSetTableAdapters
     Public Class UsageLogTableAdapter
         Inherits Global.System.ComponentModel.Component
         
+        Private WithEvents _adapter As Global.System.Data.SqlClient.SqlDataAdapter
+        
+        Private _connection As Global.System.Data.SqlClient.SqlConnection
+        
+        Private _transaction As Global.System.Data.SqlClient.SqlTransaction
+        
+        Private _commandCollection() As Global.System.Data.SqlClient.SqlCommand
+        
         Private _clearBeforeFill As Boolean
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
@@ -542,6 +550,86 @@ Namespace NorvivexCoDataSetTableAdapters
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
+        Protected Friend ReadOnly Property Adapter() As Global.System.Data.SqlClient.SqlDataAdapter
+            Get
+                If (Me._adapter Is Nothing) Then
+                    Me.InitAdapter
+                End If
+                Return Me._adapter
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
+        Friend Property Connection() As Global.System.Data.SqlClient.SqlConnection
+            Get
+                If (Me._connection Is Nothing) Then
+                    Me.InitConnection
+                End If
+                Return Me._connection
+            End Get
+            Set
+                Me._connection = value
+                If (Not (Me.Adapter.InsertCommand) Is Nothing) Then
+                    Me.Adapter.InsertCommand.Connection = value
+                End If
+                If (Not (Me.Adapter.DeleteCommand) Is Nothing) Then
+                    Me.Adapter.DeleteCommand.Connection = value
+                End If
+                If (Not (Me.Adapter.UpdateCommand) Is Nothing) Then
+                    Me.Adapter.UpdateCommand.Connection = value
+                End If
+                Dim i As Integer = 0
+                Do While (i < Me.CommandCollection.Length)
+                    If (Not (Me.CommandCollection(i)) Is Nothing) Then
+                        CType(Me.CommandCollection(i),Global.System.Data.SqlClient.SqlCommand).Connection = value
+                    End If
+                    i = (i + 1)
+                Loop
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
+        Friend Property Transaction() As Global.System.Data.SqlClient.SqlTransaction
+            Get
+                Return Me._transaction
+            End Get
+            Set
+                Me._transaction = value
+                Dim i As Integer = 0
+                Do While (i < Me.CommandCollection.Length)
+                    Me.CommandCollection(i).Transaction = Me._transaction
+                    i = (i + 1)
+                Loop
+                If ((Not (Me.Adapter) Is Nothing)  _
+                            AndAlso (Not (Me.Adapter.DeleteCommand) Is Nothing)) Then
+                    Me.Adapter.DeleteCommand.Transaction = Me._transaction
+                End If
+                If ((Not (Me.Adapter) Is Nothing)  _
+                            AndAlso (Not (Me.Adapter.InsertCommand) Is Nothing)) Then
+                    Me.Adapter.InsertCommand.Transaction = Me._transaction
+                End If
+                If ((Not (Me.Adapter) Is Nothing)  _
+                            AndAlso (Not (Me.Adapter.UpdateCommand) Is Nothing)) Then
+                    Me.Adapter.UpdateCommand.Transaction = Me._transaction
+                End If
+            End Set
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
+        Protected ReadOnly Property CommandCollection() As Global.System.Data.SqlClient.SqlCommand()
+            Get
+                If (Me._commandCollection Is Nothing) Then
+                    Me.InitCommandCollection
+                End If
+                Return Me._commandCollection
+            End Get
+        End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property ClearBeforeFill() As Boolean
             Get
                 Return Me._clearBeforeFill
@@ -550,6 +638,108 @@ Namespace NorvivexCoDataSetTableAdapters
                 Me._clearBeforeFill = value
             End Set
         End Property
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
+        Private Sub InitAdapter()
+            Me._adapter = New Global.System.Data.SqlClient.SqlDataAdapter()
+            Dim tableMapping As Global.System.Data.Common.DataTableMapping = New Global.System.Data.Common.DataTableMapping()
+            tableMapping.SourceTable = "Table"
+            tableMapping.DataSetTable = "UsageLog"
+            tableMapping.ColumnMappings.Add("CallId", "CallId")
+            tableMapping.ColumnMappings.Add("IID", "IID")
+            tableMapping.ColumnMappings.Add("ICPID", "ICPID")
+            tableMapping.ColumnMappings.Add("CHSYSTEMUSERNAME", "CHSYSTEMUSERNAME")
+            tableMapping.ColumnMappings.Add("CHUSERNAME", "CHUSERNAME")
+            tableMapping.ColumnMappings.Add("IUSERID", "IUSERID")
+            tableMapping.ColumnMappings.Add("CHIP", "CHIP")
+            tableMapping.ColumnMappings.Add("CHDATEP", "CHDATEP")
+            tableMapping.ColumnMappings.Add("CHDATEG", "CHDATEG")
+            tableMapping.ColumnMappings.Add("CHTIME", "CHTIME")
+            tableMapping.ColumnMappings.Add("BPROFPLAY", "BPROFPLAY")
+            tableMapping.ColumnMappings.Add("IPROJECTCD", "IPROJECTCD")
+            tableMapping.ColumnMappings.Add("ITYPE", "ITYPE")
+            tableMapping.ColumnMappings.Add("CHCOMMET", "CHCOMMET")
+            tableMapping.ColumnMappings.Add("CHCOMMENT", "CHCOMMENT")
+            tableMapping.ColumnMappings.Add("LOCK", "LOCK")
+            tableMapping.ColumnMappings.Add("PLAYED", "PLAYED")
+            tableMapping.ColumnMappings.Add("PHONEBOOKNAME", "PHONEBOOKNAME")
+            tableMapping.ColumnMappings.Add("SERVERNAME", "SERVERNAME")
+            tableMapping.ColumnMappings.Add("CARDID", "CARDID")
+            tableMapping.ColumnMappings.Add("CHANNELID", "CHANNELID")
+            tableMapping.ColumnMappings.Add("CHANNELNAME", "CHANNELNAME")
+            tableMapping.ColumnMappings.Add("CID", "CID")
+            tableMapping.ColumnMappings.Add("CIDTYPE", "CIDTYPE")
+            tableMapping.ColumnMappings.Add("CALLTYPE", "CALLTYPE")
+            tableMapping.ColumnMappings.Add("HWCALL", "HWCALL")
+            tableMapping.ColumnMappings.Add("DURATION", "DURATION")
+            tableMapping.ColumnMappings.Add("SUBSCRIBERS", "SUBSCRIBERS")
+            tableMapping.ColumnMappings.Add("RINGCOUNT", "RINGCOUNT")
+            tableMapping.ColumnMappings.Add("STARTSAVEMODE", "STARTSAVEMODE")
+            tableMapping.ColumnMappings.Add("ENDSAVEMODE", "ENDSAVEMODE")
+            tableMapping.ColumnMappings.Add("SWCALL", "SWCALL")
+            tableMapping.ColumnMappings.Add("SWCID", "SWCID")
+            tableMapping.ColumnMappings.Add("GREGORIANSAVEDATE", "GREGORIANSAVEDATE")
+            tableMapping.ColumnMappings.Add("PERSIANSAVEDATE", "PERSIANSAVEDATE")
+            tableMapping.ColumnMappings.Add("SAVETIME", "SAVETIME")
+            tableMapping.ColumnMappings.Add("DAYOFWEEK", "DAYOFWEEK")
+            tableMapping.ColumnMappings.Add("COMMENT", "COMMENT")
+            tableMapping.ColumnMappings.Add("MDC", "MDC")
+            tableMapping.ColumnMappings.Add("PRICALLERID", "PRICALLERID")
+            tableMapping.ColumnMappings.Add("PRISUBSCRIBER", "PRISUBSCRIBER")
+            tableMapping.ColumnMappings.Add("CARTABLID", "CARTABLID")
+            tableMapping.ColumnMappings.Add("FAXID", "FAXID")
+            tableMapping.ColumnMappings.Add("PALSNUMBER", "PALSNUMBER")
+            tableMapping.ColumnMappings.Add("PHONEBOOKID", "PHONEBOOKID")
+            tableMapping.ColumnMappings.Add("SECURITYCARTABLID", "SECURITYCARTABLID")
+            tableMapping.ColumnMappings.Add("path", "path")
+            Me._adapter.TableMappings.Add(tableMapping)
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
+        Private Sub InitConnection()
+            Me._connection = New Global.System.Data.SqlClient.SqlConnection()
+            Me._connection.ConnectionString = Global.MitaVo.clsMitaVo.g_strConnectionString
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
+        Private Sub InitCommandCollection()
+            Me._commandCollection = New Global.System.Data.SqlClient.SqlCommand(0) {}
+            Me._commandCollection(0) = New Global.System.Data.SqlClient.SqlCommand()
+            Me._commandCollection(0).Connection = Me.Connection
+            Me._commandCollection(0).CommandText = "SELECT TOP 2500 i.CallId, p.iId AS IID, p.iCPId AS ICPID, p.chSystemUserName AS CHSYSTEMUSERNAME, p.chUserName AS CHUSERNAME, p.iUserId AS IUSERID, p.chIP AS CHIP, p.chDateP AS CHDATEP, p.chDateG AS CHDATEG, p.chTime AS CHTIME, p.bProfPlay AS BPROFPLAY, p.iProjectCd AS IPROJECTCD, p.iType AS ITYPE, p.chCommet AS CHCOMMET, p.chComment AS CHCOMMENT, i.[PlayLock] AS LOCK, i.[Played] AS PLAYED, i.[Pho"& _ 
+                "neBookName] AS PHONEBOOKNAME, rs.[ServerName] AS SERVERNAME, ca.[CardNum] AS CARDID, c.[ChannelNum] AS CHANNELID, c.[name] AS CHANNELNAME, [CallerID] AS CID, [CallerIDType] AS CIDTYPE, [CallType] AS CALLTYPE, [CallNumbers] AS HWCALL, [Duration] AS DURATION, [CallCenterSubscriber] AS SUBSCRIBERS, [RingCount] AS RINGCOUNT, [StartSaveMode] AS STARTSAVEMODE, [EndSaveMode] AS ENDSAVEMODE, [OfflineTone]"& _ 
+                " AS SWCALL, [OfflineCid] AS SWCID, [StartSaveDataGregorian] AS GREGORIANSAVEDATE, [StartSaveDatePersian] AS PERSIANSAVEDATE, [StartSaveTime] AS SAVETIME, Cast([WeekDay] as nvarchar(10)) AS DAYOFWEEK, [Comment] AS COMMENT, [Mdc] AS MDC, [PRICallerId] AS PRICALLERID, [PRISubscriber] AS PRISUBSCRIBER, i.[CartablID] AS CARTABLID, i.[FaxID] AS FAXID, i.[PalsNumber] AS PALSNUMBER, [PhoneBookID] AS PHONE"& _ 
+                "BOOKID, i.[SecurityCartablId] AS SECURITYCARTABLID, OfflinePath.Path + i.FileName + CASE i.SaveType WHEN 0 THEN  '.BIN' WHEN 4 THEN '.tif' WHEN 5 THEN '.tls' WHEN 6 THEN '.MP3' ELSE '.WAV' END AS path FROM PlayedLog p inner join OfflineCallInfo i on p.CallId = i.CallId inner join OfflinePath on i.LocationID = OfflinePath.CallId inner join OfflineChannel c on i.ChannelId = c.ChannelId inner join Of"& _ 
+                "flineRecordServers rs on i.RecordServerID = rs.ServerId inner join OfflineCard ca on i.CardId = ca.CardId Order By p.chDateG desc,chTime desc"
+            Me._commandCollection(0).CommandType = Global.System.Data.CommandType.Text
+        End Sub
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0"),  _
+         Global.System.ComponentModel.Design.HelpKeywordAttribute("vs.data.TableAdapter"),  _
+         Global.System.ComponentModel.DataObjectMethodAttribute(Global.System.ComponentModel.DataObjectMethodType.Fill, true)>  _
+        Public Overloads Overridable Function Fill(ByVal dataTable As NorvivexCoDataSet.UsageLogDataTable) As Integer
+            Me.Adapter.SelectCommand = Me.CommandCollection(0)
+            If (Me.ClearBeforeFill = true) Then
+                dataTable.Clear
+            End If
+            Dim returnValue As Integer = Me.Adapter.Fill(dataTable)
+            Return returnValue
+        End Function
+        
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0"),  _
+         Global.System.ComponentModel.Design.HelpKeywordAttribute("vs.data.TableAdapter"),  _
+         Global.System.ComponentModel.DataObjectMethodAttribute(Global.System.ComponentModel.DataObjectMethodType.[Select], true)>  _
+        Public Overloads Overridable Function GetData() As NorvivexCoDataSet.UsageLogDataTable
+            Me.Adapter.SelectCommand = Me.CommandCollection(0)
+            Dim dataTable As NorvivexCoDataSet.UsageLogDataTable = New NorvivexCoDataSet.UsageLogDataTable()
+            Me.Adapter.Fill(dataTable)
+            Return dataTable
+        End Function
     End Class
     
 End Namespace
