@@ -328,5 +328,15 @@ Public Class SearchTests
         ' The reset-or-search question was closed unanswered: no search, the host's condition stays.
         Assert.Contains("Reset or search", Dialogs)
         Assert.Equal("i.CallerID = N'02188001122'", ucRecordUsagesList.m_sCallInfoQuery)
+        ' Search in the list: the host's condition stays under this and every later search.
+        DialogAnswer = DialogResult.Yes
+        Search()
+        Assert.Equal("(i.CallerID = N'02188001122') And (CHARINDEX(N'10', i.CallCenterSubscriber) > 0)", ucRecordUsagesList.m_sCallInfoQuery)
+        Assert.Equal("1", Calls())
+        Dialogs.Clear()
+        srch.txtFSubs.Text = ""
+        Search()
+        Assert.Empty(Dialogs)
+        Assert.Equal("i.CallerID = N'02188001122'", ucRecordUsagesList.m_sCallInfoQuery)
     End Sub
 End Class
