@@ -169,7 +169,9 @@ Partial Public Class frmSearch
         End If
 
         Try
-            If bwListView.IsBusy = False Then
+            ' The lists load only while empty, as the cards do: Mono raises Load at every ShowDialog
+            ' of the kept form, and a reload would tick every user and cartable again.
+            If bwListView.IsBusy = False AndAlso Me.lvFUsers.Items.Count = 0 AndAlso Me.lvFCartables.Items.Count = 0 Then
                 bwListView.RunWorkerAsync()
             End If
         Catch ex As Exception
@@ -212,10 +214,12 @@ Partial Public Class frmSearch
 
     ''' <summary>
     ''' A right click selects its node, as a left click does, so that cmsF and its items work on
-    ''' the node under the mouse.
+    ''' the node under the mouse; on the button's press, which comes before cmsF opens.
     ''' </summary>
-    Private Sub tvFCard_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles tvFCard.NodeMouseClick
-        If e.Button = MouseButtons.Right Then Me.tvFCard.SelectedNode = e.Node
+    Private Sub tvFCard_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles tvFCard.MouseDown
+        If e.Button <> MouseButtons.Right Then Exit Sub
+        Dim n As TreeNode = Me.tvFCard.GetNodeAt(e.X, e.Y)
+        If n IsNot Nothing Then Me.tvFCard.SelectedNode = n
     End Sub
 
     Private Sub cmsF_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles cmsF.Opening
