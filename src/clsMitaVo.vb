@@ -20,6 +20,12 @@ Public Module clsMitaVo
     Public m_iCount As Integer = 2500
     Public m_iStart As Integer = 0
 
+    ''' <summary>Opens a folder in the desktop's file manager. Under Mono a folder reaches the desktop's
+    ''' opener only when the opener is named.</summary>
+    Public Sub OpenFolder(ByVal sFolder As String)
+        Diagnostics.Process.Start(IIf(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe"), """" & sFolder & """")
+    End Sub
+
     ''' <summary>Writes the message and the place to the module's text log; never throws.</summary>
     Public Sub AddTextLog(ByVal sMessage As String, ByVal sWhere As String)
         Try

@@ -47,6 +47,20 @@ Public Class clsPrint
         End Set
     End Property
 
+    ''' <summary>
+    ''' A copy of the grid that holds only its selected rows, in grid order, for printing a selection.
+    ''' </summary>
+    Public Shared Function SelectedRowsGrid(ByVal dgv As DataGridView) As DataGridView
+        Dim printGrid As New DataGridView With {.Font = dgv.Font, .AllowUserToAddRows = False}
+        For Each col As DataGridViewColumn In dgv.Columns
+            printGrid.Columns.Add(CType(col.Clone(), DataGridViewColumn))
+        Next
+        For Each row As DataGridViewRow In dgv.SelectedRows.Cast(Of DataGridViewRow).OrderBy(Function(r) r.Index)
+            printGrid.Rows.Add(row.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value).ToArray)
+        Next
+        Return printGrid
+    End Function
+
     Public Sub New()
         m_printDoc = New PrintDocument
         AddHandler Me.m_printDoc.BeginPrint, AddressOf Me.PrintDocument1_BeginPrint

@@ -238,14 +238,7 @@ Partial Public Class ucRecordUsagesList
             If dgv.SelectedRows.Count > 0 AndAlso dgv.SelectedRows.Count < dgv.Rows.Count Then
                 Select Case SelOrAll.ShowDialog(Me)
                     Case DialogResult.Yes
-                        ' A copy of the grid that holds only the selected rows, in grid order.
-                        printGrid = New DataGridView With {.Font = dgv.Font, .AllowUserToAddRows = False}
-                        For Each col As DataGridViewColumn In dgv.Columns
-                            printGrid.Columns.Add(CType(col.Clone(), DataGridViewColumn))
-                        Next
-                        For Each row As DataGridViewRow In dgv.SelectedRows.Cast(Of DataGridViewRow).OrderBy(Function(r) r.Index)
-                            printGrid.Rows.Add(row.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value).ToArray)
-                        Next
+                        printGrid = clsPrint.SelectedRowsGrid(dgv)
                         m_print.m_nCount = printGrid.Rows.Count
                     Case DialogResult.No
                     Case Else

@@ -449,8 +449,7 @@ Partial Public Class ucRecordUsagesList
 
             dgv.SelectedRows(0).DataBoundItem(16) = 1
             dgv.SelectedRows(0).Cells(16).Value = 1
-            ' Under Mono the folder reaches the desktop's opener only when the opener is named.
-            Diagnostics.Process.Start(IIf(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe"), """" + Path.GetDirectoryName(sFilePath) + """")
+            OpenFolder(Path.GetDirectoryName(sFilePath))
 
         Catch ex As Exception
             MsgBox(ex.Message, vbExclamation)
@@ -646,8 +645,7 @@ Partial Public Class ucRecordUsagesList
 
             dgv.SelectedRows(0).DataBoundItem(16) = 1
             dgv.SelectedRows(0).Cells(16).Value = 1
-            ' Under Mono the folder reaches the desktop's opener only when the opener is named.
-            Diagnostics.Process.Start(IIf(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe"), """" + Path.GetDirectoryName(sFilePath) + """")
+            OpenFolder(Path.GetDirectoryName(sFilePath))
 
         Catch ex As Exception
             MsgBox(ex.Message, vbExclamation)

@@ -514,8 +514,7 @@ Partial Public Class ucRecordsList
             End If
             dgv.SelectedRows(0).DataBoundItem(2) = 1
             dgv.SelectedRows(0).Cells(5).Value = 1
-            ' Under Mono the folder reaches the desktop's opener only when the opener is named.
-            Diagnostics.Process.Start(IIf(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe"), """" & System.IO.Path.GetDirectoryName(sFilePath) & """")
+            OpenFolder(System.IO.Path.GetDirectoryName(sFilePath))
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -595,8 +594,7 @@ Partial Public Class ucRecordsList
             sFilePath = GetTiffPath(sFilePath)
             dgv.SelectedRows(0).DataBoundItem(2) = 1
             dgv.SelectedRows(0).Cells(5).Value = 1
-            ' Under Mono the folder reaches the desktop's opener only when the opener is named.
-            Diagnostics.Process.Start(IIf(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe"), """" & System.IO.Path.GetDirectoryName(sFilePath) & """")
+            OpenFolder(System.IO.Path.GetDirectoryName(sFilePath))
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -736,14 +734,7 @@ Partial Public Class ucRecordsList
             If dgv.SelectedRows.Count > 0 AndAlso dgv.SelectedRows.Count < dgv.Rows.Count Then
                 Select Case SelOrAll.ShowDialog(Me)
                     Case DialogResult.Yes
-                        ' A copy of the grid that holds only the selected rows, in grid order.
-                        printGrid = New DataGridView With {.Font = dgv.Font, .AllowUserToAddRows = False}
-                        For Each col As DataGridViewColumn In dgv.Columns
-                            printGrid.Columns.Add(CType(col.Clone(), DataGridViewColumn))
-                        Next
-                        For Each row As DataGridViewRow In dgv.SelectedRows.Cast(Of DataGridViewRow).OrderBy(Function(r) r.Index)
-                            printGrid.Rows.Add(row.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value).ToArray)
-                        Next
+                        printGrid = clsPrint.SelectedRowsGrid(dgv)
                         print.m_nCount = printGrid.Rows.Count
                     Case DialogResult.No
                     Case Else
