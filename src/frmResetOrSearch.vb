@@ -16,4 +16,13 @@ Public Class frmResetOrSearch
         Me.Controls.Add(btnSearch)
         Me.Controls.Add(btnReset)
     End Sub
+
+    ''' <summary>
+    ''' Each showing starts unanswered: Mono keeps the last answer of a re-shown form and would return
+    ''' it when the close box closes it.
+    ''' </summary>
+    Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+        If Me.Visible Then Me.DialogResult = DialogResult.None
+        MyBase.OnVisibleChanged(e)
+    End Sub
 End Class

@@ -15,4 +15,13 @@ Public Class frmSelectedOrAll
         Me.Controls.Add(btnSelected)
         Me.Controls.Add(btnAll)
     End Sub
+
+    ''' <summary>
+    ''' Each showing starts unanswered: Mono keeps the last answer of a re-shown form and would return
+    ''' it when the close box closes it.
+    ''' </summary>
+    Protected Overrides Sub OnVisibleChanged(ByVal e As EventArgs)
+        If Me.Visible Then Me.DialogResult = DialogResult.None
+        MyBase.OnVisibleChanged(e)
+    End Sub
 End Class

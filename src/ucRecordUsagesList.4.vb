@@ -681,7 +681,7 @@ Partial Public Class ucRecordUsagesList
 
             Me.tsmiSystemUserName.Text = dgv.Columns(3).HeaderText
             Me.tsmiTime.Text = dgv.Columns(9).HeaderText
-            Me.tsmiUsageComment.Text = dgv.Columns(38).HeaderText
+            Me.tsmiUsageComment.Text = dgv.Columns(14).HeaderText
             Me.tsmiUserName.Text = dgv.Columns(4).HeaderText
 
             dgv.Columns(23).Width = 120

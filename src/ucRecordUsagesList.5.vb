@@ -173,6 +173,14 @@ Partial Public Class ucRecordUsagesList
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Under Mono the cells and headers keep their font when the grid's Font changes; they follow it here.
+    ''' </summary>
+    Private Sub dgv_FontChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.FontChanged
+        dgv.DefaultCellStyle.Font = dgv.Font
+        dgv.ColumnHeadersDefaultCellStyle.Font = dgv.Font
+    End Sub
+
     Private Sub btnFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFilter.Click
         Try
             ' The cells picked next are the filter; releasing the mouse applies it.
@@ -198,7 +206,7 @@ Partial Public Class ucRecordUsagesList
     Private Sub tsmiView_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiUsed.Click, tsmiRow.Click, tsmiPhoneBookName.Click, tsmiSystemUserName.Click, tsmiUserName.Click, tsmiIP.Click, tsmiDateP.Click, tsmiDateG.Click, tsmiTime.Click, tsmiUsageComment.Click, tsmiServerName.Click, tsmiCardID.Click, tsmiChannelID.Click, tsmiChannelName.Click, tsmiHWCid.Click, tsmiCidType.Click, tsmiCallType.Click, tsmiHWCall.Click, tsmiDuration.Click, tsmiSubscriber.Click, tsmiRingCount.Click, tsmiStartSaveMode.Click, tsmiEndSaveMode.Click, tsmiSWCall.Click, tsmiSWCid.Click, tsmiGregorianSaveDate.Click, tsmiPersianSaveDate.Click, tsmiSaveTime.Click, tsmiPath.Click, tsmiWeekDay.Click, tsmiComment.Click, tsmiMDC.Click, tsmiPalseNumber.Click, tsmiCartableName.Click
         Try
             Dim items() As ToolStripMenuItem = {tsmiUsed, tsmiRow, tsmiPhoneBookName, tsmiSystemUserName, tsmiUserName, tsmiIP, tsmiDateP, tsmiDateG, tsmiTime, tsmiUsageComment, tsmiServerName, tsmiCardID, tsmiChannelID, tsmiChannelName, tsmiHWCid, tsmiCidType, tsmiCallType, tsmiHWCall, tsmiDuration, tsmiSubscriber, tsmiRingCount, tsmiStartSaveMode, tsmiEndSaveMode, tsmiSWCall, tsmiSWCid, tsmiGregorianSaveDate, tsmiPersianSaveDate, tsmiSaveTime, tsmiPath, tsmiWeekDay, tsmiComment, tsmiMDC, tsmiPalseNumber, tsmiCartableName}
-            Dim columns() As Integer = {48, 47, 17, 3, 4, 6, 7, 8, 9, 38, 18, 19, 20, 21, 22, 23, 24, 25, 26, 27, 28, 29, 30, 31, 32, 33, 34, 35, 36, 37, 38, 39, 43, 50}
+            Dim columns() As Integer = {48, 47, 17, 3, 4, 6, 7, 8, 9, 14, 18, 19, 20, 21, 22, 23, 24, 25, 26, 27, 28, 29, 30, 31, 32, 33, 34, 35, 36, 37, 38, 39, 43, 50}
             Dim item As ToolStripMenuItem = CType(sender, ToolStripMenuItem)
             dgv.Columns(columns(Array.IndexOf(items, item))).Visible = item.Checked
         Catch ex As Exception
@@ -516,9 +524,9 @@ Partial Public Class ucRecordUsagesList
                 End If
                 Select Case CType(e.ColumnIndex, DgvColumn)
                     Case DgvColumn.Row
-                        ' Rows are numbered downward from the total. With nCount = 250, row 0
-                        ' shows 250 and row 1 shows 249.
-                        e.Value = CDbl(nCount.ToString) - e.RowIndex
+                        ' Rows are numbered downward from the total across pages. With nCount = 250
+                        ' and m_iStart = 100, row 0 shows 150 and row 1 shows 149.
+                        e.Value = CDbl(nCount.ToString) - m_iStart - e.RowIndex
                     Case DgvColumn.CartableName
                         Dim col As Color = Color.Black
                         e.Value = GetCartableName(e.RowIndex, col)

@@ -833,6 +833,7 @@ Partial Class ucRecordUsagesList
         '
         'tsmiUsageComment
         '
+        Me.tsmiUsageComment.CheckOnClick = True
         Me.tsmiUsageComment.Name = "tsmiUsageComment"
         Me.tsmiUsageComment.Size = New System.Drawing.Size(174, 22)
         Me.tsmiUsageComment.Text = "Used Comment"

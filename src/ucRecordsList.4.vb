@@ -373,11 +373,11 @@ Partial Public Class ucRecordsList
 
         End Try
     End Sub
-    Private Sub picStatus_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub picStatus_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picStatus.MouseHover
         lblStatus.Visible = True
     End Sub
 
-    Private Sub picStatus_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub picStatus_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picStatus.MouseLeave
         lblStatus.Visible = False
     End Sub
 
@@ -405,6 +405,14 @@ Partial Public Class ucRecordsList
         Catch ex As Exception
             AddTextLog(ex.Message, "ZoomInToolStripMenuItem_Click")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Under Mono the cells and headers keep their font when the grid's Font changes; they follow it here.
+    ''' </summary>
+    Private Sub dgv_FontChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgv.FontChanged
+        dgv.DefaultCellStyle.Font = dgv.Font
+        dgv.ColumnHeadersDefaultCellStyle.Font = dgv.Font
     End Sub
 
     Private Function GetRowColor(ByVal iIndex As Integer) As Color

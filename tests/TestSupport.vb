@@ -10,8 +10,10 @@ Public Module TestSupport
     Public Const RecordsFolder As String = "/tmp/mitavo/records"
     ''' <summary>Captions of the dialogs that the tests closed, newest last.</summary>
     Public ReadOnly Dialogs As New List(Of String)
-    ''' <summary>The answer given to the next dialogs; Cancel unless a test sets it.</summary>
+    ''' <summary>The answer given to the next dialogs; Cancel unless a test sets it; None closes them as the close box does.</summary>
     Public DialogAnswer As DialogResult = DialogResult.Cancel
+    ''' <summary>Fills in each dialog before it is answered, as the user would; Nothing unless a test sets it.</summary>
+    Public DialogFill As Action(Of Form)
     Private WithEvents closer As Windows.Forms.Timer
 
     Public Function RepoFile(ByVal sPath As String) As String
@@ -46,6 +48,7 @@ Public Module TestSupport
         SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Dialogs.Clear()
         DialogAnswer = DialogResult.Cancel
+        DialogFill = Nothing
         If closer Is Nothing Then closer = New Windows.Forms.Timer With {.Interval = 200, .Enabled = True}
     End Sub
 
@@ -54,7 +57,8 @@ Public Module TestSupport
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If f.Modal Then
                 Dialogs.Add(f.Text)
-                f.DialogResult = DialogAnswer
+                If DialogFill IsNot Nothing Then DialogFill(f)
+                If DialogAnswer = DialogResult.None Then f.Close() Else f.DialogResult = DialogAnswer
             End If
         Next
     End Sub

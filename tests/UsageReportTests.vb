@@ -113,6 +113,15 @@ Public Class UsageReportTests
     End Sub
 
     <Fact>
+    Public Sub RowNumbers_CountDownAcrossPages()
+        AddUsageRows(4, Call3)
+        list.txtCount.Text = "3"
+        Click(list.btnRefresh)
+        Click(list.btnDown)
+        Assert.Equal("9", Cell(0, 47).ToString)
+    End Sub
+
+    <Fact>
     Public Sub LastPage_OfAnExactMultipleIsNotEmpty()
         AddUsageRows(1, Call3)
         list.txtCount.Text = "3"
@@ -151,6 +160,14 @@ Public Class UsageReportTests
         Assert.False(list.dgv.Columns(4).Visible)
         list.tsmiUserName.PerformClick()
         Assert.True(list.dgv.Columns(4).Visible)
+    End Sub
+
+    <Fact>
+    Public Sub View_UsedCommentShowsAndHidesTheUsagesComment()
+        list.tsmiUsageComment.PerformClick()
+        Assert.True(list.dgv.Columns(14).Visible)
+        list.tsmiUsageComment.PerformClick()
+        Assert.False(list.dgv.Columns(14).Visible)
     End Sub
 
     <Fact>
@@ -216,6 +233,25 @@ Public Class UsageReportTests
     End Sub
 
     <Fact>
+    Public Sub DeleteAll_ClosedQuestionDeletesNothingAndAllRowsDeletesTheList()
+        SelectRows(0)
+        OpenMenu()
+        DialogAnswer = DialogResult.Yes
+        list.btnDeleteAll.PerformClick()
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM PlayedLog WHERE iType = 9")))
+        SelectRows(0)
+        DialogAnswer = DialogResult.None
+        list.btnDeleteAll.PerformClick()
+        Assert.Equal(1, CInt(Scalar("SELECT COUNT(*) FROM PlayedLog WHERE iType = 9")))
+        Assert.Equal(7, list.dgv.Rows.Count)
+        DialogAnswer = DialogResult.No
+        list.btnDeleteAll.PerformClick()
+        Assert.Equal(8, CInt(Scalar("SELECT COUNT(*) FROM PlayedLog WHERE iType = 9")))
+        Assert.Equal(3, CInt(Scalar("SELECT COUNT(*) FROM OfflineCallInfo WHERE IsDeleted = 1")))
+        Assert.Equal(0, list.dgv.Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub UserWithoutRights_IsOfferedNoPlaySendLockOrDelete()
         Open(2, "operator")
         SelectRows(0)
@@ -234,6 +270,59 @@ Public Class UsageReportTests
         list.btnWPlay.PerformClick()
         Assert.Equal("Playing /tmp/mitavo/records/Server1/card2channel1/call3.WAV", list.NorvivexMediaPlayerUC1.Playing(0))
         Assert.Equal(2, Usages(Call3, 0))
+    End Sub
+
+    <Fact>
+    Public Sub GPlay_HandsTheFileToTheEditor()
+        Dim sEditor As String = Path.Combine(Application.StartupPath, "utility/GoldWave")
+        Directory.CreateDirectory(sEditor)
+        File.Copy(RepoFile("stubs/Host/bin/Debug/net48/utility/GoldWave/GoldWave.exe"), Path.Combine(sEditor, "GoldWave.exe"), True)
+        Dim sLog As String = Path.Combine(Path.GetTempPath(), "GoldWave.log")
+        File.Delete(sLog)
+        SelectRows(2)
+        OpenMenu()
+        list.btnGPlay.PerformClick()
+        WaitUntil(Function() File.Exists(sLog))
+        Assert.Equal("/tmp/mitavo/records/Server1/card2channel1/call3.WAV", File.ReadAllText(sLog).Trim)
+        Assert.Equal(1, Usages(Call3, 10))
+    End Sub
+
+    <Fact>
+    Public Sub Properties_ShowsTheCall()
+        SelectRows(2)
+        list.btnPropertise.PerformClick()
+        Assert.Equal({"Properties"}, Dialogs)
+        Assert.Equal(1, Usages(Call3, 6))
+    End Sub
+
+    <Fact>
+    Public Sub AddToPhonebook_NamesTheCallersNumber()
+        SelectRows(2)
+        DialogFill = Sub(f) f.Controls.OfType(Of TextBox).First.Text = "Rahimi"
+        DialogAnswer = DialogResult.OK
+        list.btnAddToPhonbook.PerformClick()
+        Assert.Equal("Rahimi", Scalar("SELECT p.chName FROM PhoneBook p INNER JOIN OfflineCallInfo i ON p.ID = i.PhoneBookID WHERE i.CallId = '" & Call3 & "'"))
+    End Sub
+
+    <Fact>
+    Public Sub AddToCartable_AddsTheCallToTheTickedCartable()
+        SelectRows(1)
+        DialogFill = Sub(f) f.Controls.OfType(Of CheckedListBox).First.SetItemChecked(1, True)
+        DialogAnswer = DialogResult.OK
+        list.btnAddToCartable.PerformClick()
+        WaitLoaded()
+        Assert.Equal("|1|2|", Scalar("SELECT SecurityCartablId FROM OfflineCallInfo WHERE CallId = '" & Call1 & "'"))
+        Assert.Equal(2, Usages(Call1, 2))
+        Assert.Equal(9, list.dgv.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Archive_LogsTheSelectedCallsAndAsksForTheFolder()
+        SelectRows(0, 2)
+        list.btnArchive.PerformClick()
+        Assert.Single(Dialogs)
+        Assert.Equal(2, Usages(Call2, 3))
+        Assert.Equal(1, Usages(Call3, 3))
     End Sub
 
     <Fact>
@@ -297,6 +386,17 @@ Public Class UsageReportTests
         doc.PrintController = preview
         doc.Print()
         Assert.True(preview.GetPreviewPageInfo().Length > 1)
+    End Sub
+
+    <Fact>
+    Public Sub PrintPreview_OfTheSelectedRowsPrintsThemAlone()
+        SelectRows(1, 4)
+        DialogAnswer = DialogResult.Yes
+        list.btnPrintPriview.PerformClick()
+        Assert.Equal(2, Dialogs.Count)
+        Dim print As clsPrint = GetType(ucRecordUsagesList).GetField("m_print", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(list)
+        Assert.Equal({list.dgv.Rows(1).Cells(0).Value, list.dgv.Rows(4).Cells(0).Value}, CType(print.DataGridView, DataGridView).Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(0).Value).ToArray)
+        Assert.Equal(2, print.m_nCount)
     End Sub
 
     <Fact>
