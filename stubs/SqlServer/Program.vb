@@ -14,7 +14,6 @@
 '   --script FILE                 before listening, run FILE when database NAME has no tables (the schema)
 '   --script-if-empty FILE TABLE  then run FILE when TABLE has no rows (demo rows)
 '   --verbose                     log every failing statement with its translation (others are always logged)
-'   --translate                   only print the PostgreSQL form of the T-SQL read from standard input, then exit
 ' Scripts are T-SQL, split at ';' and at lines holding only GO, and go through the same translation as
 ' client statements. A failing script statement stops the program with exit code 1.
 Imports System.IO
@@ -46,12 +45,6 @@ Module Program
                 Case "--script" : settings.Script = value(1) : i += 1
                 Case "--script-if-empty" : settings.DataScript = value(1) : settings.DataTable = value(2) : i += 2
                 Case "--verbose" : settings.Verbose = True
-                Case "--translate"
-                    For Each toks In Translator.SplitBatch(Console.In.ReadToEnd())
-                        Dim s = Translator.Translate(toks)
-                        Console.WriteLine(If(s.Sql, "(skipped)") & If(s.ParamNames.Count > 0, "   -- $n = " & String.Join(", ", s.ParamNames), ""))
-                    Next
-                    Return 0
                 Case Else
                     Console.Error.WriteLine($"unknown argument {args(i)}; see the comment at the top of Program.vb")
                     Return 2

@@ -1,7 +1,7 @@
 ' SQL Server stand-in: replaces SQL Server, which can't be had here, by handing the work to PostgreSQL.
 '
 ' Tds: the TDS 7.4 side (MS-TDS), as System.Data.SqlClient uses it without TLS. TdsSession serves one client
-' connection: PRELOGIN, LOGIN7, SQL batches, RPC (sp_executesql), transaction manager requests and attention.
+' connection: PRELOGIN, LOGIN7, SQL batches, RPC (sp_executesql) and attention.
 ' TokenWriter builds the token stream of a reply (LOGINACK, ENVCHANGE, COLMETADATA, ROW, ERROR, DONE ...).
 Imports System.Collections.Concurrent
 Imports System.IO
@@ -251,7 +251,6 @@ Public Class TdsSession
                     Case &H10 : Login(data)
                     Case &H1 : Batch(data)
                     Case &H3 : Rpc(data)
-                    Case &HE : TransactionRequest(data)
                     Case &H6 ' attention: the requests before it have been answered (or cut short); acknowledge it
                         Interlocked.Exchange(attentionPending, 0)
                         Dim w As New TokenWriter()
@@ -397,7 +396,7 @@ Public Class TdsSession
 
     ' ---------------------------------------------------------------- requests
 
-    ''' <summary>Skips ALL_HEADERS at the start of a batch, RPC or transaction request.</summary>
+    ''' <summary>Skips ALL_HEADERS at the start of a batch or RPC.</summary>
     Private Shared Function AfterHeaders(data As Byte()) As Integer
         If data.Length < 4 Then Return 0
         Dim total = BitConverter.ToInt32(data, 0)
@@ -674,35 +673,6 @@ Public Class TdsSession
         Loop
         Return data.ToArray()
     End Function
-
-    ' ---------------------------------------------------------------- transactions (SqlConnection.BeginTransaction)
-
-    Private Sub TransactionRequest(data As Byte())
-        Dim start = AfterHeaders(data)
-        Dim request = BitConverter.ToUInt16(data, start)
-        Dim w As New TokenWriter()
-        Dim descriptor = BitConverter.GetBytes(CLng(spid))
-        Try
-            Select Case request
-                Case 5 ' begin
-                    backend.Exec("BEGIN")
-                    w.EnvChangeBytes(8, descriptor, {})
-                Case 7 ' commit
-                    backend.Exec("COMMIT")
-                    w.EnvChangeBytes(9, {}, descriptor)
-                Case 8 ' rollback
-                    backend.Exec("ROLLBACK")
-                    w.EnvChangeBytes(10, {}, descriptor)
-                Case Else
-                    Throw New StandInException(50000, $"The SQL Server stand-in does not handle transaction request {request}.")
-            End Select
-            w.Done(TokenWriter.DoneToken, TokenWriter.DONE_FINAL, 0, 0)
-        Catch ex As Exception
-            w.Error(If(TypeOf ex Is StandInException, DirectCast(ex, StandInException).Number, 50000), 16, ex.Message)
-            w.Done(TokenWriter.DoneToken, TokenWriter.DONE_ERROR, 0, 0)
-        End Try
-        Send(w)
-    End Sub
 End Class
 
 ''' <summary>An error the stand-in itself raises, with the SQL Server error number to report.</summary>
