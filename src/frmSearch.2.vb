@@ -140,16 +140,6 @@ Partial Public Class frmSearch
         Me.pnlFFax.Enabled = Me.chkFOnlyFax.Checked
     End Sub
 
-    ''' <summary>
-    ''' The start time and usage time labels are lit while their range narrows the search, and
-    ''' grey, as the Designer starts them, while it spans the whole day.
-    ''' </summary>
-    Private Sub dFT_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles dFTFrom.ValueChanged, dFTTo.ValueChanged, nudFromUsageTime.ValueChanged, nudToUsageTime.ValueChanged
-        Me.Label15.Enabled = FNarrowsDay(Me.dFTFrom, Me.dFTTo)
-        Me.Label16.Enabled = Me.Label15.Enabled
-        Me.Label26.Enabled = FNarrowsDay(Me.nudFromUsageTime, Me.nudToUsageTime)
-    End Sub
-
     ''' <summary>False for a range from 00:00:00 to 23:59:59; only the time of day counts.</summary>
     Private Shared Function FNarrowsDay(ByVal dFrom As DateTimePicker, ByVal dTo As DateTimePicker) As Boolean
         Return dFrom.Value.TimeOfDay > TimeSpan.Zero OrElse dTo.Value.TimeOfDay < tsLastTime
