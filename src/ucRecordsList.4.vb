@@ -373,6 +373,7 @@ Partial Public Class ucRecordsList
 
         End Try
     End Sub
+    ' Under Mono a status strip raises its items' MouseHover only with ShowItemToolTips on (the Designer sets it).
     Private Sub picStatus_MouseHover(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picStatus.MouseHover
         lblStatus.Visible = True
     End Sub

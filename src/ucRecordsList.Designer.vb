@@ -383,6 +383,7 @@ Partial Class ucRecordsList
         Me.StStrip.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.picStatus, Me.lblStatus, Me.picWait, Me.lblSumTime, Me.picUpdate})
         Me.StStrip.Location = New System.Drawing.Point(0, 166)
         Me.StStrip.Name = "StStrip"
+        Me.StStrip.ShowItemToolTips = True
         Me.StStrip.Size = New System.Drawing.Size(718, 24)
         Me.StStrip.TabIndex = 3
         Me.StStrip.Text = "StatusStrip1"
