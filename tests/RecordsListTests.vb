@@ -2,6 +2,7 @@
 ' InitQuery, placed on a window and shown, over the demo rows (stubs/demo.sql). The admin (1) has
 ' both cartables with every right; the operator (2) has only Sales (1), without delete, and no D
 ' right. Seven demo calls are in a cartable (8, 7, 5, 4, 3, 2, 1 newest first); call 6 is in none.
+Imports System.IO
 Imports MitaVo
 
 Public Class RecordsListTests
@@ -53,6 +54,51 @@ Public Class RecordsListTests
     Private Shared Function Usages(ByVal n As Integer, ByVal iType As Integer) As Integer
         Return CInt(Scalar("SELECT COUNT(*) FROM PlayedLog WHERE iUserId = 1 AND iType = " & iType & " AND CallId = '" & CallId(n) & "'"))
     End Function
+
+    ''' <summary>Adds calls older than the demo ones, in no cartable and without a recording.</summary>
+    Private Shared Sub AddCalls(ByVal iCount As Integer)
+        Scalar("INSERT INTO OfflineCallInfo (CallId, PlayLock, Played, RecordServerID, CardId, ChannelId, LocationID, CallerID, CallerIDType, CallType, Duration, StartSaveMode, EndSaveMode, StartSaveDataGregorian, StartSaveDatePersian, StartSaveTime, FileName, SaveType, WeekDay, IsDeleted) VALUES " &
+               String.Join(", ", Enumerable.Range(10, iCount).Select(Function(i) "('c0000000-0000-0000-0000-0000000000" & i & "', 0, 0, 1, 1, 1, 1, N'021', 1, 17, 10, 16, 4, 20261101, 14050810, 90000, N'old', 1, 3, 0)")))
+    End Sub
+
+    Private Shared Sub SelectFirstRows(ByVal records As ucRecordsList, ByVal iCount As Integer)
+        records.dgv.ClearSelection()
+        For i As Integer = 0 To iCount - 1
+            records.dgv.Rows(i).Selected = True
+        Next
+    End Sub
+
+    ''' <summary>Puts at sPath a program that writes its first argument to the file it returns.</summary>
+    Private Shared Function FakeProgram(ByVal sPath As String) As String
+        Directory.CreateDirectory(Path.GetDirectoryName(sPath))
+        File.WriteAllText(sPath, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & sPath & ".tmp' && mv '" & sPath & ".tmp' '" & sPath & ".arg'" & vbLf)
+        Process.Start("chmod", "+x '" & sPath & "'").WaitForExit()
+        File.Delete(sPath & ".arg")
+        Return sPath & ".arg"
+    End Function
+
+    ''' <summary>The argument that a fake program was started with, once it has written it.</summary>
+    Private Shared Function Argument(ByVal sFile As String) As String
+        WaitUntil(Function() File.Exists(sFile))
+        Return File.ReadAllText(sFile).Trim
+    End Function
+
+    ''' <summary>Clicks the item; the dialog timer leaves the dialog that it opens alone until fill has
+    ''' filled it in, then answers it OK.</summary>
+    Private Shared Sub Click(ByVal records As ucRecordsList, ByVal item As ToolStripMenuItem, ByVal fill As Action(Of Form))
+        DialogAnswer = DialogResult.None
+        Using t As New Windows.Forms.Timer With {.Interval = 50}
+            AddHandler t.Tick, Sub()
+                                   Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
+                                   If f Is Nothing Then Exit Sub
+                                   t.Stop()
+                                   fill(f)
+                                   DialogAnswer = DialogResult.OK
+                               End Sub
+            t.Start()
+            Click(records, item)
+        End Using
+    End Sub
 
     <Fact>
     Public Sub Load_ShowsTheCartablesCallsNewestFirstWithTotals()
@@ -221,6 +267,128 @@ Public Class RecordsListTests
         WaitUntil(Function() records.dgv.Rows.Count = 8 AndAlso Not records.bw.IsBusy)
         Assert.Equal("9,8,7,5,4,3,2,1", Calls(records))
         Assert.Equal("[1 - 8] From 8 Record(s)", records.Text.Trim)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteAll_DeletesTheSelectedRowsOrAllRows()
+        Dim records As ucRecordsList = Open(1, "admin", False)
+        AddCalls(43)
+        records.btnRefresh.PerformClick()
+        Loaded(records)
+        ' Delete all is offered when more than 20 rows are selected.
+        SelectFirstRows(records, 21)
+        DialogAnswer = DialogResult.Yes
+        Click(records, records.btnDeleteAll)
+        Assert.Equal(21, CInt(Scalar("SELECT COUNT(*) FROM OfflineCallInfo WHERE IsDeleted = 1")))
+        Assert.Equal(30, records.dgv.Rows.Count)
+        SelectFirstRows(records, 21)
+        DialogAnswer = DialogResult.No
+        Click(records, records.btnDeleteAll)
+        Assert.Equal(51, CInt(Scalar("SELECT COUNT(*) FROM OfflineCallInfo WHERE IsDeleted = 1")))
+        Assert.Equal(51, CInt(Scalar("SELECT COUNT(*) FROM PlayedLog WHERE iType = 9")))
+        Assert.Equal(0, records.dgv.Rows.Count)
+        Assert.Equal({"Selected or all", "Selected or all"}, Dialogs)
+    End Sub
+
+    <Fact>
+    Public Sub PlayWithGoldWave_StartsTheEditorOnTheCallsFile()
+        ' The editor lies in utility/GoldWave beside the program, here the test runner.
+        Dim sEditor As String = Path.Combine(Application.StartupPath, "utility/GoldWave/GoldWave.exe")
+        Dim sArgument As String = FakeProgram(sEditor)
+        Dim records As ucRecordsList = Open(1, "admin")
+        SelectCall(records, 5)
+        Click(records, records.btnGPlay)
+        Assert.Equal("/tmp/mitavo/records/Server1/card1channel2/call5.WAV", Argument(sArgument))
+        Assert.Equal(1, Usages(5, 10))
+        Directory.Delete(Path.GetDirectoryName(sEditor), True)
+    End Sub
+
+    <Fact>
+    Public Sub FindTargetAndViewFax_OpenTheCallsFolder()
+        Dim sOpened As String = FakeProgram("/tmp/mitavo/opener/xdg-open")
+        Environment.SetEnvironmentVariable("PATH", "/tmp/mitavo/opener:" & Environment.GetEnvironmentVariable("PATH"))
+        Dim records As ucRecordsList = Open(1, "admin")
+        SelectCall(records, 4)
+        Click(records, records.btnFindTarget)
+        Assert.Equal("/tmp/mitavo/records/Server1/card1channel1", Argument(sOpened))
+        Assert.Equal(1, Usages(4, 5))
+        File.Delete(sOpened)
+        SelectCall(records, 8)
+        Click(records, records.btnViewFax)
+        Assert.Equal("/tmp/mitavo/records/Server1/card2channel1", Argument(sOpened))
+        Assert.Equal(1, Usages(8, 4))
+    End Sub
+
+    <Fact>
+    Public Sub SendTo_CopiesTheCallsFileToTheChosenFolder()
+        Dim sTarget As String = "/tmp/mitavo/sendto"
+        If Directory.Exists(sTarget) Then Directory.Delete(sTarget, True)
+        Directory.CreateDirectory(sTarget)
+        Dim records As ucRecordsList = Open(1, "admin")
+        records.FolderBrowserDialog1.SelectedPath = sTarget
+        DialogAnswer = DialogResult.OK
+        SelectCall(records, 5)
+        Click(records, records.btnSendTo)
+        Assert.Equal("recording 5", File.ReadAllText(Path.Combine(sTarget, "call5.WAV")))
+        Assert.Equal(1, Usages(5, 1))
+    End Sub
+
+    <Fact>
+    Public Sub PropertiesAndAddToPhoneBook_OpenTheCallsDetailsAndEntry()
+        Dim records As ucRecordsList = Open(1, "admin")
+        SelectCall(records, 5)
+        ' The properties module shows the details of the call that it is handed, and logs it.
+        Click(records, records.btnPropertise)
+        Assert.Equal({"Properties"}, Dialogs)
+        Assert.Equal(1, Usages(5, 6))
+        Click(records, records.btnAddToPhonbook, Sub(f) f.Controls.OfType(Of TextBox).Single.Text = "Rahimi")
+        Assert.Equal("Rahimi", Scalar("SELECT PhoneBookName FROM OfflineCallInfo WHERE CallId = '" & CallId(5) & "'"))
+        Assert.Equal("09351112233", Scalar("SELECT chNumber FROM PhoneBook WHERE chName = 'Rahimi'"))
+    End Sub
+
+    <Fact>
+    Public Sub AddToCartable_PutsTheCallInTheTickedCartableAndReloads()
+        Dim records As ucRecordsList = Open(1, "admin", False)
+        SelectCall(records, 6)
+        Click(records, records.btnAddToCartable, Sub(f) f.Controls.OfType(Of CheckedListBox).Single.SetItemChecked(1, True))
+        Loaded(records)
+        ' The list reloads: call 6, the third row, now shows its cartable.
+        Assert.Equal("|2|", Scalar("SELECT SecurityCartablId FROM OfflineCallInfo WHERE CallId = '" & CallId(6) & "'"))
+        Assert.Equal("Support", records.dgv.Rows(2).Cells(2).FormattedValue)
+    End Sub
+
+    <Fact>
+    Public Sub Archive_LogsTheCallsAndAsksForTheArchiveFolder()
+        Dim records As ucRecordsList = Open(1, "admin")
+        SelectFirstRows(records, 2)
+        ' The archive module's folder dialog is closed unanswered, after the usage rows are written.
+        Click(records, records.btnArchive)
+        Assert.Equal(1, Usages(8, 3))
+        Assert.Equal(1, Usages(7, 3))
+        Assert.Equal(1, Dialogs.Count)
+    End Sub
+
+    <Fact>
+    Public Sub PrintPreview_PrintsTheSelectedRowsOrAllRows()
+        Dim records As ucRecordsList = Open(1, "admin", False)
+        AddCalls(43)
+        records.btnRefresh.PerformClick()
+        Loaded(records)
+        Dim pages As Func(Of Integer) = Function()
+                                            Dim preview As New Printing.PreviewPrintController
+                                            records.PrintPreviewDialog1.Document.PrintController = preview
+                                            records.PrintPreviewDialog1.Document.Print()
+                                            Return preview.GetPreviewPageInfo().Length
+                                        End Function
+        SelectCall(records, 5)
+        DialogAnswer = DialogResult.Yes
+        Click(records, records.btnPrintPriview)
+        Assert.Equal(1, pages())
+        DialogAnswer = DialogResult.No
+        Click(records, records.btnPrintPriview)
+        Assert.True(pages() > 1)
+        ' Each time the choice, then the preview.
+        Assert.Equal(4, Dialogs.Count)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
