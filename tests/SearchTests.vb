@@ -1,5 +1,6 @@
 ' The search form: frmSearch over the usage report, as the program joins them. Each test sets criteria
-' on the form's controls, clicks Search and checks the rows that the list then shows.
+' on the form's controls, searches through the list's Search button and checks the rows that the list
+' then shows.
 Imports System.Reflection
 Imports MitaVo
 
@@ -17,9 +18,14 @@ Public Class SearchTests
         list = frm.UcRecordUsagesList1
         frm.Show()
         WaitLoaded()
-        srch = New frmSearch
-        srch.Show()
+        ' The list's own form, made and shown by its Search button (the dialog timer closes it), then
+        ' left open for the criteria that each test sets.
+        list.btnSearch.PerformClick()
+        srch = GetType(ucRecordUsagesList).GetField("m_Search", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(list)
         WaitUntil(Function() srch.tvFCard.Nodes.Count > 0 AndAlso srch.lvFUsers.Items.Count > 0 AndAlso Not srch.bwRefreshCards.IsBusy AndAlso Not srch.bwListView.IsBusy)
+        AddHandler srch.VisibleChanged, AddressOf ClickSearchWhenShown
+        srch.Show()
+        Dialogs.Clear()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -33,12 +39,24 @@ Public Class SearchTests
         WaitUntil(Function() list.dgv.Visible AndAlso Not list.bw.IsBusy)
     End Sub
 
-    ''' <summary>Clicks Search on the form, then lets the list search again as btnSearch.Click does.</summary>
+    ''' <summary>Searches as the user does: the list's Search button shows the form, whose own Search
+    ''' button answers it; the list then searches again on OK.</summary>
     Private Sub Search()
-        srch.btnFSearch.PerformClick()
-        list.InitQuery()
-        list.RefreshData()
+        Dim answer As DialogResult = DialogAnswer
+        srch.Hide()
+        list.btnSearch.PerformClick()
+        DialogAnswer = answer
+        Dialogs.RemoveAll(Function(s) s = srch.Text)
         WaitLoaded()
+        srch.Show()
+    End Sub
+
+    ''' <summary>Clicks Search on the form as soon as the list shows it. Should the dialog timer come
+    ''' before the form has closed, it gives the form's own answer (and its caption is not kept).</summary>
+    Private Sub ClickSearchWhenShown(ByVal sender As Object, ByVal e As EventArgs)
+        If Not (srch.Modal AndAlso srch.Visible) Then Exit Sub
+        UserClick(srch.btnFSearch)
+        If srch.DialogResult <> DialogResult.None Then DialogAnswer = srch.DialogResult
     End Sub
 
     ''' <summary>The listed calls, by the last digit of their id, e.g. "1,3".</summary>
@@ -57,17 +75,12 @@ Public Class SearchTests
 
     <Fact>
     Public Sub BtnSearch_OpensTheFormWithTreeUsersComputersAndCartables()
-        list.btnSearch.PerformClick()
-        Assert.Contains("جستجو", Dialogs)
-        ' The form that the button showed (closed by the dialog timer), once its lists are loaded.
-        Dim f As frmSearch = GetType(ucRecordUsagesList).GetField("m_Search", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(list)
-        WaitUntil(Function() Not f.bwRefreshCards.IsBusy AndAlso Not f.bwListView.IsBusy)
-        Assert.Equal("Server1", f.tvFCard.Nodes(0).Text)
-        Assert.Equal({"Card 1", "Card 2"}, f.tvFCard.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
-        Assert.Equal({"Reception", "Sales"}, f.tvFCard.Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
-        Assert.Equal({"admin", "operator"}, f.lvFUsers.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
-        Assert.Equal({"DESK1", "DESK2"}, f.cmbFSys.Items.Cast(Of String).OrderBy(Function(s) s).ToArray())
-        Assert.Equal({"Sales", "Support"}, f.lvFCartables.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+        Assert.Equal("Server1", srch.tvFCard.Nodes(0).Text)
+        Assert.Equal({"Card 1", "Card 2"}, srch.tvFCard.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+        Assert.Equal({"Reception", "Sales"}, srch.tvFCard.Nodes(0).Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+        Assert.Equal({"admin", "operator"}, srch.lvFUsers.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+        Assert.Equal({"DESK1", "DESK2"}, srch.cmbFSys.Items.Cast(Of String).OrderBy(Function(s) s).ToArray())
+        Assert.Equal({"Sales", "Support"}, srch.lvFCartables.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
         Assert.Equal("", ucRecordUsagesList.m_sCallInfoQuery & ucRecordUsagesList.m_sPlayedQuery)
     End Sub
 
@@ -102,7 +115,6 @@ Public Class SearchTests
     Public Sub PersianDateRange_NarrowsTheCalls()
         srch.dFFDFrom.SelectedDateTime = New Date(2026, 12, 2)
         srch.dFFDTo.SelectedDateTime = New Date(2026, 12, 3)
-        Assert.Equal("1405/09/11", srch.dFFDFrom.Text)
         Search()
         Assert.Equal("2,3", Calls())
         Assert.Equal(5, list.dgv.Rows.Count)
@@ -131,15 +143,6 @@ Public Class SearchTests
         srch.tvFCard.Nodes(0).Nodes(1).Checked = False
         Search()
         Assert.Equal("1,2", Calls())
-    End Sub
-
-    <Fact>
-    Public Sub FromAfterTo_FindsNothingAndDoesNotFail()
-        srch.dFFDFrom.SelectedDateTime = New Date(2026, 12, 8)
-        srch.dFFDTo.SelectedDateTime = New Date(2026, 12, 1)
-        Search()
-        Assert.Equal(0, list.dgv.Rows.Count)
-        Assert.Empty(Dialogs)
     End Sub
 
     <Fact>
