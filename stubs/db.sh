@@ -88,7 +88,7 @@ fsync = off
 synchronous_commit = off
 full_page_writes = off
 shared_buffers = 32MB
-max_connections = 60
+max_connections = 300
 EOF
     fi
     if as_pg "$pgbin/pg_ctl" -D "$pg/data" status >/dev/null 2>&1; then

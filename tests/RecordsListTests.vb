@@ -68,38 +68,6 @@ Public Class RecordsListTests
         Next
     End Sub
 
-    ''' <summary>Puts at sPath a program that writes its first argument to the file it returns.</summary>
-    Private Shared Function FakeProgram(ByVal sPath As String) As String
-        Directory.CreateDirectory(Path.GetDirectoryName(sPath))
-        File.WriteAllText(sPath, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & sPath & ".tmp' && mv '" & sPath & ".tmp' '" & sPath & ".arg'" & vbLf)
-        Process.Start("chmod", "+x '" & sPath & "'").WaitForExit()
-        File.Delete(sPath & ".arg")
-        Return sPath & ".arg"
-    End Function
-
-    ''' <summary>The argument that a fake program was started with, once it has written it.</summary>
-    Private Shared Function Argument(ByVal sFile As String) As String
-        WaitUntil(Function() File.Exists(sFile))
-        Return File.ReadAllText(sFile).Trim
-    End Function
-
-    ''' <summary>Clicks the item; the dialog timer leaves the dialog that it opens alone until fill has
-    ''' filled it in, then answers it OK.</summary>
-    Private Shared Sub Click(ByVal records As ucRecordsList, ByVal item As ToolStripMenuItem, ByVal fill As Action(Of Form))
-        DialogAnswer = DialogResult.None
-        Using t As New Windows.Forms.Timer With {.Interval = 50}
-            AddHandler t.Tick, Sub()
-                                   Dim f As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.Modal)
-                                   If f Is Nothing Then Exit Sub
-                                   t.Stop()
-                                   fill(f)
-                                   DialogAnswer = DialogResult.OK
-                               End Sub
-            t.Start()
-            Click(records, item)
-        End Using
-    End Sub
-
     <Fact>
     Public Sub Load_ShowsTheCartablesCallsNewestFirstWithTotals()
         Dim records As ucRecordsList = Open(1, "admin")
@@ -341,7 +309,9 @@ Public Class RecordsListTests
         Click(records, records.btnPropertise)
         Assert.Equal({"Properties"}, Dialogs)
         Assert.Equal(1, Usages(5, 6))
-        Click(records, records.btnAddToPhonbook, Sub(f) f.Controls.OfType(Of TextBox).Single.Text = "Rahimi")
+        DialogFill = Sub(f) f.Controls.OfType(Of TextBox).Single.Text = "Rahimi"
+        DialogAnswer = DialogResult.OK
+        Click(records, records.btnAddToPhonbook)
         Assert.Equal("Rahimi", Scalar("SELECT PhoneBookName FROM OfflineCallInfo WHERE CallId = '" & CallId(5) & "'"))
         Assert.Equal("09351112233", Scalar("SELECT chNumber FROM PhoneBook WHERE chName = 'Rahimi'"))
     End Sub
@@ -350,7 +320,9 @@ Public Class RecordsListTests
     Public Sub AddToCartable_PutsTheCallInTheTickedCartableAndReloads()
         Dim records As ucRecordsList = Open(1, "admin", False)
         SelectCall(records, 6)
-        Click(records, records.btnAddToCartable, Sub(f) f.Controls.OfType(Of CheckedListBox).Single.SetItemChecked(1, True))
+        DialogFill = Sub(f) f.Controls.OfType(Of CheckedListBox).Single.SetItemChecked(1, True)
+        DialogAnswer = DialogResult.OK
+        Click(records, records.btnAddToCartable)
         Loaded(records)
         ' The list reloads: call 6, the third row, now shows its cartable.
         Assert.Equal("|2|", Scalar("SELECT SecurityCartablId FROM OfflineCallInfo WHERE CallId = '" & CallId(6) & "'"))

@@ -81,6 +81,21 @@ Public Module TestSupport
         Next
     End Sub
 
+    ''' <summary>Puts at sPath a program that writes its first argument to the file it returns.</summary>
+    Public Function FakeProgram(ByVal sPath As String) As String
+        Directory.CreateDirectory(Path.GetDirectoryName(sPath))
+        File.WriteAllText(sPath, "#!/bin/sh" & vbLf & "echo ""$1"" > '" & sPath & ".tmp' && mv '" & sPath & ".tmp' '" & sPath & ".arg'" & vbLf)
+        Process.Start("chmod", "+x '" & sPath & "'").WaitForExit()
+        File.Delete(sPath & ".arg")
+        Return sPath & ".arg"
+    End Function
+
+    ''' <summary>The argument that a fake program was started with, once it has written it.</summary>
+    Public Function Argument(ByVal sFile As String) As String
+        WaitUntil(Function() File.Exists(sFile))
+        Return File.ReadAllText(sFile).Trim
+    End Function
+
     Public Function Scalar(ByVal sQuery As String) As Object
         Using c As New SqlConnection(Conn)
             c.Open()

@@ -274,17 +274,15 @@ Public Class UsageReportTests
 
     <Fact>
     Public Sub GPlay_HandsTheFileToTheEditor()
-        Dim sEditor As String = Path.Combine(Application.StartupPath, "utility/GoldWave")
-        Directory.CreateDirectory(sEditor)
-        File.Copy(RepoFile("stubs/Host/bin/Debug/net48/utility/GoldWave/GoldWave.exe"), Path.Combine(sEditor, "GoldWave.exe"), True)
-        Dim sLog As String = Path.Combine(Path.GetTempPath(), "GoldWave.log")
-        File.Delete(sLog)
+        ' The editor lies in utility/GoldWave beside the program, here the test runner.
+        Dim sEditor As String = Path.Combine(Application.StartupPath, "utility/GoldWave/GoldWave.exe")
+        Dim sArgument As String = FakeProgram(sEditor)
         SelectRows(2)
         OpenMenu()
         list.btnGPlay.PerformClick()
-        WaitUntil(Function() File.Exists(sLog))
-        Assert.Equal("/tmp/mitavo/records/Server1/card2channel1/call3.WAV", File.ReadAllText(sLog).Trim)
+        Assert.Equal("/tmp/mitavo/records/Server1/card2channel1/call3.WAV", Argument(sArgument))
         Assert.Equal(1, Usages(Call3, 10))
+        Directory.Delete(Path.GetDirectoryName(sEditor), True)
     End Sub
 
     <Fact>
