@@ -11,8 +11,12 @@ bash stubs/db.sh start "$work" >/dev/null || exit 1
 bash stubs/printer.sh || exit 1
 export MITAVO_CONN="$(cat "$work/conn")" MONO_IOMAP=all
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
-xvfb-run -a mono "$runner" tests/bin/Debug/net48/MitaVo.Tests.dll -noshadow -xml "$work/results.xml"
-rc=$?
+# Now and then the runner can't open the display of a just started Xvfb; the run is tried once more then.
+for try in 1 2; do
+    xvfb-run -a mono "$runner" tests/bin/Debug/net48/MitaVo.Tests.dll -noshadow -xml "$work/results.xml" 2>&1 | tee "$work/runner.log"
+    rc=$?
+    grep -q "Could not open display" "$work/runner.log" || break
+done
 python3 - "$work/results.xml" <<'PY'
 import sys, xml.etree.ElementTree as E
 try:
