@@ -160,10 +160,7 @@ Public Class UsageReportTests
         Assert.False(list.dgv.Columns(4).Visible)
         list.tsmiUserName.PerformClick()
         Assert.True(list.dgv.Columns(4).Visible)
-    End Sub
-
-    <Fact>
-    Public Sub View_UsedCommentShowsAndHidesTheUsagesComment()
+        ' Used Comment is the usage's own comment, hidden at first.
         list.tsmiUsageComment.PerformClick()
         Assert.True(list.dgv.Columns(14).Visible)
         list.tsmiUsageComment.PerformClick()
