@@ -260,15 +260,13 @@ Public Class RecordsListTests
 
     <Fact>
     Public Sub PlayWithGoldWave_StartsTheEditorOnTheCallsFile()
-        ' The editor lies in utility/GoldWave beside the program, here the test runner.
-        Dim sEditor As String = Path.Combine(Application.StartupPath, "utility/GoldWave/GoldWave.exe")
-        Dim sArgument As String = FakeProgram(sEditor)
+        Dim sArgument As String = FakeProgram(EditorPath)
         Dim records As ucRecordsList = Open(1, "admin")
         SelectCall(records, 5)
         Click(records, records.btnGPlay)
         Assert.Equal("/tmp/mitavo/records/Server1/card1channel2/call5.WAV", Argument(sArgument))
         Assert.Equal(1, Usages(5, 10))
-        Directory.Delete(Path.GetDirectoryName(sEditor), True)
+        Directory.Delete(Path.GetDirectoryName(EditorPath), True)
     End Sub
 
     <Fact>

@@ -8,6 +8,8 @@ Imports System.Threading
 Public Module TestSupport
     Public ReadOnly Conn As String = Environment.GetEnvironmentVariable("MITAVO_CONN")
     Public Const RecordsFolder As String = "/tmp/mitavo/records"
+    ''' <summary>Where the module starts the audio editor: utility/GoldWave beside the program, here the test runner.</summary>
+    Public ReadOnly EditorPath As String = Path.Combine(Application.StartupPath, "utility/GoldWave/GoldWave.exe")
     ''' <summary>Captions of the dialogs that the tests closed, newest last.</summary>
     Public ReadOnly Dialogs As New List(Of String)
     ''' <summary>The answer given to the next dialogs; Cancel unless a test sets it; None closes them as the close box does.</summary>

@@ -271,15 +271,13 @@ Public Class UsageReportTests
 
     <Fact>
     Public Sub GPlay_HandsTheFileToTheEditor()
-        ' The editor lies in utility/GoldWave beside the program, here the test runner.
-        Dim sEditor As String = Path.Combine(Application.StartupPath, "utility/GoldWave/GoldWave.exe")
-        Dim sArgument As String = FakeProgram(sEditor)
+        Dim sArgument As String = FakeProgram(EditorPath)
         SelectRows(2)
         OpenMenu()
         list.btnGPlay.PerformClick()
         Assert.Equal("/tmp/mitavo/records/Server1/card2channel1/call3.WAV", Argument(sArgument))
         Assert.Equal(1, Usages(Call3, 10))
-        Directory.Delete(Path.GetDirectoryName(sEditor), True)
+        Directory.Delete(Path.GetDirectoryName(EditorPath), True)
     End Sub
 
     <Fact>
