@@ -479,7 +479,7 @@ Namespace NorvivexCoDataSetTableAdapters
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Private Sub InitConnection()
             Me._connection = New Global.System.Data.SqlClient.SqlConnection()
-            Me._connection.ConnectionString = "Data Source=dbserver.example;Initial Catalog=NorvivexCo;User ID=sa;Password=<password>"
+            Me._connection.ConnectionString = Global.MitaVo.clsMitaVo.g_strConnectionString
         End Sub
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _

@@ -20,8 +20,8 @@ Public Module clsMitaVo
     Public m_iCount As Integer = 2500
     Public m_iStart As Integer = 0
 
-    ''' <summary>Opens a folder in the desktop's file manager. Under Mono a folder reaches the desktop's
-    ''' opener only when the opener is named.</summary>
+    ''' <summary>Opens a folder or a file through the desktop's opener. Under Mono a folder reaches the
+    ''' desktop's opener only when the opener is named.</summary>
     Public Sub OpenFolder(ByVal sFolder As String)
         Diagnostics.Process.Start(IIf(Environment.OSVersion.Platform = PlatformID.Unix, "xdg-open", "explorer.exe"), """" & sFolder & """")
     End Sub

@@ -14,6 +14,10 @@ Public Class clsPrint
     Private nTotalWidth As Int16
 
     Private nRowPos As Int16
+    ' 2 while the current row's note band is still to be drawn; it carries over to the next page.
+    Private nSub As Integer
+    ' Rows that page 1 held, for the page total.
+    Private nFirstPageRows As Integer
     Private NewPage As Boolean
     Private nPageNo As Int16
     Private sHeader As String = "Records List On "
@@ -98,6 +102,7 @@ Public Class clsPrint
         nPageNo = 1
         NewPage = True
         nRowPos = 0
+        nSub = 0
         oColumnLefts.Clear()
         oColumnTypes.Clear()
         oColumnWidths.Clear()
@@ -162,13 +167,13 @@ Public Class clsPrint
         Dim oCurrentRow As DataGridViewRow = m_dgv.Rows(0)
 
         Dim nTempHeaderHeight As Integer = nHeaderHeight
-        Dim nSub As Integer = 0
 
         While nRowPos < m_dgv.RowCount
 
             ' If the next band would pass the bottom margin, the page ends here. nRowPos is not
-            ' advanced, so the same row starts the next page.
-            If iY + nHeaderHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
+            ' advanced, so the same row starts the next page, with the row height restored.
+            If iY + nHeaderHeight + nTempHeaderHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
+                nHeaderHeight = nTempHeaderHeight
                 DrawFooter(m_dgv, e, nRowsPerPage)
                 NewPage = True
                 nPageNo += 1
@@ -232,8 +237,9 @@ Public Class clsPrint
                 For Each oCell As DataGridViewCell In oCurrentRow.Cells
                     If m_dgv.Columns(oCell.ColumnIndex).Visible AndAlso (m_bCallCenter OrElse m_dgv.Columns(oCell.ColumnIndex).HeaderText <> m_dgv.Columns(14).HeaderText) Then
 
-                        If oColumnTypes(nCount) Is GetType(DataGridViewTextBoxColumn) OrElse oColumnTypes(nCount) Is GetType(DataGridViewLinkColumn) Then
-                            ' While a note band is pending, the cell at index 27 is not drawn.
+                        If oColumnTypes(nCount) Is GetType(DataGridViewTextBoxColumn) Then
+                            ' While a note band is pending, the cell at index 27 is not drawn; its
+                            ' place stays empty.
                             If Not (nSub <> 0 AndAlso nCount = 27) Then
 
                                 RowText = IIf(IsDBNull(oRow.Cells(nCount).Value), "", oRow.Cells(nCount).Value)
@@ -260,8 +266,8 @@ Public Class clsPrint
 
                                 e.Graphics.DrawString(RowText, m_dgv.Font, New SolidBrush(m_dgv.ForeColor), New RectangleF(oColumnLefts(nColumnCount), iY, oColumnWidths(nColumnCount), nHeaderHeight), oStringFormat)
                                 e.Graphics.DrawRectangle(Pens.Black, New Rectangle(oColumnLefts(nColumnCount), iY, oColumnWidths(nColumnCount), nHeaderHeight))
-                                nColumnCount += 1
                             End If
+                            nColumnCount += 1
                         End If
                     End If
                     nCount += 1
@@ -275,16 +281,17 @@ Public Class clsPrint
                 ' Keeps nRowPos on the same row so the next pass draws its note band.
                 nSub = 2
             End If
-            ' Counts bands on this page, note bands included. The footer uses it.
+            ' Counts bands on this page, note bands included.
             nRowsPerPage += 1
         End While
         DrawFooter(m_dgv, e, nRowsPerPage)
         e.HasMorePages = False
     End Sub
     Private Sub DrawFooter(ByRef dgv As DataGridView, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal RowsPerPage As Integer)
-        ' Estimates the page total from this page's band count. For example, 95 rows at 40 bands
-        ' gives "1 of 3".
-        Dim PageNo As String = nPageNo.ToString + " of " + Math.Ceiling(dgv.RowCount / RowsPerPage).ToString
+        ' Estimates the page total from the rows that page 1 held. For example, 95 rows at 40 a
+        ' page gives "1 of 3" on every page.
+        If nPageNo = 1 Then nFirstPageRows = nRowPos
+        Dim PageNo As String = nPageNo.ToString + " of " + Math.Ceiling(dgv.RowCount / nFirstPageRows).ToString
         ' Placed 200 left of where the page number would sit if right-aligned. It shares the
         ' date's line, 20 below the margin; the centred page number is 31 below.
         e.Graphics.DrawString(sUserName, dgv.Font, Brushes.Black, e.MarginBounds.Left - 200 + (e.MarginBounds.Width - e.Graphics.MeasureString(PageNo, dgv.Font, e.MarginBounds.Width).Width), e.MarginBounds.Top + e.MarginBounds.Height + 20)

@@ -66,7 +66,7 @@ Partial Public Class ucRecordUsagesList
     ''' seven-entry order so one index gives the same day in either language.
     ''' </summary>
     Shared sFWeekDay As String() = {"شنبه", "یکشنبه", "دوشنبه", "سه شنبه", "چهارشنبه", "پنجشنبه", "جمعه"}
-    Shared sGWeekDay As String() = {"Saturday", "Sonday", "Monday", "Thuesday", "Wednesday", "Thusday", "Friday"}
+    Shared sGWeekDay As String() = {"Saturday", "Sunday", "Monday", "Tuesday", "Wednesday", "Thursday", "Friday"}
     ''' <summary>
     ''' Parallel to gAction: the same index must name the same action in Persian and English. Both
     ''' hold eleven entries, so add, remove or reorder them together.

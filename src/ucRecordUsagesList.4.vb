@@ -441,8 +441,8 @@ Partial Public Class ucRecordUsagesList
 
     End Sub
     ''' <summary>
-    ''' Returns False without changing anything if a load is still running, or if building the
-    ''' filter throws.
+    ''' Returns False without changing anything if a load is still running, if no cell is selected,
+    ''' or if building the filter throws.
     ''' </summary>
     Public Function RefreshFilter() As Boolean
         If bw.IsBusy = False Then
@@ -472,6 +472,7 @@ Partial Public Class ucRecordUsagesList
 
                 Return False
             End Try
+            If sFilter.Length = 0 Then Return False
 
             ' Any WHERE in the query, in any case, makes the filter join with And; otherwise the
             ' filter opens a new WHERE clause.

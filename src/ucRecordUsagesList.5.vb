@@ -50,11 +50,11 @@ Partial Public Class ucRecordUsagesList
                         connection = m_sql.SimpleConnectToDB(connection)
                         cmd.CommandTimeout = 200
                         cmd.CommandText = m_sFillQuery & m_sOrder
-                        ' Uppercases the fill query and swaps its TOP clause so only the new rows
-                        ' are fetched. For example, m_iCount = 100, nCount = 250 and iCount = 253
-                        ' gives "Select Top 3". If the uppercased query does not contain that
-                        ' exact text, it runs unchanged.
-                        cmd.CommandText = m_sFillQuery.ToUpper.Replace("SELECT TOP " & m_iCount.ToString, "Select Top " & (iCount - nCount).ToString)
+                        ' Swaps the TOP clause of the ordered fill query, in any case, so only the
+                        ' newest rows are fetched. For example, m_iCount = 100, nCount = 250 and
+                        ' iCount = 253 gives "Select Top 3". If the query does not contain that
+                        ' text, it runs unchanged.
+                        cmd.CommandText = Replace(cmd.CommandText, "SELECT TOP " & m_iCount.ToString, "Select Top " & (iCount - nCount).ToString, Compare:=CompareMethod.Text)
                         cmd.Connection = connection
                         da.SelectCommand = cmd
                         m_temDB.Clear()
@@ -81,7 +81,6 @@ Partial Public Class ucRecordUsagesList
             Try
 
                 da.SelectCommand = cmd
-                tb = New DataTable
                 Dim tbRecord As New DataTable
                 da.Fill(tbRecord)
                 nCountRecord = tbRecord.Rows.Count
@@ -99,13 +98,15 @@ Partial Public Class ucRecordUsagesList
             cmd.CommandText = m_sFillQuery & m_sOrder
             cmd.Connection = connection
             da.SelectCommand = cmd
-            tb = New DataTable
-            tb.Clear()
-            da.Fill(tb)
+            Dim tbNew As New DataTable
+            da.Fill(tbNew)
 
             ' The key on iId is what lets btnCommentSave_Click use Rows.Find. Without it Find
             ' throws.
-            tb.PrimaryKey = New DataColumn() {tb.Columns("iId")}
+            tbNew.PrimaryKey = New DataColumn() {tbNew.Columns("iId")}
+            ' The filled table replaces tb in one step, so the UI thread never reads it empty or
+            ' half filled.
+            tb = tbNew
         Catch ex As Exception
             ' On failure tb is Nothing, and CellFormatting then formats nothing.
             tb = Nothing

@@ -139,10 +139,10 @@ Partial Public Class ucRecordUsagesList
 
     Private Sub btnDown_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDown.Click
         Try
-            ' Going past the total moves to the start of the last full page. With 95 records and
-            ' pages of 20, start 80 becomes 100 and is then set to 75.
+            ' Going to or past the total moves to the start of the last full page. With 95 records
+            ' and pages of 20, start 80 becomes 100 and is then set to 75.
             m_iStart = CInt(m_iStart + CDbl(txtCount.Text))
-            If m_iStart > nCount Then
+            If m_iStart >= nCount Then
                 m_iStart = CInt(nCount - CDbl(txtCount.Text))
             End If
             If m_iStart < 0 Then
@@ -388,6 +388,11 @@ Partial Public Class ucRecordUsagesList
             For i As Integer = 0 To (dgv.SelectedRows.Count - 1)
                 sFilePath = clsFileInfo.GetFilePath(CStr(dgv.SelectedRows(i).Cells(36).Value))
                 Dim sRecID As String = dgv.SelectedRows(i).Cells(0).Value.ToString()
+
+                ' In cartable-only mode a row whose cartables lack Play permission is not copied.
+                If Me.IsOnlyCartable() = True AndAlso IsAccessibaleInCartables(CStr(dgv.SelectedRows(i).Index), enmAction.Play) = False Then
+                    Continue For
+                End If
 
                 If clsFileInfo.GetCheckedPath(sFilePath, m_sServer) = False Then
                     ' The first file that fails the path check ends the loop, so that row and all
@@ -645,7 +650,7 @@ Partial Public Class ucRecordUsagesList
 
             dgv.SelectedRows(0).DataBoundItem(16) = 1
             dgv.SelectedRows(0).Cells(16).Value = 1
-            OpenFolder(Path.GetDirectoryName(sFilePath))
+            OpenFolder(sFilePath)
 
         Catch ex As Exception
             MsgBox(ex.Message, vbExclamation)

@@ -657,7 +657,7 @@ Partial Class ucRecordUsagesList
         '
         Me.btnFindTarget.Image = CType(resources.GetObject("btnFindTarget.Image"), System.Drawing.Image)
         Me.btnFindTarget.Name = "btnFindTarget"
-        Me.btnFindTarget.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.G), System.Windows.Forms.Keys)
+        Me.btnFindTarget.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.T), System.Windows.Forms.Keys)
         Me.btnFindTarget.Size = New System.Drawing.Size(227, 22)
         Me.btnFindTarget.Text = "Find Tar&get"
         '

@@ -47,7 +47,7 @@ Partial Public Class ucRecordsList
     ''' The week starts on Saturday at index 0.
     ''' </summary>
     Private Shared sFWeekDay As String() = New String() {"شنبه", "یکشنبه", "دوشنبه", "سه شنبه", "چهارشنبه", "پنجشنبه", "جمعه"}
-    Private Shared sGWeekDay As String() = New String() {"Saturday", "Sonday", "Monday", "Thuesday", "Wednesday", "Thusday", "Friday"}
+    Private Shared sGWeekDay As String() = New String() {"Saturday", "Sunday", "Monday", "Tuesday", "Wednesday", "Thursday", "Friday"}
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

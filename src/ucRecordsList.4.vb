@@ -197,6 +197,8 @@ Partial Public Class ucRecordsList
                 Return False
 
             End Try
+            ' With no cell selected there is no condition, and the queries stay as they are.
+            If sFilter.Length = 0 Then Return False
             ' The condition is appended to the current queries without resetting them, so repeated
             ' filters narrow cumulatively until RefreshData restores the base queries. Any WHERE
             ' anywhere in the text, in any case, makes it join with And.

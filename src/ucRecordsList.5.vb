@@ -315,9 +315,9 @@ Partial Public Class ucRecordsList
     Private Sub btnDown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDown.Click
         Try
             m_iStart += CDbl(txtCount.Text)
-            ' Moving past the end shows the last full page instead. With nCount 120, a page of 50
-            ' and a start of 100, 150 is past the end, so the start becomes 70.
-            If (m_iStart > nCount) Then
+            ' Moving to or past the end shows the last full page instead. With nCount 120, a page of
+            ' 50 and a start of 100, 150 is past the end, so the start becomes 70.
+            If (m_iStart >= nCount) Then
                 m_iStart = nCount - CDbl(txtCount.Text)
             End If
             If (m_iStart < 0) Then
@@ -459,6 +459,10 @@ Partial Public Class ucRecordsList
                 For i As Integer = 0 To dgv.SelectedRows.Count - 1
                     Dim sSource As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(i).Cells(25).Value)
                     Dim sCallId As String = dgv.SelectedRows(i).Cells(3).Value.ToString
+                    ' In cartable-only mode a row whose cartables lack Play permission is not copied.
+                    If IsOnlyCartable AndAlso Not IsAccessibaleInCartables(dgv.SelectedRows(i).Index, enmAction.Play) Then
+                        Continue For
+                    End If
                     ' The first selected row whose path fails the check ends the loop. Rows copied
                     ' before it stay copied, and later rows are not copied.
                     If (NorvivexSecurityManager.clsFileInfo.GetCheckedPath(sSource, m_sServer)) Then
@@ -594,7 +598,7 @@ Partial Public Class ucRecordsList
             sFilePath = GetTiffPath(sFilePath)
             dgv.SelectedRows(0).DataBoundItem(2) = 1
             dgv.SelectedRows(0).Cells(5).Value = 1
-            OpenFolder(System.IO.Path.GetDirectoryName(sFilePath))
+            OpenFolder(sFilePath)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
@@ -887,12 +891,12 @@ Partial Public Class ucRecordsList
                         connection = m_sql.SimpleConnectToDB(connection)
                         cmd.CommandTimeout = 200
                         cmd.CommandText = m_sFillQuery & "" & m_sOrder
-                        ' Only the new rows are fetched, by rewriting the TOP clause of the page
-                        ' query. For example, with nCount 120 and a current count of 125, "SELECT
-                        ' TOP <m_iCount>" becomes "Select Top 5". The replacement applies only
-                        ' when the upper-cased query holds "SELECT TOP " followed by exactly
-                        ' m_iCount. The order clause is not appended here.
-                        cmd.CommandText = m_sFillQuery.ToUpper.Replace("SELECT TOP " & m_iCount.ToString, "Select Top " & (iCount - nCount).ToString)
+                        ' Only the newest rows are fetched, by rewriting the TOP clause of the
+                        ' ordered page query. For example, with nCount 120 and a current count of
+                        ' 125, "SELECT TOP <m_iCount>" becomes "Select Top 5". The replacement
+                        ' applies only when the query holds "SELECT TOP ", in any case, followed
+                        ' by exactly m_iCount.
+                        cmd.CommandText = Replace(cmd.CommandText, "SELECT TOP " & m_iCount.ToString, "Select Top " & (iCount - nCount).ToString, Compare:=CompareMethod.Text)
                         cmd.Connection = connection
                         da.SelectCommand = cmd
                         m_temDB.Clear()
@@ -929,11 +933,13 @@ Partial Public Class ucRecordsList
             cmd.CommandText = m_sFillQuery & "" & m_sOrder
             cmd.Connection = connection
             da.SelectCommand = cmd
-            tb = New DataTable
-            tb.Clear()
-            da.Fill(tb)
+            Dim tbNew As New DataTable
+            da.Fill(tbNew)
             ' The CallId key is what lets tb.Rows.Find locate the row when a comment is saved.
-            tb.PrimaryKey = New DataColumn() {tb.Columns("CallId")}
+            tbNew.PrimaryKey = New DataColumn() {tbNew.Columns("CallId")}
+            ' The filled table replaces tb in one step, so the UI thread never reads it empty or
+            ' half filled.
+            tb = tbNew
         Catch ex As Exception
             ' A failed load leaves tb as Nothing. CellFormatting checks for that before touching
             ' rows.
@@ -951,7 +957,6 @@ L:
             tbCartable.Clear()
             da.Fill(tbCartable)
         Catch ex As Exception
-            tb = Nothing
             MsgBox(ex.Message)
         End Try
     End Sub

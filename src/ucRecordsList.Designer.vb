@@ -502,7 +502,7 @@ Partial Class ucRecordsList
         '
         Me.btnFindTarget.Image = CType(resources.GetObject("btnFindTarget.Image"), System.Drawing.Image)
         Me.btnFindTarget.Name = "btnFindTarget"
-        Me.btnFindTarget.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.G), System.Windows.Forms.Keys)
+        Me.btnFindTarget.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.T), System.Windows.Forms.Keys)
         Me.btnFindTarget.Size = New System.Drawing.Size(217, 22)
         Me.btnFindTarget.Text = "Find Tar&get"
         '

@@ -10,9 +10,10 @@ Public Class RecordsListTests
 
     Private frm As Form
 
-    ''' <summary>Shows the list for the user as the host does and waits until it is loaded.</summary>
-    Private Function Open(ByVal iUserId As Integer, ByVal sPassword As String, Optional ByVal bCartablePanel As Boolean = True) As ucRecordsList
+    ''' <summary>Shows the list for the user as the host does, after sSetup, and waits until it is loaded.</summary>
+    Private Function Open(ByVal iUserId As Integer, ByVal sPassword As String, Optional ByVal bCartablePanel As Boolean = True, Optional ByVal sSetup As String = "") As ucRecordsList
         ResetDatabase()
+        If sSetup <> "" Then Scalar(sSetup)
         frm = Program.Start({Conn, iUserId.ToString, sPassword})
         Dim records As ucRecordsList = frm.Controls.OfType(Of ucRecordsList).Single
         ' No online poll may start a load in the middle of a test.
@@ -128,6 +129,9 @@ Public Class RecordsListTests
     <Fact>
     Public Sub FilterByCell_KeepsTheCallsWithThatValue()
         Dim records As ucRecordsList = Open(1, "admin")
+        ' With no cell selected nothing is filtered.
+        records.dgv.ClearSelection()
+        records.RefreshFilter()
         records.btnFilter.PerformClick()
         Dim cell As DataGridViewCell = records.dgv.Rows(1).Cells(10)
         Assert.Equal("Reception", cell.Value)
@@ -234,6 +238,9 @@ Public Class RecordsListTests
         records.timerOnline.Interval = 100
         WaitUntil(Function() records.dgv.Rows.Count = 8 AndAlso Not records.bw.IsBusy)
         Assert.Equal("9,8,7,5,4,3,2,1", Calls(records))
+        ' The poll itself fetched the newest call.
+        Dim temDB As DataTable = GetType(ucRecordsList).GetField("m_temDB", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(records)
+        Assert.Equal(CallId(9), temDB.Rows(0)("CallId").ToString)
         Assert.Equal("[1 - 8] From 8 Record(s)", records.Text.Trim)
     End Sub
 
@@ -270,7 +277,7 @@ Public Class RecordsListTests
     End Sub
 
     <Fact>
-    Public Sub FindTargetAndViewFax_OpenTheCallsFolder()
+    Public Sub FindTargetAndViewFax_OpenTheCallsFolderAndTheFax()
         Dim sOpened As String = FakeProgram("/tmp/mitavo/opener/xdg-open")
         Environment.SetEnvironmentVariable("PATH", "/tmp/mitavo/opener:" & Environment.GetEnvironmentVariable("PATH"))
         Dim records As ucRecordsList = Open(1, "admin")
@@ -281,7 +288,7 @@ Public Class RecordsListTests
         File.Delete(sOpened)
         SelectCall(records, 8)
         Click(records, records.btnViewFax)
-        Assert.Equal("/tmp/mitavo/records/Server1/card2channel1", Argument(sOpened))
+        Assert.Equal("/tmp/mitavo/records/Server1/card2channel1/call8.tif", Argument(sOpened))
         Assert.Equal(1, Usages(8, 4))
     End Sub
 
@@ -297,6 +304,16 @@ Public Class RecordsListTests
         Click(records, records.btnSendTo)
         Assert.Equal("recording 5", File.ReadAllText(Path.Combine(sTarget, "call5.WAV")))
         Assert.Equal(1, Usages(5, 1))
+
+        ' Calls of a cartable without the Play right are not copied.
+        frm.Close()
+        File.Delete(Path.Combine(sTarget, "call5.WAV"))
+        records = Open(1, "admin", True, "UPDATE UserCartables SET bPlay = 0 WHERE iUserId = 1 AND CartableId = 2")
+        records.FolderBrowserDialog1.SelectedPath = sTarget
+        DialogAnswer = DialogResult.OK
+        SelectFirstRows(records, 3)
+        Click(records, records.btnSendTo)
+        Assert.Equal({"call7.WAV"}, Directory.GetFiles(sTarget).Select(Function(f) Path.GetFileName(f)).ToArray)
     End Sub
 
     <Fact>

@@ -140,10 +140,16 @@ Public Class UsageReportTests
         list.timerOnline.Interval = 100
         WaitUntil(Function() list.dgv.Rows.Count = 10 AndAlso Not list.bw.IsBusy)
         Assert.Equal("2026/12/17", list.dgv.Rows(0).Cells(8).Value)
+        ' The poll itself fetched the newest usage row.
+        Dim temDB As DataTable = GetType(ucRecordUsagesList).GetField("m_temDB", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(list)
+        Assert.Equal("2026/12/17", temDB.Rows(0)("CHDATEG"))
     End Sub
 
     <Fact>
     Public Sub FilterOnACell_KeepsOnlyItsRows()
+        ' With no cell selected nothing is filtered.
+        list.dgv.ClearSelection()
+        Assert.False(list.RefreshFilter())
         Click(list.btnFilter)
         list.dgv.ClearSelection()
         list.dgv.Rows(1).Cells(4).Selected = True
@@ -319,7 +325,7 @@ Public Class UsageReportTests
     End Sub
 
     <Fact>
-    Public Sub FindAndViewFax_OpenTheFolderOrReportAMissingFile()
+    Public Sub FindAndViewFax_OpenTheFolderOrTheFaxOrReportAMissingFile()
         Dim sOpener As String = Path.Combine(Path.GetTempPath(), "opener")
         Directory.CreateDirectory(sOpener)
         File.WriteAllText(Path.Combine(sOpener, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & sOpener & "/opened" & vbLf)
@@ -339,7 +345,7 @@ Public Class UsageReportTests
         File.Delete(sOpener & "/opened")
         list.btnViewFax.PerformClick()
         WaitUntil(Function() File.Exists(sOpener & "/opened"))
-        Assert.Equal("/tmp/mitavo/records/Server1/card2channel1", File.ReadAllText(sOpener & "/opened").Trim)
+        Assert.Equal("/tmp/mitavo/records/Server1/card2channel1/call8.tif", File.ReadAllText(sOpener & "/opened").Trim)
         Assert.Equal(1, Usages("c0000000-0000-0000-0000-000000000008", 4))
 
         File.Delete(Path.Combine(RecordsFolder, "Server1/card2channel1/call3.WAV"))
@@ -365,20 +371,68 @@ Public Class UsageReportTests
         Assert.Equal(2, Usages(Call1, 1))
         Assert.Equal(0, Usages(Call2, 1))
         Assert.Contains("File", Dialogs)
+
+        ' In cartable-only mode a call whose cartables lack the Play right is not sent.
+        Scalar("UPDATE UserCartables SET bPlay = 0 WHERE iUserId = 1 AND CartableId = 2")
+        Open(1, "admin")
+        list.spldgv.Panel1Collapsed = False
+        File.Delete(Path.Combine(sTarget, "call1.WAV"))
+        list.FolderBrowserDialog1.SelectedPath = sTarget
+        SelectRows(0, 1)
+        list.btnSendTo.PerformClick()
+        Assert.Equal({"call1.WAV"}, Directory.GetFiles(sTarget).Select(Function(f) Path.GetFileName(f)).ToArray)
     End Sub
 
     <Fact>
     Public Sub PrintPreview_PagesALongList()
-        AddUsageRows(60, Call3)
+        AddUsageRows(40, Call3)
+        ' Every usage row has a comment, which prints as a band of its own below the row.
+        Scalar("UPDATE PlayedLog SET chComment = 'note ' || iId")
         Click(list.btnRefresh)
+        list.tsmiUsageComment.PerformClick()
         DialogAnswer = DialogResult.No
         list.btnPrintPriview.PerformClick()
         Assert.Equal(2, Dialogs.Count)
         Dim doc As Printing.PrintDocument = list.PrintPreviewDialog1.Document
-        Dim preview As New Printing.PreviewPrintController
-        doc.PrintController = preview
-        doc.Print()
-        Assert.True(preview.GetPreviewPageInfo().Length > 1)
+        Dim headers As New HashSet(Of Integer)
+        ' Bottom margins less than a comment band apart, so that pages end after a row and after a comment.
+        For iMargin As Integer = 100 To 200 Step 20
+            doc.DefaultPageSettings.Margins.Bottom = iMargin
+            Dim preview As New Printing.PreviewPrintController
+            doc.PrintController = preview
+            doc.Print()
+            Dim iRows As Integer = 0
+            Dim totals As New HashSet(Of String)
+            For Each info As Printing.PreviewPageInfo In preview.GetPreviewPageInfo()
+                ' A page is a bitmap of a pixel per 1/100 inch, with its table at the margins of 100.
+                Dim page As Bitmap = info.Image
+                Dim data As Imaging.BitmapData = page.LockBits(New Rectangle(Point.Empty, page.Size), Imaging.ImageLockMode.ReadOnly, Imaging.PixelFormat.Format32bppArgb)
+                Dim pixels(page.Width * page.Height - 1) As Integer
+                Runtime.InteropServices.Marshal.Copy(data.Scan0, pixels, 0, pixels.Length)
+                page.UnlockBits(data)
+                Dim Dark As Func(Of Integer, Integer, Boolean) = Function(x, y) Color.FromArgb(pixels(y * page.Width + x)).GetBrightness < 0.5
+                Dim iBottom As Integer = page.Height - iMargin
+                ' The table's right edge, and its band borders: the lines drawn across it.
+                Dim xRight As Integer = Enumerable.Range(100, 627).Last(Function(x) Dark(x, 101))
+                Dim lines As List(Of Integer) = Enumerable.Range(100, page.Height - 100).Where(Function(y) Enumerable.Range(100, xRight - 100).Count(Function(x) Dark(x, y)) > 0.9 * (xRight - 100)).ToList
+                Assert.True(lines.Last <= iBottom)
+                headers.Add(lines(1) - lines(0))
+                For i As Integer = 2 To lines.Count - 1
+                    ' A band as high as the header is a row, each of them drawn up to the right edge.
+                    If lines(i) - lines(i - 1) = lines(1) - lines(0) Then
+                        iRows += 1
+                        Assert.True(Dark(xRight, (lines(i) + lines(i - 1)) \ 2))
+                    End If
+                Next
+                ' The end of the centred "page of total" line below the date.
+                Dim xEnd As Integer = Enumerable.Range(340, 145).Last(Function(x) Enumerable.Range(iBottom + 31, 15).Any(Function(y) Dark(x, y)))
+                totals.Add(String.Concat(Enumerable.Range(xEnd - 20, 21).SelectMany(Function(x) Enumerable.Range(iBottom + 28, 20).Select(Function(y) If(Dark(x, y), "1", "0")))))
+                page.Dispose()
+            Next
+            Assert.Equal(list.dgv.Rows.Count, iRows)
+            Assert.Single(totals)
+        Next
+        Assert.Single(headers)
     End Sub
 
     <Fact>
