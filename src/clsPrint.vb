@@ -121,7 +121,6 @@ Public Class clsPrint
         Dim nWidth As Int16
         Dim nLeftOffset As Int16
         Dim nCount As Int16
-        Dim nRowsPerPage As Int16
         Dim nColumnCount As Long = 0
         Dim nSubHeader As Integer = -1
 
@@ -174,7 +173,7 @@ Public Class clsPrint
             ' advanced, so the same row starts the next page, with the row height restored.
             If iY + nHeaderHeight + nTempHeaderHeight >= e.MarginBounds.Height + e.MarginBounds.Top Then
                 nHeaderHeight = nTempHeaderHeight
-                DrawFooter(m_dgv, e, nRowsPerPage)
+                DrawFooter(m_dgv, e, nRowPos)
                 NewPage = True
                 nPageNo += 1
                 e.HasMorePages = True
@@ -281,16 +280,14 @@ Public Class clsPrint
                 ' Keeps nRowPos on the same row so the next pass draws its note band.
                 nSub = 2
             End If
-            ' Counts bands on this page, note bands included.
-            nRowsPerPage += 1
         End While
-        DrawFooter(m_dgv, e, nRowsPerPage)
+        DrawFooter(m_dgv, e, nRowPos)
         e.HasMorePages = False
     End Sub
-    Private Sub DrawFooter(ByRef dgv As DataGridView, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal RowsPerPage As Integer)
+    Private Sub DrawFooter(ByRef dgv As DataGridView, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal RowsPrinted As Integer)
         ' Estimates the page total from the rows that page 1 held. For example, 95 rows at 40 a
         ' page gives "1 of 3" on every page.
-        If nPageNo = 1 Then nFirstPageRows = nRowPos
+        If nPageNo = 1 Then nFirstPageRows = RowsPrinted
         Dim PageNo As String = nPageNo.ToString + " of " + Math.Ceiling(dgv.RowCount / nFirstPageRows).ToString
         ' Placed 200 left of where the page number would sit if right-aligned. It shares the
         ' date's line, 20 below the margin; the centred page number is 31 below.
