@@ -94,9 +94,9 @@ Partial Public Class frmSearch
             chkAllActionType_Click(Me, Nothing)
             Me.FromUsageDate.SelectedDateTime = dtFirst
             Me.ToUsageDate.SelectedDateTime = dtLast
-            Me.nudFromUsageTime.Value = Me.nudFromUsageTime.Value.Date
-            Me.nudToUsageTime.Value = Me.nudToUsageTime.Value.Date.Add(tsLastTime)
-            Me.nudUsageُSumFrom.Value = Me.nudUsageُSumFrom.Minimum
+            Me.dFromUsageTime.Value = Me.dFromUsageTime.Value.Date
+            Me.dToUsageTime.Value = Me.dToUsageTime.Value.Date.Add(tsLastTime)
+            Me.nudUsageSumFrom.Value = Me.nudUsageSumFrom.Minimum
             Me.nudUsageSumTo.Value = Me.nudUsageSumTo.Maximum
         Catch ex As Exception
             AddTextLog(ex.Message, "FNewSearch")
@@ -259,8 +259,7 @@ Partial Public Class frmSearch
 
             ' Unchecking the all-users box leaves the user items as they are. Only checking it
             ' selects every item.
-            Dim ni As Integer = Me.lvFUsers.Items.Count - 1
-            For i As Integer = 0 To ni
+            For i As Integer = 0 To Me.lvFUsers.Items.Count - 1
                 Me.lvFUsers.Items(i).Checked = True
             Next
         Catch ex As Exception
@@ -269,8 +268,7 @@ Partial Public Class frmSearch
     Private Sub chkAllCartables_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFAllCartables.Click
         Try
             ' Runs whatever the box state is, checking every cartable.
-            Dim ni As Integer = Me.lvFCartables.Items.Count - 1
-            For i As Integer = 0 To ni
+            For i As Integer = 0 To Me.lvFCartables.Items.Count - 1
                 Me.lvFCartables.Items(i).Checked = True
             Next
         Catch ex As Exception
@@ -312,9 +310,7 @@ Partial Public Class frmSearch
             Dim bAny As Boolean = False
             ' With an empty list bAll stays True, so the all-cartables box ends up checked.
             Dim bAll As Boolean = True
-            Dim ni As Integer = Me.lvFCartables.Items.Count - 1
-
-            For i As Integer = 0 To ni
+            For i As Integer = 0 To Me.lvFCartables.Items.Count - 1
                 If Me.lvFCartables.Items(i) IsNot Nothing Then
                     bAny = bAny Or Me.lvFCartables.Items(i).Checked
                     bAll = bAll And Me.lvFCartables.Items(i).Checked
@@ -331,20 +327,19 @@ Partial Public Class frmSearch
     End Sub
 
     ''' <summary>
-    ''' Shared by every instance of the form. The background worker writes it, and RefreshCards_1
+    ''' Shared by every instance of the form. The background worker writes it, and RefreshCards
     ''' reads it on the UI thread.
     ''' </summary>
     Public Shared tb As DataSet
-    Public Sub RefreshCards_1()
+    Public Sub RefreshCards()
         Try
             ' The rows of Tables(1) make the server level (rsid, servername) and the rows of
-            ' Tables(2) make the card level. The variable names do not match the level each table
-            ' fills.
+            ' Tables(2) make the card level.
             Dim tChannels As DataTable = tb.Tables(0)
-            Dim tCards As DataTable = tb.Tables(1)
-            Dim tRecordServers As DataTable = tb.Tables(2)
+            Dim tRecordServers As DataTable = tb.Tables(1)
+            Dim tCards As DataTable = tb.Tables(2)
 
-            Dim rsRS() As DataRow = tCards.Select("", "serverName")
+            Dim rsRS() As DataRow = tRecordServers.Select("", "serverName")
             Dim rsC() As DataRow = Nothing
             Dim rsCH() As DataRow = Nothing
 
@@ -355,7 +350,7 @@ Partial Public Class frmSearch
 
             For i As Integer = 0 To rsRS.Length - 1
 
-                rsC = tRecordServers.Select("RecordServerId = " & rsRS(i)("rsid").ToString, "CardNum")
+                rsC = tCards.Select("RecordServerId = " & rsRS(i)("rsid").ToString, "CardNum")
                 ' The index in the key keeps keys distinct when two servers share a name. Image
                 ' indexes 0, 1 and 2 mark server, card and channel.
                 tvFCard.Nodes.Add(rsRS(i)("servername").ToString & i.ToString, rsRS(i)("servername").ToString, 0)
@@ -443,7 +438,7 @@ Partial Public Class frmSearch
 
     Private Sub bwRefreshCards_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwRefreshCards.RunWorkerCompleted
         Try
-            RefreshCards_1()
+            RefreshCards()
         Catch ex As Exception
         End Try
     End Sub
@@ -856,14 +851,14 @@ Partial Public Class frmSearch
         If Me.FromUsageDate.SelectedDateTime > dtFirst OrElse Me.ToUsageDate.SelectedDateTime < dtLast Then
             FAddCondition(sQuery, "p.chDateP BETWEEN N'" & FPersianDate(Me.FromUsageDate.SelectedDateTime) & "' AND N'" & FPersianDate(Me.ToUsageDate.SelectedDateTime) & "'")
         End If
-        If FNarrowsDay(Me.nudFromUsageTime, Me.nudToUsageTime) Then
-            FAddCondition(sQuery, "p.chTime BETWEEN N'" & Me.nudFromUsageTime.Value.ToString("HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "' AND N'" & Me.nudToUsageTime.Value.ToString("HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'")
+        If FNarrowsDay(Me.dFromUsageTime, Me.dToUsageTime) Then
+            FAddCondition(sQuery, "p.chTime BETWEEN N'" & Me.dFromUsageTime.Value.ToString("HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "' AND N'" & Me.dToUsageTime.Value.ToString("HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & "'")
         End If
         ' Summed usage time: the users whose usages add up, over the lengths of the calls they
         ' used, to a total within the range.
-        If Me.nudUsageُSumFrom.Value > Me.nudUsageُSumFrom.Minimum OrElse Me.nudUsageSumTo.Value < Me.nudUsageSumTo.Maximum Then
+        If Me.nudUsageSumFrom.Value > Me.nudUsageSumFrom.Minimum OrElse Me.nudUsageSumTo.Value < Me.nudUsageSumTo.Maximum Then
             FAddCondition(sQuery, "p.iUserId IN (SELECT pu.iUserId FROM PlayedLog pu INNER JOIN OfflineCallInfo iu ON pu.CallId = iu.CallId GROUP BY pu.iUserId HAVING SUM(iu.Duration) BETWEEN " & _
-                CInt(Me.nudUsageُSumFrom.Value) & " AND " & CInt(Me.nudUsageSumTo.Value) & ")")
+                CInt(Me.nudUsageSumFrom.Value) & " AND " & CInt(Me.nudUsageSumTo.Value) & ")")
         End If
         Return sQuery
     End Function

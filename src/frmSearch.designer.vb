@@ -122,12 +122,12 @@ Partial Class frmSearch
         Me.bwListView = New System.ComponentModel.BackgroundWorker
         Me.Label1 = New System.Windows.Forms.Label
         Me.Label5 = New System.Windows.Forms.Label
-        Me.nudUsageُSumFrom = New System.Windows.Forms.NumericUpDown
+        Me.nudUsageSumFrom = New System.Windows.Forms.NumericUpDown
         Me.Label6 = New System.Windows.Forms.Label
         Me.nudUsageSumTo = New System.Windows.Forms.NumericUpDown
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
-        Me.nudFromUsageTime = New System.Windows.Forms.DateTimePicker
-        Me.nudToUsageTime = New System.Windows.Forms.DateTimePicker
+        Me.dFromUsageTime = New System.Windows.Forms.DateTimePicker
+        Me.dToUsageTime = New System.Windows.Forms.DateTimePicker
         Me.Label26 = New System.Windows.Forms.Label
         Me.lblFSys = New System.Windows.Forms.Label
         Me.lblFUser = New System.Windows.Forms.Label
@@ -182,7 +182,7 @@ Partial Class frmSearch
         Me.cmsF.SuspendLayout()
         Me.gbCallType.SuspendLayout()
         Me.gbComment.SuspendLayout()
-        CType(Me.nudUsageُSumFrom, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudUsageSumFrom, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.nudUsageSumTo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox1.SuspendLayout()
         Me.gbUsageType.SuspendLayout()
@@ -1366,13 +1366,13 @@ Partial Class frmSearch
         Me.Label5.TabIndex = 2
         Me.Label5.Text = "از"
         '
-        'nudUsageُSumFrom
+        'nudUsageSumFrom
         '
-        Me.nudUsageُSumFrom.Location = New System.Drawing.Point(146, 26)
-        Me.nudUsageُSumFrom.Maximum = New Decimal(New Integer() {999999, 0, 0, 0})
-        Me.nudUsageُSumFrom.Name = "nudUsageُSumFrom"
-        Me.nudUsageُSumFrom.Size = New System.Drawing.Size(76, 21)
-        Me.nudUsageُSumFrom.TabIndex = 3
+        Me.nudUsageSumFrom.Location = New System.Drawing.Point(146, 26)
+        Me.nudUsageSumFrom.Maximum = New Decimal(New Integer() {999999, 0, 0, 0})
+        Me.nudUsageSumFrom.Name = "nudUsageSumFrom"
+        Me.nudUsageSumFrom.Size = New System.Drawing.Size(76, 21)
+        Me.nudUsageSumFrom.TabIndex = 3
         '
         'Label6
         '
@@ -1399,34 +1399,34 @@ Partial Class frmSearch
         Me.GroupBox1.Controls.Add(Me.nudUsageSumTo)
         Me.GroupBox1.Controls.Add(Me.Label1)
         Me.GroupBox1.Controls.Add(Me.Label5)
-        Me.GroupBox1.Controls.Add(Me.nudUsageُSumFrom)
+        Me.GroupBox1.Controls.Add(Me.nudUsageSumFrom)
         Me.GroupBox1.Location = New System.Drawing.Point(492, 431)
         Me.GroupBox1.Name = "GroupBox1"
         Me.GroupBox1.Size = New System.Drawing.Size(255, 101)
         Me.GroupBox1.TabIndex = 13
         Me.GroupBox1.TabStop = False
         '
-        'nudFromUsageTime
+        'dFromUsageTime
         '
-        Me.nudFromUsageTime.Format = System.Windows.Forms.DateTimePickerFormat.Time
-        Me.nudFromUsageTime.Location = New System.Drawing.Point(118, 277)
-        Me.nudFromUsageTime.Name = "nudFromUsageTime"
-        Me.nudFromUsageTime.RightToLeftLayout = True
-        Me.nudFromUsageTime.ShowUpDown = True
-        Me.nudFromUsageTime.Size = New System.Drawing.Size(87, 21)
-        Me.nudFromUsageTime.TabIndex = 7
-        Me.nudFromUsageTime.Value = New Date(2008, 2, 26, 0, 0, 0, 0)
+        Me.dFromUsageTime.Format = System.Windows.Forms.DateTimePickerFormat.Time
+        Me.dFromUsageTime.Location = New System.Drawing.Point(118, 277)
+        Me.dFromUsageTime.Name = "dFromUsageTime"
+        Me.dFromUsageTime.RightToLeftLayout = True
+        Me.dFromUsageTime.ShowUpDown = True
+        Me.dFromUsageTime.Size = New System.Drawing.Size(87, 21)
+        Me.dFromUsageTime.TabIndex = 7
+        Me.dFromUsageTime.Value = New Date(2008, 2, 26, 0, 0, 0, 0)
         '
-        'nudToUsageTime
+        'dToUsageTime
         '
-        Me.nudToUsageTime.Format = System.Windows.Forms.DateTimePickerFormat.Time
-        Me.nudToUsageTime.Location = New System.Drawing.Point(9, 277)
-        Me.nudToUsageTime.Name = "nudToUsageTime"
-        Me.nudToUsageTime.RightToLeftLayout = True
-        Me.nudToUsageTime.ShowUpDown = True
-        Me.nudToUsageTime.Size = New System.Drawing.Size(87, 21)
-        Me.nudToUsageTime.TabIndex = 0
-        Me.nudToUsageTime.Value = New Date(2008, 2, 26, 12, 59, 0, 0)
+        Me.dToUsageTime.Format = System.Windows.Forms.DateTimePickerFormat.Time
+        Me.dToUsageTime.Location = New System.Drawing.Point(9, 277)
+        Me.dToUsageTime.Name = "dToUsageTime"
+        Me.dToUsageTime.RightToLeftLayout = True
+        Me.dToUsageTime.ShowUpDown = True
+        Me.dToUsageTime.Size = New System.Drawing.Size(87, 21)
+        Me.dToUsageTime.TabIndex = 0
+        Me.dToUsageTime.Value = New Date(2008, 2, 26, 12, 59, 0, 0)
         '
         'Label26
         '
@@ -1666,12 +1666,12 @@ Partial Class frmSearch
         '
         'gbFPlay
         '
-        Me.gbFPlay.Controls.Add(Me.nudFromUsageTime)
+        Me.gbFPlay.Controls.Add(Me.dFromUsageTime)
         Me.gbFPlay.Controls.Add(Me.chkFMarked)
         Me.gbFPlay.Controls.Add(Me.Label28)
         Me.gbFPlay.Controls.Add(Me.Label8)
         Me.gbFPlay.Controls.Add(Me.Label26)
-        Me.gbFPlay.Controls.Add(Me.nudToUsageTime)
+        Me.gbFPlay.Controls.Add(Me.dToUsageTime)
         Me.gbFPlay.Controls.Add(Me.chkFAllUsers)
         Me.gbFPlay.Controls.Add(Me.Label7)
         Me.gbFPlay.Controls.Add(Me.ToUsageDate)
@@ -1766,7 +1766,7 @@ Partial Class frmSearch
         Me.gbCallType.PerformLayout()
         Me.gbComment.ResumeLayout(False)
         Me.gbComment.PerformLayout()
-        CType(Me.nudUsageُSumFrom, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudUsageSumFrom, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.nudUsageSumTo, System.ComponentModel.ISupportInitialize).EndInit()
         Me.GroupBox1.ResumeLayout(False)
         Me.GroupBox1.PerformLayout()

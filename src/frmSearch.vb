@@ -146,20 +146,12 @@ Partial Public Class frmSearch
     Friend WithEvents bwListView As System.ComponentModel.BackgroundWorker
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    ''' <summary>
-    ''' The name holds a combining mark after "Usage", so code must use it exactly as written here;
-    ''' typing the plain name used by nudUsageSumTo will not bind to this control.
-    ''' </summary>
-    Friend WithEvents nudUsageُSumFrom As System.Windows.Forms.NumericUpDown
+    Friend WithEvents nudUsageSumFrom As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents nudUsageSumTo As System.Windows.Forms.NumericUpDown
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    ''' <summary>
-    ''' Despite the nud prefix, these two are DateTimePicker controls, so their Value is a DateTime,
-    ''' not a Decimal.
-    ''' </summary>
-    Friend WithEvents nudFromUsageTime As System.Windows.Forms.DateTimePicker
-    Friend WithEvents nudToUsageTime As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dFromUsageTime As System.Windows.Forms.DateTimePicker
+    Friend WithEvents dToUsageTime As System.Windows.Forms.DateTimePicker
     Friend WithEvents Label26 As System.Windows.Forms.Label
     Friend WithEvents lblFSys As System.Windows.Forms.Label
     Friend WithEvents lblFUser As System.Windows.Forms.Label

@@ -281,7 +281,7 @@ Public Class SearchTests
         srch.cmbFSys.Text = ""
         srch.FromUsageDate.SelectedDateTime = New Date(2026, 12, 12)
         srch.ToUsageDate.SelectedDateTime = New Date(2026, 12, 13)
-        srch.nudFromUsageTime.Value = srch.nudFromUsageTime.Value.Date.AddHours(10)
+        srch.dFromUsageTime.Value = srch.dFromUsageTime.Value.Date.AddHours(10)
         Search()
         ' 1405/09/21 and 22 from 10:00: the operator's send and play and the admin's lock.
         Assert.Equal(3, list.dgv.Rows.Count)
