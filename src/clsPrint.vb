@@ -245,9 +245,9 @@ Public Class clsPrint
 
                                 ' Reverse numbering. With m_nCount 50, row 0 shows 50 and row 49
                                 ' shows 1.
-                                If oRow.Cells(nCount).ColumnIndex = 47 Then
+                                If oRow.Cells(nCount).ColumnIndex = ucRecordUsagesList.DgvColumn.Row Then
                                     RowText = m_nCount - oRow.Cells(nCount).RowIndex
-                                ElseIf oRow.Cells(nCount).ColumnIndex = 49 OrElse oRow.Cells(nCount).ColumnIndex = 48 Then
+                                ElseIf oRow.Cells(nCount).ColumnIndex = ucRecordUsagesList.DgvColumn.Action OrElse oRow.Cells(nCount).ColumnIndex = ucRecordUsagesList.DgvColumn.ActionType Then
                                     If Not IsDBNull(m_dgv.Rows(oRow.Cells(nCount).RowIndex).Cells(12).Value) Then
                                         Dim nAction As Integer = m_dgv.Rows(oRow.Cells(nCount).RowIndex).Cells(12).Value
                                         If Not IsDBNull(m_dgv.Rows(oRow.Cells(nCount).RowIndex).Cells(10).Value) AndAlso m_dgv.Rows(oRow.Cells(nCount).RowIndex).Cells(10).Value = 1 Then

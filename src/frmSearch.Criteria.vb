@@ -393,8 +393,6 @@ Partial Public Class frmSearch
                 Return True
             End If
 
-            Dim strFilter As String = ""
-
             sCardNum = sCardNum.Replace(" ", "").ToUpper.Replace("CARD", "")
             sChannelNum = sChannelNum.Replace(" ", "")
             sServerName = sServerName.Replace(" ", "").ToUpper

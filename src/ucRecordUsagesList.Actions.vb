@@ -19,20 +19,16 @@ Partial Public Class ucRecordUsagesList
     ''' </summary>
     Private Function IsCartableAccessibale(ByVal oCartable As String, ByVal action As enmAction) As Boolean
         Try
-            oCartable = oCartable.ToString().Replace(" ", "")
+            oCartable = oCartable.Replace(" ", "")
             If Not oCartable.Contains("|") Then
                 oCartable = "|" + oCartable + "|"
             End If
-
-            Dim s() As String
-            Dim sError As String = ""
-            s = oCartable.Split(sDelimiter, StringSplitOptions.RemoveEmptyEntries)
 
             If m_uc.m_UserInfo.arCartabls Is Nothing Then
                 Return False
             End If
             For i As Integer = 0 To m_uc.m_UserInfo.arCartabls.Count - 1
-                If oCartable.ToString.Contains("|" + m_uc.m_UserInfo.arCartabls.Item(i).m_sId.ToString + "|") Then
+                If oCartable.Contains("|" + m_uc.m_UserInfo.arCartabls.Item(i).m_sId.ToString + "|") Then
                     Select Case action
                         Case enmAction.Delete
                             If m_uc.m_UserInfo.arCartabls.Item(i).m_bDelete = True Then
@@ -386,7 +382,7 @@ Partial Public Class ucRecordUsagesList
             Dim sFilePath As String
 
             For i As Integer = 0 To (dgv.SelectedRows.Count - 1)
-                sFilePath = clsFileInfo.GetFilePath(CStr(dgv.SelectedRows(i).Cells(36).Value))
+                sFilePath = clsFileInfo.GetFilePath(CStr(dgv.SelectedRows(i).Cells(DgvColumn.Path).Value))
                 Dim sRecID As String = dgv.SelectedRows(i).Cells(0).Value.ToString()
 
                 ' In cartable-only mode a row whose cartables lack Play permission is not copied.
@@ -435,7 +431,7 @@ Partial Public Class ucRecordUsagesList
                 Exit Sub
             End If
 
-            Dim sFilePath As String = clsFileInfo.GetFilePath(CStr(dgv.SelectedRows(0).Cells(36).Value))
+            Dim sFilePath As String = clsFileInfo.GetFilePath(CStr(dgv.SelectedRows(0).Cells(DgvColumn.Path).Value))
             Dim sRecID As String = dgv.SelectedRows(0).Cells(0).Value.ToString()
 
             ' Rights are checked before logging, and the log is written before the path check, so
@@ -634,7 +630,7 @@ Partial Public Class ucRecordUsagesList
             End If
 
 
-            Dim sFilePath As String = clsFileInfo.GetFilePath(CStr(dgv.SelectedRows(0).Cells(36).Value))
+            Dim sFilePath As String = clsFileInfo.GetFilePath(CStr(dgv.SelectedRows(0).Cells(DgvColumn.Path).Value))
             Dim sRecID As String = dgv.SelectedRows(0).Cells(0).Value.ToString()
 
             If AddDBLog(sRecID, clsPlayedLog.CallInfoActionType.ViewFax, False) = False Then
@@ -665,7 +661,7 @@ Partial Public Class ucRecordUsagesList
             End If
 
 
-            Dim sFilePath As String = clsFileInfo.GetFilePath(CStr(dgv.SelectedRows(0).Cells(36).Value))
+            Dim sFilePath As String = clsFileInfo.GetFilePath(CStr(dgv.SelectedRows(0).Cells(DgvColumn.Path).Value))
             Dim sRecID As String = dgv.SelectedRows(0).Cells(0).Value.ToString()
 
             If Me.IsOnlyCartable() = True AndAlso IsAccessibaleInCartables(CStr(dgv.SelectedRows(0).Index), enmAction.Play) = False Then
@@ -733,8 +729,8 @@ Partial Public Class ucRecordUsagesList
             End If
             sOld = sOld.Replace(" ", "")
             For i As Integer = 0 To schecked.Length - 1
-                If IsCartableAccessibale(schecked.GetValue(i).ToString, enmAction.Delete) = True Then
-                    sOld = sOld.Replace("|" + schecked.GetValue(i).ToString + "|", "|")
+                If IsCartableAccessibale(schecked(i), enmAction.Delete) = True Then
+                    sOld = sOld.Replace("|" + schecked(i) + "|", "|")
                 End If
             Next
             If sOld = "|" Then

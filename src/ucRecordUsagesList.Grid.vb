@@ -303,12 +303,12 @@ Partial Public Class ucRecordUsagesList
         m_print = New clsPrint
     End Sub
     ''' <summary>
-    ''' Column 24 holds the call type code, using the same values as GetCallType. A null code gives
-    ''' Aqua.
+    ''' The call type column holds the call type code, using the same values as GetCallType. A null
+    ''' code gives Aqua.
     ''' </summary>
     Private Function GetRowColor(ByVal iIndex As Integer) As System.Drawing.Color
         Dim obj As Object
-        obj = dgv.Rows(iIndex).Cells(24).Value
+        obj = dgv.Rows(iIndex).Cells(DgvColumn.CallType).Value
         If IsDBNull(obj) Then
             Return Color.Aqua
         End If
@@ -527,7 +527,7 @@ Partial Public Class ucRecordUsagesList
                     Case DgvColumn.Row
                         ' Rows are numbered downward from the total across pages. With nCount = 250
                         ' and m_iStart = 100, row 0 shows 150 and row 1 shows 149.
-                        e.Value = CDbl(nCount.ToString) - m_iStart - e.RowIndex
+                        e.Value = nCount - m_iStart - e.RowIndex
                     Case DgvColumn.CartableName
                         Dim col As Color = Color.Black
                         e.Value = GetCartableName(e.RowIndex, col)
@@ -678,7 +678,6 @@ Partial Public Class ucRecordUsagesList
 
     Private Sub btnCommentSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCommentSave.Click
         Try
-            Dim iRow As Integer = dgv.SelectedRows(0).Index
             Dim id As String = dgv.SelectedRows(0).Cells(0).Value.ToString
             Dim iId As Object = dgv.SelectedRows(0).Cells(1).Value
             Dim bRet As Boolean

@@ -120,18 +120,18 @@ Partial Public Class ucRecordUsagesList
             dgv.Columns(1).Visible = False
             dgv.Columns(16).Visible = False
             dgv.Columns(0).Visible = False
-            dgv.Columns(24).SortMode = DataGridViewColumnSortMode.Automatic
+            dgv.Columns(DgvColumn.CallType).SortMode = DataGridViewColumnSortMode.Automatic
             dgv.Columns(41).Visible = False
-            dgv.Columns(23).SortMode = DataGridViewColumnSortMode.Automatic
-            dgv.Columns(37).SortMode = DataGridViewColumnSortMode.Automatic
-            dgv.Columns(26).SortMode = DataGridViewColumnSortMode.Automatic
-            dgv.Columns(30).SortMode = DataGridViewColumnSortMode.Automatic
+            dgv.Columns(DgvColumn.CIDType).SortMode = DataGridViewColumnSortMode.Automatic
+            dgv.Columns(DgvColumn.DayOfweek).SortMode = DataGridViewColumnSortMode.Automatic
+            dgv.Columns(DgvColumn.Duration).SortMode = DataGridViewColumnSortMode.Automatic
+            dgv.Columns(DgvColumn.EndSaveMode).SortMode = DataGridViewColumnSortMode.Automatic
 
-            dgv.Columns(29).SortMode = DataGridViewColumnSortMode.Automatic
+            dgv.Columns(DgvColumn.StartSaveMode).SortMode = DataGridViewColumnSortMode.Automatic
 
             dgv.Columns(42).Visible = False
             dgv.Columns(15).Visible = False
-            dgv.Columns(48).Visible = True
+            dgv.Columns(DgvColumn.ActionType).Visible = True
             dgv.Columns(44).Visible = False
             dgv.Columns(46).Visible = False
             dgv.Columns(40).Visible = False
@@ -161,10 +161,7 @@ Partial Public Class ucRecordUsagesList
 
                 Dim sStartRow, sLastRow, sCount As String
                 sStartRow = (m_iStart + 1).ToString
-                ' With one String operand, + converts the row count to a number and adds, so this
-                ' is a sum, not a concatenation. For example, m_iStart = 100 and 50 rows give the
-                ' range [101-150].
-                sLastRow = (dgv.Rows.Count.ToString + m_iStart).ToString
+                sLastRow = (dgv.Rows.Count + m_iStart).ToString
 
                 sCount = nCount.ToString
                 ' Digits are swapped one at a time. The native digits are not ASCII digits, so a
@@ -184,7 +181,7 @@ Partial Public Class ucRecordUsagesList
                 RaiseEvent FormTextChanged(Me.Text)
 
             Else
-                Me.Text = "[" & (m_iStart + 1).ToString & " - " & (dgv.Rows.Count.ToString + m_iStart).ToString & "] " & "From" & " " & nCount.ToString & " Record(s) "
+                Me.Text = "[" & (m_iStart + 1).ToString & " - " & (dgv.Rows.Count + m_iStart).ToString & "] " & "From" & " " & nCount.ToString & " Record(s) "
                 RaiseEvent FormTextChanged(Me.Text)
             End If
             ' The first page is the newest, so First and Up (newer) are disabled at offset 0.
@@ -456,10 +453,10 @@ Partial Public Class ucRecordUsagesList
                     If sFilter.Length > 0 Then
                         sFilter &= " And "
                     End If
-                    ' Cells in columns 48 and 49 filter on the value of column 12 in the same row,
-                    ' under the column name mapped for 48 or 49. Every other cell filters on its
-                    ' own value. Quotes are doubled so a value cannot end the SQL literal.
-                    If dgv.SelectedCells(i).ColumnIndex = 49 OrElse dgv.SelectedCells.Item(i).ColumnIndex = 48 Then
+                    ' Cells in the Action and ActionType columns filter on the value of column 12 in
+                    ' the same row, under the column name mapped for them. Every other cell filters
+                    ' on its own value. Quotes are doubled so a value cannot end the SQL literal.
+                    If dgv.SelectedCells(i).ColumnIndex = DgvColumn.Action OrElse dgv.SelectedCells.Item(i).ColumnIndex = DgvColumn.ActionType Then
                         sFilter &= sColumnNames(dgv.SelectedCells(i).ColumnIndex) & "='" & dgv.Rows(dgv.SelectedCells(i).RowIndex).Cells(12).Value.ToString.Replace("'", "''") & "' "
 
                     Else
@@ -535,10 +532,7 @@ Partial Public Class ucRecordUsagesList
             If hour > 24 Then
                 Dim t As New TimeSpan(hour, min, sec)
 
-                Dim sTS As String = ""
-                sTS = t.Days.ToString & " Day(s) and " & t.Hours.ToString("00") & ":" & min.ToString("00") & ":" & sec.ToString("00")
-
-                Return sTS
+                Return t.Days.ToString & " Day(s) and " & t.Hours.ToString("00") & ":" & min.ToString("00") & ":" & sec.ToString("00")
 
             Else
                 sResult = hour.ToString("00") & ":" & min.ToString("00") & ":" & sec.ToString("00")

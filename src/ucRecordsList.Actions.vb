@@ -126,7 +126,6 @@ Partial Public Class ucRecordsList
     End Sub
     Private Sub btnCommentSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCommentSave.Click
         Try
-            Dim iRow As Integer = dgv.SelectedRows(0).Index
             Dim sCallId As String = dgv.SelectedRows(0).Cells(3).Value.ToString
             If (m_db Is Nothing) Then
                 m_db = New NorvivexCoDataBaseManagement.clsOfflineCallInfo
@@ -210,14 +209,12 @@ Partial Public Class ucRecordsList
 
     Private Function IsCartableAccessibale(ByVal oCartable As String, ByVal action As enmAction) As Boolean
         Try
-            oCartable = oCartable.ToString.Replace(" ", "")
+            oCartable = oCartable.Replace(" ", "")
             ' A single id without pipes, such as "5", becomes "|5|" so the match below can find
             ' it.
             If Not oCartable.Contains("|") Then
                 oCartable = "|" & oCartable & "|"
             End If
-            Dim str As String = ""
-            Dim arrCartable() As String = oCartable.Split(sDelimiter, System.StringSplitOptions.RemoveEmptyEntries)
             ' A user with no folder list is denied every action.
             If (m_uc.m_UserInfo.arCartabls Is Nothing) Then
                 Return False
@@ -225,7 +222,7 @@ Partial Public Class ucRecordsList
             For iCartable As Integer = 0 To m_uc.m_UserInfo.arCartabls.Count - 1
                 ' Ids are matched with a pipe on both sides so that id 1 does not match 12. The
                 ' first folder that grants the action allows it.
-                If oCartable.ToString.Contains("|" & m_uc.m_UserInfo.arCartabls.Item(iCartable).m_sId.ToString & "|") Then
+                If oCartable.Contains("|" & m_uc.m_UserInfo.arCartabls.Item(iCartable).m_sId.ToString & "|") Then
                     Select Case action
                         Case enmAction.Delete
                             If m_uc.m_UserInfo.arCartabls.Item(iCartable).m_bDelete Then
@@ -457,7 +454,7 @@ Partial Public Class ucRecordsList
             End If
             If (FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK) Then
                 For i As Integer = 0 To dgv.SelectedRows.Count - 1
-                    Dim sSource As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(i).Cells(25).Value)
+                    Dim sSource As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(i).Cells(DgvColumn.Path).Value)
                     Dim sCallId As String = dgv.SelectedRows(i).Cells(3).Value.ToString
                     ' In cartable-only mode a row whose cartables lack Play permission is not copied.
                     If IsOnlyCartable AndAlso Not IsAccessibaleInCartables(dgv.SelectedRows(i).Index, enmAction.Play) Then
@@ -503,7 +500,7 @@ Partial Public Class ucRecordsList
             If Not btnFindTarget.Enabled Then
                 Exit Sub
             End If
-            Dim sFilePath As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(0).Cells(25).Value.ToString)
+            Dim sFilePath As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(0).Cells(DgvColumn.Path).Value.ToString)
             Dim sCallId As String = dgv.SelectedRows(0).Cells(3).Value.ToString
             ' Rights are checked before logging, and the usage row is written before the path
             ' check, so a missing file is still logged.
@@ -587,7 +584,7 @@ Partial Public Class ucRecordsList
             If Not btnViewFax.Enabled Then
                 Exit Sub
             End If
-            Dim sFilePath As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(0).Cells(25).Value.ToString)
+            Dim sFilePath As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(0).Cells(DgvColumn.Path).Value.ToString)
             Dim sCallId As String = dgv.SelectedRows(0).Cells(3).Value.ToString
             If Not AddDBLog(sCallId, NorvivexCoDataBaseManagement.clsPlayedLog.CallInfoActionType.ViewFax, False) Then
                 Exit Sub
@@ -609,7 +606,7 @@ Partial Public Class ucRecordsList
             If Not btnGPlay.Enabled Then
                 Exit Sub
             End If
-            Dim sFilePath As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(0).Cells(25).Value.ToString)
+            Dim sFilePath As String = NorvivexSecurityManager.clsFileInfo.GetFilePath(dgv.SelectedRows(0).Cells(DgvColumn.Path).Value.ToString)
             Dim sCallId As String = dgv.SelectedRows(0).Cells(3).Value.ToString
             If IsOnlyCartable AndAlso Not IsAccessibaleInCartables(dgv.SelectedRows(0).Index, enmAction.Play) Then
                 Exit Sub
@@ -664,8 +661,8 @@ Partial Public Class ucRecordsList
             ' Each checked folder the user may delete from is removed. For example, "|3|7|"
             ' without 3 becomes "|7|". Removing every folder leaves "|", which is returned as "".
             For i As Integer = 0 To schecked.Length - 1
-                If IsCartableAccessibale(schecked(i).ToString(), enmAction.Delete) Then
-                    sOld = sOld.Replace("|" & schecked(i).ToString & "|", "|")
+                If IsCartableAccessibale(schecked(i), enmAction.Delete) Then
+                    sOld = sOld.Replace("|" & schecked(i) & "|", "|")
                 End If
             Next
             If sOld = "|" Then
@@ -865,7 +862,7 @@ Partial Public Class ucRecordsList
             If (Not e.Argument Is Nothing) Then
                 e.Result = New Object
                 m_temDB.Clear()
-                GoTo L
+                GoTo LoadCartables
             End If
             cmd.CommandText = m_sSumQuery
             Dim oCount As Object = cmd.ExecuteScalar
@@ -890,7 +887,7 @@ Partial Public Class ucRecordsList
                     If (iCount > nCount AndAlso iCount > 0) Then
                         connection = m_sql.SimpleConnectToDB(connection)
                         cmd.CommandTimeout = 200
-                        cmd.CommandText = m_sFillQuery & "" & m_sOrder
+                        cmd.CommandText = m_sFillQuery & m_sOrder
                         ' Only the newest rows are fetched, by rewriting the TOP clause of the
                         ' ordered page query. For example, with nCount 120 and a current count of
                         ' 125, "SELECT TOP <m_iCount>" becomes "Select Top 5". The replacement
@@ -930,7 +927,7 @@ Partial Public Class ucRecordsList
         Try
             connection = m_sql.SimpleConnectToDB(connection)
             cmd.CommandTimeout = 200
-            cmd.CommandText = m_sFillQuery & "" & m_sOrder
+            cmd.CommandText = m_sFillQuery & m_sOrder
             cmd.Connection = connection
             da.SelectCommand = cmd
             Dim tbNew As New DataTable
@@ -947,7 +944,7 @@ Partial Public Class ucRecordsList
             MsgBox(ex.Message)
         End Try
 
-L:
+LoadCartables:
         Try
             connection = m_sql.SimpleConnectToDB(connection)
             cmd.CommandTimeout = 200

@@ -258,9 +258,7 @@ Partial Public Class ucRecordsList
             ' "24:00:00".
             If ihours > 24 Then
                 Dim iTotalsum As New TimeSpan(ihours, iMinutes, iseconds)
-                Dim sRet As String = ""
-                sRet = iTotalsum.Days.ToString & " Day(s) and " & iTotalsum.Hours.ToString("00") & ":" & iMinutes.ToString("00") & ":" & iseconds.ToString("00")
-                Return sRet
+                Return iTotalsum.Days.ToString & " Day(s) and " & iTotalsum.Hours.ToString("00") & ":" & iMinutes.ToString("00") & ":" & iseconds.ToString("00")
             Else
                 Return ihours.ToString("00") & ":" & iMinutes.ToString("00") & ":" & iseconds.ToString("00")
             End If
@@ -419,9 +417,9 @@ Partial Public Class ucRecordsList
     End Sub
 
     Private Function GetRowColor(ByVal iIndex As Integer) As Color
-        ' Cell 13 holds the call-type code, using the same values as GetCallType. Codes other than
-        ' 0, 16, 17 and 32 get white.
-        Select Case CShort(dgv.Rows(iIndex).Cells(13).Value)
+        ' The call type column holds the call-type code, using the same values as GetCallType.
+        ' Codes other than 0, 16, 17 and 32 get white.
+        Select Case CShort(dgv.Rows(iIndex).Cells(DgvColumn.CallType).Value)
             Case 0
                 Return Color.PapayaWhip
             Case 16
